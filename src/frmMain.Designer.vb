@@ -25,7 +25,7 @@ Partial Class frmMain
     Private bData083 As Boolean = False
     Private bData084 As Boolean = False
     Private bData085 As Boolean = False
-    Private Sample96Image As Image = Image.FromFile(Application.StartupPath & "\Graphics\NorthAmerica.bmp")
+    Private Sample96Image As Image = Image.FromFile(System.IO.Path.Combine(Application.StartupPath, "Graphics", "NorthAmerica.bmp"))
 
     Public Sub New()
         InitializeComponent()
