@@ -85,10 +85,22 @@ Namespace XYChartNet
 #End Region
 
 #Region "Layout"
+        Private mInLayout As Boolean
+
         Friend Sub EnsureLayout()
-            If mLayoutValid Then Return
+            If mLayoutValid OrElse mInLayout Then Return
+            mInLayout = True
+            Try
+                SyncChildren()
+                LayOut()
+            Finally
+                mInLayout = False
+            End Try
             mLayoutValid = True
-            SyncChildren()
+        End Sub
+
+        ' Works out the title, legend, scale strips and stack rectangles from the settings.
+        Private Sub LayOut()
             Dim area = ClientRectangle
             For Each c As Control In Controls
                 If Not c.Visible Then Continue For
@@ -228,6 +240,7 @@ Namespace XYChartNet
 
 #Region "Drawing"
         Friend Function ChartImage() As Bitmap
+            If mInLayout AndAlso mImage IsNot Nothing Then Return mImage
             If Not mImageValid OrElse mImage Is Nothing OrElse mImage.Size <> ClientSize Then Render()
             Return mImage
         End Function

@@ -1,0 +1,116 @@
+Imports System.IO
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's main form as a user has it: shown, on one UI thread, with the console
+''' (where ErrorHandler writes its "Error:" lines) captured.
+''' </summary>
+Friend Class Harness
+    Implements IDisposable
+
+    Friend ReadOnly Form As XYChartDemo.frmMain
+    Private ReadOnly mConsole As New StringWriter
+    Private ReadOnly mOldOut As TextWriter
+
+    Friend Sub New()
+        mOldOut = Console.Out
+        Console.SetOut(mConsole)
+        Form = New XYChartDemo.frmMain
+        Form.Show()
+        Pump()
+    End Sub
+
+    Friend ReadOnly Property Chart As XYChartNet.XYChartNETCtl
+        Get
+            Return Form.XyChartNETCtl1
+        End Get
+    End Property
+
+    ''' <summary>Console text since the form was made.</summary>
+    Friend ReadOnly Property Output As String
+        Get
+            Return mConsole.ToString()
+        End Get
+    End Property
+
+    Friend Function Errors() As String()
+        Return Output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.StartsWith("Error:")).ToArray()
+    End Function
+
+    Friend Shared Sub Pump(Optional ms As Integer = 50)
+        Dim t = Environment.TickCount
+        Do
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop While Environment.TickCount - t < ms
+    End Sub
+
+    ''' <summary>Selects a sample node of the tree, as a click on it does.</summary>
+    Friend Sub SelectSample(folder As String, sample As String)
+        Dim parent = Form.TreeView.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = folder)
+        Form.TreeView.SelectedNode = parent.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = sample)
+        Pump()
+    End Sub
+
+    ''' <summary>Closes the next modal window that opens (message box or dialog) and returns its text.</summary>
+    Friend Shared Function CloseNextDialog(Optional key As Keys = Keys.Escape) As Func(Of String)
+        Dim seen As String = Nothing
+        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal Then
+                                           seen = f.Text & "|" & String.Join("|", AllText(f))
+                                           timer.Stop()
+                                           f.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return Function() seen
+    End Function
+
+    Private Shared Iterator Function AllText(c As Control) As IEnumerable(Of String)
+        For Each child As Control In c.Controls
+            Yield child.Text
+            For Each t In AllText(child)
+                Yield t
+            Next
+        Next
+    End Function
+
+    ''' <summary>Sends a real mouse message to the chart at a client point.</summary>
+    Friend Sub Mouse(kind As String, button As MouseButtons, x As Integer, y As Integer, Optional clicks As Integer = 1)
+        Dim e As New MouseEventArgs(button, clicks, x, y, 0)
+        Dim name = "OnMouse" & kind
+        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Chart, {e})
+        Pump(10)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Timer1.Enabled = False
+        Form.Dispose()
+        Console.SetOut(mOldOut)
+        Pump(10)
+    End Sub
+
+    ''' <summary>Runs a test body on a single-threaded apartment thread, as WinForms wants.</summary>
+    Friend Shared Sub Run(body As Action(Of Harness))
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Try
+                                    Using h As New Harness
+                                        body(h)
+                                    End Using
+                                Catch ex As Exception
+                                    failure = ex
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+End Class
