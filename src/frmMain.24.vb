@@ -54,6 +54,7 @@ ErrorHandler:
 
         Select Case SampleChart
             Case cTV_CHILD1_NODE_LARGEDATA_IDX
+                If IsNumeric(cbSampleStep.Text) Then XyChartNETCtl1.Profile(0).SampleStep = CInt(cbSampleStep.Text)
         End Select
 
         Exit Sub
@@ -103,6 +104,12 @@ ErrorHandler:
         Select Case SampleChart
             Case cTV_CHILD1_NODE_LARGEDATA_IDX
                 With XyChartNETCtl1
+                    ' Zoomed to 20% of the full X range or less, every point is drawn.
+                    If .MaxXValue(0) - .MinXValue(0) <= 0.2 * (.AbsMaxXValue(0) - .AbsMinXValue(0)) Then
+                        .Profile(0).SampleStep = 1
+                    ElseIf IsNumeric(cbSampleStep.Text) Then
+                        .Profile(0).SampleStep = CInt(cbSampleStep.Text)
+                    End If
                 End With
         End Select
 

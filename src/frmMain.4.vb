@@ -121,9 +121,9 @@ Partial Friend Class frmMain
                             bData066 = True
                         End If
                         Call Display4()
-                    ' Calls the same routine as USER_INTERACTION+5, so both nodes show the same
-                    ' sample.
-                    Case 5 : Call Display126()
+                    ' Calls the same routine as USER_INTERACTION+6, so both nodes show the Use
+                    ' Your Own Toolbar sample.
+                    Case 5 : Call Display127()
                 End Select
             Case 1
                 Select Case SampleIdx

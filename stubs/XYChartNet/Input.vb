@@ -315,15 +315,16 @@ Namespace XYChartNet
         ' Zooms to a window given in displayed units.
         Public Sub SetZoomWindow(XMin As Double, XMax As Double, XScale As Integer, YMin As Double, YMax As Double, YScale As Integer)
             Dim fx = XAxis(XScale).Scale.ScaleFactor, fy = YAxis(YScale).Scale.ScaleFactor
-            RaiseEvent ZoomInSelected()
             PushZoom(XAxis(XScale).Scale, True, XScale, XMin / fx, XMax / fx)
             PushZoom(YAxis(YScale).Scale, False, YScale, YMin / fy, YMax / fy)
+            Changed()
+            RaiseEvent ZoomInSelected()
             Refresh()
             RaiseEvent ZoomInComplete()
         End Sub
 
+        ' Right click in zoom mode: back to the range before the last zoom.
         Private Sub ZoomOutOnce()
-            RaiseEvent ZoomOutSelected()
             For Each sc In AllScales()
                 If sc.ZoomHistory.Count = 0 Then Continue For
                 Dim r = sc.ZoomHistory.Pop()
@@ -333,6 +334,8 @@ Namespace XYChartNet
                     sc.ZoomMin = r(0) : sc.ZoomMax = r(1)
                 End If
             Next
+            Changed()
+            RaiseEvent ZoomOutSelected()
             Refresh()
             RaiseEvent ZoomOutComplete()
         End Sub
