@@ -328,7 +328,9 @@ Namespace XYChartNet
             Friend Owner As XYChartNETCtl
             Public Property Enable As Boolean
             Public Property DisplayLength As Double = 100
-            Public Property StartPosition As TrendStartOptions
+            ' The window follows the newest X unless a sample asks for tsoLeft: "Trending starts
+            ' from the left of the window. This is done by setting ... Trend.StartPosition".
+            Public Property StartPosition As TrendStartOptions = TrendStartOptions.tsEndOfTrace
 
             ' Appends NumSamples rows shaped like ChartData to every profile.
             Public Sub AddData(NumSamples As Integer, Data As Double(,))
