@@ -1,0 +1,217 @@
+Imports System.IO
+
+''' <summary>
+''' The chart's toolbar, mouse modes, trending and output, driven as a user does: the chart's own
+''' toolbar buttons, real mouse messages on the chart and the form's trend buttons.
+''' </summary>
+Public Class InteractionTests
+
+    <Fact>
+    Public Sub ZoomWindowThenZoomAllRestoresTheRange()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Lines, Markers, Null Data, Labels", "Lines")
+                        Dim c = h.Chart, s = c.YStack(0)
+                        Dim full = Range(c)
+                        Dim x1 = s.Left + s.Width \ 4, y1 = s.Top + s.Height \ 4
+                        Dim x2 = s.Left + s.Width \ 2, y2 = s.Top + s.Height * 3 \ 4
+                        Dim xa, ya, xb, yb As Double
+                        modXYChart.GetXY(0, 0, 0, x1, y1, xa, ya, c)
+                        modXYChart.GetXY(0, 0, 0, x2, y2, xb, yb, c)
+                        Click(h, "Zoom")
+                        Drag(h, MouseButtons.Left, x1, y1, x2, y2)
+                        AssertNear({xa, xb, yb, ya}, Range(c))
+                        Click(h, "Zoom All")
+                        Assert.Equal(full, Range(c))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PanDragMovesTheRange()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Lines, Markers, Null Data, Labels", "Lines")
+                        Dim c = h.Chart, s = c.YStack(0)
+                        Dim r = Range(c)
+                        Dim dx = (r(1) - r(0)) * 40 / s.Width, dy = (r(3) - r(2)) * 30 / s.Height
+                        Click(h, "Pan")
+                        Drag(h, MouseButtons.Left, s.Left + 100, s.Top + 100, s.Left + 140, s.Top + 130)
+                        AssertNear({r(0) - dx, r(1) - dx, r(2) + dy, r(3) + dy}, Range(c))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RightButtonSnapsCrosshairToNearestPointAndListShowsIt()
+        Harness.Run(Sub(h)
+                        ' Bode Plot hides the legend; its phase profile 1 is on Y scale 1 in stack 1.
+                        h.SelectSample("Scales", "Bode Plot")
+                        Dim c = h.Chart, p = c.ProfileData(1), row = 20
+                        Dim px, py As Double
+                        modXYChart.GetPos(1, 1, 0, px, py, p(row, 0), p(row, 1), c)
+                        Click(h, "Crosshairs")
+                        h.Mouse("Down", MouseButtons.Right, CInt(px) + 3, CInt(py) + 2)
+                        h.Mouse("Up", MouseButtons.Right, CInt(px) + 3, CInt(py) + 2)
+                        Assert.Equal(p(row, 0), c.XCoordinate(0, False))
+                        Assert.Equal(p(row, 1), c.YCoordinate(1, False))
+                        Assert.True(h.Form.CrosshairsListView.Visible)
+                        Assert.Equal(p(row, 1), CDbl(h.Form.CrosshairsListView.Items(1).SubItems(1).Text), 0.05)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TrendTicksAppendDataAndMoveTheWindow()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Trending", "3 Random")
+                        Dim c = h.Chart
+                        h.Form.btnStopTrend.PerformClick()
+                        Dim n = c.ProfileData(0).GetLength(0)
+                        h.Form.btnStartTrend.PerformClick()
+                        Harness.Pump(1000)
+                        Dim d = c.ProfileData(0), m = d.GetLength(0)
+                        Assert.True(m > n + 2, n & " -> " & m)
+                        Assert.Equal(d(m - 1, 0), c.MaxXValue(0))
+                        Assert.Equal(c.Trend.DisplayLength, c.MaxXValue(0) - c.MinXValue(0))
+                        h.Form.btnStopTrend.PerformClick()
+                        Harness.Pump(300)
+                        Assert.Equal(m, c.ProfileData(0).GetLength(0))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CaptureStopsAtTheEndOfItsFile()
+        Harness.Run(Sub(h)
+                        ' Capture replays the 61 rows of Data\083.txt; the user picks the fastest update time.
+                        h.SelectSample("Trending", "Capture")
+                        h.Form.cbTrendUpdateTime.SelectedIndex = 0
+                        Dim t = Environment.TickCount
+                        While h.Form.Timer1.Enabled AndAlso Environment.TickCount - t < 30000
+                            Harness.Pump()
+                        End While
+                        Assert.False(h.Form.Timer1.Enabled)
+                        Dim d = h.Chart.ProfileData(0)
+                        Assert.Equal(61, d.GetLength(0))
+                        Dim last = File.ReadAllLines(Path.Combine(Application.StartupPath, "Data", "083.txt")).Last().Split(","c)
+                        Assert.Equal({Val(last(0)), Val(last(1))}, {d(60, 0), d(60, 1)})
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExportDataWritesTheSampleData()
+        Harness.Run(Sub(h)
+                        ' Lines shows the 31 rows of Data\011.txt, five X/Y pairs a row.
+                        h.SelectSample("Lines, Markers, Null Data, Labels", "Lines")
+                        Dim target = Path.Combine(Path.GetTempPath(), "export-" & Guid.NewGuid().ToString("N") & ".txt")
+                        Dim seen = AnswerNextFileDialog(target)
+                        Click(h, "Export")
+                        Assert.NotNull(seen())
+                        Dim written = File.ReadAllLines(target).Select(Function(l) l.Split(vbTab(0)).Select(Function(v) Val(v)))
+                        File.Delete(target)
+                        Dim source = File.ReadAllLines(Path.Combine(Application.StartupPath, "Data", "011.txt")).Select(Function(l) l.Split(","c).Select(Function(v) Val(v)))
+                        Assert.Equal(source, written)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveImageWritesAnImageFile()
+        Harness.Run(Sub(h)
+                        Dim target = Path.Combine(Path.GetTempPath(), "chart-" & Guid.NewGuid().ToString("N") & ".png")
+                        Dim seen = AnswerNextFileDialog(target)
+                        Click(h, "Save")
+                        Assert.NotNull(seen())
+                        Using img = Image.FromFile(target)
+                            Assert.Equal(h.Chart.ClientSize, img.Size)
+                        End Using
+                        File.Delete(target)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CustomToolbarButtonShowsItsMessage()
+        Harness.Run(Sub(h)
+                        h.SelectSample("User Interaction", "Custom Toolbar Buttons")
+                        Dim seen = CloseNextMessageBox()
+                        Click(h, "Button")
+                        Assert.Contains("Chart custom toolbar button 1 clicked", seen())
+                    End Sub)
+    End Sub
+
+#Region "Helpers"
+    Private Shared Function Range(c As XYChartNet.XYChartNETCtl) As Double()
+        Return {c.MinXValue(0), c.MaxXValue(0), c.MinYValue(0), c.MaxYValue(0)}
+    End Function
+
+    Private Shared Sub AssertNear(expected As Double(), actual As Double())
+        For k = 0 To expected.Length - 1
+            Assert.True(Math.Abs(expected(k) - actual(k)) <= 0.000001 * Math.Max(1, Math.Abs(expected(k))), $"value {k}: expected {expected(k)}, got {actual(k)}")
+        Next
+    End Sub
+
+    ''' <summary>Clicks a button of the chart's own toolbar.</summary>
+    Private Shared Sub Click(h As Harness, text As String)
+        Dim bar = h.Chart.Controls.OfType(Of ToolStrip)().Single()
+        Assert.True(bar.Visible, "chart toolbar hidden")
+        bar.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = text).PerformClick()
+        Harness.Pump()
+    End Sub
+
+    Private Shared Sub Drag(h As Harness, button As MouseButtons, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
+        h.Mouse("Down", button, x1, y1)
+        h.Mouse("Move", button, (x1 + x2) \ 2, (y1 + y2) \ 2)
+        h.Mouse("Move", button, x2, y2)
+        h.Mouse("Up", button, x2, y2)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next file dialog as a user does: types the file name and presses its accept
+    ''' button. Returns the dialog's title once it has been answered.
+    ''' </summary>
+    Private Shared Function AnswerNextFileDialog(fileName As String) As Func(Of String)
+        Dim seen As String = Nothing
+        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal Then
+                                           timer.Stop()
+                                           seen = f.Text
+                                           Dim name = AllControls(f).OfType(Of ComboBox)().First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown)
+                                           name.Text = fileName
+                                           DirectCast(f.AcceptButton, Button).PerformClick()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return Function() seen
+    End Function
+
+    ''' <summary>
+    ''' Closes the next message box and returns its title and message. Mono's message box draws its
+    ''' message itself (no label), so the message is read from the box's own string fields.
+    ''' </summary>
+    Private Shared Function CloseNextMessageBox() As Func(Of String)
+        Dim seen As String = Nothing
+        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal Then
+                                           timer.Stop()
+                                           Dim fields = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                           seen = f.Text & "|" & String.Join("|", fields.Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) fi.GetValue(f)))
+                                           f.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return Function() seen
+    End Function
+
+    Private Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
+        For Each child As Control In c.Controls
+            Yield child
+            For Each grand In AllControls(child)
+                Yield grand
+            Next
+        Next
+    End Function
+#End Region
+
+End Class
