@@ -172,7 +172,7 @@ Namespace XYChartNet
                 For Each t In Ticks(False, i)
                     w = Math.Max(w, CInt(mMeasure.MeasureString(FormatValue(sc, t * sc.ScaleFactor), TickFont(sc)).Width) + 10)
                 Next
-                If sc.LabelVertical <> "" Then w += If(sc.LabelVerticalFont, Font).Height + 4
+                If sc.LabelVertical <> "" Then w += If(sc.LabelVerticalFont, Font).Height * LineCount(sc.LabelVertical) + 4
                 If sc.Label <> "" Then hasYLabel = True
                 yWidths(i) = w
             Next
@@ -334,10 +334,30 @@ Namespace XYChartNet
         Private Sub DrawTitle(g As Graphics)
             If mTitleRect.IsEmpty Then Return
             Using br As New SolidBrush(mTitle.Color), sf As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-                If mTitle.Position = PositionOptions.Left OrElse mTitle.Position = PositionOptions.Right Then sf.FormatFlags = StringFormatFlags.DirectionVertical
-                g.DrawString(mTitle.Label, mTitle.Font, br, mTitleRect, sf)
+                If mTitle.Position = PositionOptions.Left OrElse mTitle.Position = PositionOptions.Right Then
+                    DrawUpText(g, mTitle.Label, mTitle.Font, br, mTitleRect)
+                Else
+                    g.DrawString(mTitle.Label, mTitle.Font, br, mTitleRect, sf)
+                End If
             End Using
         End Sub
+
+        ' Text reading upwards, centred in r. Turned by a transform: libgdiplus does not draw
+        ' StringFormatFlags.DirectionVertical text.
+        Private Shared Sub DrawUpText(g As Graphics, txt As String, f As Font, br As Brush, r As RectangleF)
+            Dim st = g.Save()
+            g.TranslateTransform(r.Left + r.Width / 2, r.Top + r.Height / 2)
+            g.RotateTransform(-90)
+            Using sf As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                g.DrawString(txt, f, br, 0, 0, sf)
+            End Using
+            g.Restore(st)
+        End Sub
+
+        ' Lines of a vertical scale label (a trailing line break adds none).
+        Private Shared Function LineCount(txt As String) As Integer
+            Return txt.TrimEnd().Split(ChrW(10)).Length
+        End Function
 
         Private Sub DrawGrid(g As Graphics, s As Integer)
             Dim b = mStacks(s).Bounds
@@ -396,12 +416,13 @@ Namespace XYChartNet
                     If sc.Label <> "" Then
                         Dim lf = If(sc.LabelFont, Font)
                         Dim sz = g.MeasureString(sc.Label, lf)
-                        g.DrawString(sc.Label, lf, lb, If(right, r.Left, r.Right - sz.Width), r.Top - sz.Height - 1)
+                        g.DrawString(sc.Label, lf, lb, If(right, r.Left, Math.Max(0, r.Right - sz.Width)), r.Top - sz.Height - 1)
                     End If
                     If sc.LabelVertical <> "" Then
                         Dim vf = If(sc.LabelVerticalFont, Font)
-                        Using vb As New SolidBrush(sc.LabelVerticalColor), sf As New StringFormat With {.Alignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.DirectionVertical}
-                            g.DrawString(sc.LabelVertical, vf, vb, New RectangleF(If(right, r.Right - vf.Height - 2, r.Left), r.Top, vf.Height + 2, r.Height), sf)
+                        Dim vw = vf.Height * LineCount(sc.LabelVertical) + 2
+                        Using vb As New SolidBrush(sc.LabelVerticalColor)
+                            DrawUpText(g, sc.LabelVertical.TrimEnd(), vf, vb, New RectangleF(If(right, r.Right - vw, r.Left), r.Top, vw, r.Height))
                         End Using
                     End If
                 End If
