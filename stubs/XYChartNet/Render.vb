@@ -40,9 +40,21 @@ Namespace XYChartNet
                 Next
                 Return list
             End If
+            If BoolStates(sc) IsNot Nothing Then
+                For Each v In {0.0, 1.0}
+                    If v >= lo AndAlso v <= hi Then list.Add(v / f)
+                Next
+                Return list
+            End If
+            ' An X scale holds no more labels than fit side by side.
+            Dim most = 40
+            If isX AndAlso mStacks.Count > 0 AndAlso mStacks(0).Bounds.Width > 10 Then
+                Dim lw = Math.Max(mMeasure.MeasureString(FormatValue(sc, lo), TickFont(sc)).Width, mMeasure.MeasureString(FormatValue(sc, hi), TickFont(sc)).Width) + 12
+                most = CInt(Math.Max(2, Math.Min(40, Math.Floor(mStacks(0).Bounds.Width / lw))))
+            End If
             Dim stepSize = sc.ScaleInterval
             If stepSize <= 0 Then stepSize = sc.TickLabelSpacing
-            If stepSize <= 0 OrElse (hi - lo) / stepSize > 40 Then stepSize = NiceStep(hi - lo, sc.FormatStyle <> 0)
+            If stepSize <= 0 OrElse (hi - lo) / stepSize > most OrElse (hi - lo) / stepSize < 1 Then stepSize = NiceStep(hi - lo, sc.FormatStyle <> 0, most)
             Dim first = Math.Ceiling(lo / stepSize - 0.000001) * stepSize
             For i = 0 To 200
                 Dim v = first + i * stepSize
@@ -52,20 +64,28 @@ Namespace XYChartNet
             Return list
         End Function
 
-        Private Shared Function NiceStep(span As Double, isDate As Boolean) As Double
+        Private Shared Function NiceStep(span As Double, isDate As Boolean, most As Integer) As Double
             If span <= 0 Then Return 1
             If isDate Then
                 For Each s In {1 / 86400000.0, 1 / 8640000.0, 1 / 864000.0, 1 / 86400.0, 5 / 86400.0, 15 / 86400.0, 1 / 1440.0, 5 / 1440.0, 15 / 1440.0, 1 / 24.0, 3 / 24.0, 6 / 24.0, 0.5, 1, 2, 7, 14, 30, 91, 182, 365}
-                    If span / s <= 8 Then Return s
+                    If span / s <= Math.Min(8, most) Then Return s
                 Next
-                Return 365 * Math.Ceiling(span / 365 / 8)
+                Return 365 * Math.Ceiling(span / 365 / Math.Min(8, most))
             End If
-            Dim raw = span / 6
+            Dim raw = span / Math.Min(6, most)
             Dim mag = 10 ^ Math.Floor(Math.Log10(raw))
             For Each m In {1, 2, 5, 10}
                 If raw <= m * mag Then Return m * mag
             Next
             Return 10 * mag
+        End Function
+
+        ' A NumericFormat such as "On/Off" names the two states of a boolean scale, 1 and 0.
+        Private Shared Function BoolStates(sc As C_Scale) As String()
+            Dim fmt = sc.NumericFormat
+            If String.IsNullOrEmpty(fmt) OrElse fmt.IndexOfAny("0#;".ToCharArray()) >= 0 Then Return Nothing
+            Dim parts = fmt.Split("/"c)
+            Return If(parts.Length = 2, parts, Nothing)
         End Function
 
         ' Tick label in displayed units.
@@ -76,6 +96,8 @@ Namespace XYChartNet
                     If fmt = "" Then fmt = If(sc.FormatStyle = FormatStyles.Date, "d", If(sc.FormatStyle = FormatStyles.TimeOnly, "T", "g"))
                     Return DateTime.FromOADate(shown).ToString(fmt)
                 End If
+                Dim states = BoolStates(sc)
+                If states IsNot Nothing Then Return If(shown >= 0.5, states(0), states(1))
                 If sc.NumericFormat <> "" Then Return shown.ToString(sc.NumericFormat)
                 Return Math.Round(shown, 9).ToString("G6")
             Catch ex As Exception
