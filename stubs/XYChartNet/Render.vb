@@ -318,9 +318,22 @@ Namespace XYChartNet
 
         Private Shared Sub FillGradient(g As Graphics, r As Rectangle, c1 As Color, c2 As Color, o As OrientationOptions, symmetric As Boolean)
             If r.Width < 1 OrElse r.Height < 1 Then Return
-            If o = OrientationOptions.toBOTH OrElse o = OrientationOptions.Radial Then
+            If o = OrientationOptions.toBOTH Then
+                ' Rectangles shrinking to the centre, from c2 outside to c1 inside (libgdiplus
+                ' draws every path gradient round).
+                Const n = 48
+                For k = 0 To n - 1
+                    Dim t = k / (n - 1)
+                    Dim dx = r.Width / 2.0F * k / n, dy = r.Height / 2.0F * k / n
+                    Using br As New SolidBrush(Color.FromArgb(CInt(c2.A + (CInt(c1.A) - c2.A) * t), CInt(c2.R + (CInt(c1.R) - c2.R) * t), CInt(c2.G + (CInt(c1.G) - c2.G) * t), CInt(c2.B + (CInt(c1.B) - c2.B) * t)))
+                        g.FillRectangle(br, r.X + dx, r.Y + dy, r.Width - 2 * dx, r.Height - 2 * dy)
+                    End Using
+                Next
+                Return
+            End If
+            If o = OrientationOptions.Radial Then
                 Using path As New GraphicsPath
-                    If o = OrientationOptions.Radial Then path.AddEllipse(r.X - r.Width \ 4, r.Y - r.Height \ 4, r.Width * 3 \ 2, r.Height * 3 \ 2) Else path.AddRectangle(r)
+                    path.AddEllipse(r.X - r.Width \ 4, r.Y - r.Height \ 4, r.Width * 3 \ 2, r.Height * 3 \ 2)
                     Using br As New PathGradientBrush(path)
                         br.CenterColor = c1
                         br.SurroundColors = {c2}
