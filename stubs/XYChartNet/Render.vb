@@ -14,6 +14,8 @@ Namespace XYChartNet
         Private mImage As Bitmap
         Private ReadOnly mMeasure As Graphics = Graphics.FromImage(New Bitmap(1, 1))
         Friend mTitleRect, mLegendRect As Rectangle
+        ' Client area left free by the docked toolbar and scroll bars.
+        Private mFreeArea As Rectangle
         Friend mYScaleRects As New Dictionary(Of Integer, Rectangle)
         Friend mXScaleRects As New Dictionary(Of Integer, Rectangle)
         ' Legend rows: bounds, profile (or -1) and Y scale label (or -1).
@@ -133,6 +135,7 @@ Namespace XYChartNet
                     Case DockStyle.Right : area = Rectangle.FromLTRB(area.Left, area.Top, Math.Min(area.Right, c.Left), area.Bottom)
                 End Select
             Next
+            mFreeArea = area
             area.Inflate(-4, -4)
 
             ' Title strip
@@ -307,7 +310,7 @@ Namespace XYChartNet
                 DrawAnnotations(g)
                 DrawLegend(g)
                 Using f As New Font("Arial", 7.0F)
-                    g.DrawString("Unlicensed stand-in chart", f, Brushes.Gray, 2, bmp.Height - f.Height - 1)
+                    g.DrawString("Unlicensed stand-in chart", f, Brushes.Gray, mFreeArea.Left + 2, mFreeArea.Bottom - f.Height - 1)
                 End Using
             End Using
             mImage = bmp
@@ -666,7 +669,7 @@ Namespace XYChartNet
                 Dim rc = lr.Item1
                 If lr.Item2 >= 0 Then
                     Dim p = mProfiles(lr.Item2)
-                    Dim c = If(p.ChartFeatureType = ChartFeatureOptions.Bar, p.BarFillColor, If(p.LineOption = LineOptions.NoLine, p.MarkerFillColor, p.LineColor))
+                    Dim c = If(p.ChartFeatureType = ChartFeatureOptions.Bar, If(p.BarFillGradientStartColor.IsEmpty, p.BarFillColor, p.BarFillGradientStartColor), If(p.LineOption = LineOptions.NoLine, p.MarkerFillColor, p.LineColor))
                     If p.ChartFeatureType = ChartFeatureOptions.Recession Then c = p.FillColor
                     g.DrawLine(New Pen(c, Math.Max(1, CInt(p.LineWidth))), rc.Left, rc.Top + rc.Height \ 2, rc.Left + 14, rc.Top + rc.Height \ 2)
                     g.DrawString(p.Label, Font, New SolidBrush(c), rc.Left + 18, rc.Top)
