@@ -14,6 +14,8 @@ Namespace XYChartNet
         Private mImage As Bitmap
         Private ReadOnly mMeasure As Graphics = Graphics.FromImage(New Bitmap(1, 1))
         Friend mTitleRect, mLegendRect As Rectangle
+        ' Client area left free by the docked toolbar and scroll bars.
+        Private mFreeArea As Rectangle
         Friend mYScaleRects As New Dictionary(Of Integer, Rectangle)
         Friend mXScaleRects As New Dictionary(Of Integer, Rectangle)
         ' Legend rows: bounds, profile (or -1) and Y scale label (or -1).
@@ -40,9 +42,21 @@ Namespace XYChartNet
                 Next
                 Return list
             End If
+            If BoolStates(sc) IsNot Nothing Then
+                For Each v In {0.0, 1.0}
+                    If v >= lo AndAlso v <= hi Then list.Add(v / f)
+                Next
+                Return list
+            End If
+            ' An X scale holds no more labels than fit side by side.
+            Dim most = 40
+            If isX AndAlso mStacks.Count > 0 AndAlso mStacks(0).Bounds.Width > 10 Then
+                Dim lw = Math.Max(mMeasure.MeasureString(FormatValue(sc, lo), TickFont(sc)).Width, mMeasure.MeasureString(FormatValue(sc, hi), TickFont(sc)).Width) + 12
+                most = CInt(Math.Max(2, Math.Min(40, Math.Floor(mStacks(0).Bounds.Width / lw))))
+            End If
             Dim stepSize = sc.ScaleInterval
             If stepSize <= 0 Then stepSize = sc.TickLabelSpacing
-            If stepSize <= 0 OrElse (hi - lo) / stepSize > 40 Then stepSize = NiceStep(hi - lo, sc.FormatStyle <> 0)
+            If stepSize <= 0 OrElse (hi - lo) / stepSize > most OrElse (hi - lo) / stepSize < 1 Then stepSize = NiceStep(hi - lo, sc.FormatStyle <> 0, most)
             Dim first = Math.Ceiling(lo / stepSize - 0.000001) * stepSize
             For i = 0 To 200
                 Dim v = first + i * stepSize
@@ -52,20 +66,28 @@ Namespace XYChartNet
             Return list
         End Function
 
-        Private Shared Function NiceStep(span As Double, isDate As Boolean) As Double
+        Private Shared Function NiceStep(span As Double, isDate As Boolean, most As Integer) As Double
             If span <= 0 Then Return 1
             If isDate Then
                 For Each s In {1 / 86400000.0, 1 / 8640000.0, 1 / 864000.0, 1 / 86400.0, 5 / 86400.0, 15 / 86400.0, 1 / 1440.0, 5 / 1440.0, 15 / 1440.0, 1 / 24.0, 3 / 24.0, 6 / 24.0, 0.5, 1, 2, 7, 14, 30, 91, 182, 365}
-                    If span / s <= 8 Then Return s
+                    If span / s <= Math.Min(8, most) Then Return s
                 Next
-                Return 365 * Math.Ceiling(span / 365 / 8)
+                Return 365 * Math.Ceiling(span / 365 / Math.Min(8, most))
             End If
-            Dim raw = span / 6
+            Dim raw = span / Math.Min(6, most)
             Dim mag = 10 ^ Math.Floor(Math.Log10(raw))
             For Each m In {1, 2, 5, 10}
                 If raw <= m * mag Then Return m * mag
             Next
             Return 10 * mag
+        End Function
+
+        ' A NumericFormat such as "On/Off" names the two states of a boolean scale, 1 and 0.
+        Private Shared Function BoolStates(sc As C_Scale) As String()
+            Dim fmt = sc.NumericFormat
+            If String.IsNullOrEmpty(fmt) OrElse fmt.IndexOfAny("0#;".ToCharArray()) >= 0 Then Return Nothing
+            Dim parts = fmt.Split("/"c)
+            Return If(parts.Length = 2, parts, Nothing)
         End Function
 
         ' Tick label in displayed units.
@@ -76,6 +98,8 @@ Namespace XYChartNet
                     If fmt = "" Then fmt = If(sc.FormatStyle = FormatStyles.Date, "d", If(sc.FormatStyle = FormatStyles.TimeOnly, "T", "g"))
                     Return DateTime.FromOADate(shown).ToString(fmt)
                 End If
+                Dim states = BoolStates(sc)
+                If states IsNot Nothing Then Return If(shown >= 0.5, states(0), states(1))
                 If sc.NumericFormat <> "" Then Return shown.ToString(sc.NumericFormat)
                 Return Math.Round(shown, 9).ToString("G6")
             Catch ex As Exception
@@ -111,6 +135,7 @@ Namespace XYChartNet
                     Case DockStyle.Right : area = Rectangle.FromLTRB(area.Left, area.Top, Math.Min(area.Right, c.Left), area.Bottom)
                 End Select
             Next
+            mFreeArea = area
             area.Inflate(-4, -4)
 
             ' Title strip
@@ -172,7 +197,7 @@ Namespace XYChartNet
                 For Each t In Ticks(False, i)
                     w = Math.Max(w, CInt(mMeasure.MeasureString(FormatValue(sc, t * sc.ScaleFactor), TickFont(sc)).Width) + 10)
                 Next
-                If sc.LabelVertical <> "" Then w += If(sc.LabelVerticalFont, Font).Height + 4
+                If sc.LabelVertical <> "" Then w += If(sc.LabelVerticalFont, Font).Height * LineCount(sc.LabelVertical) + 4
                 If sc.Label <> "" Then hasYLabel = True
                 yWidths(i) = w
             Next
@@ -285,7 +310,7 @@ Namespace XYChartNet
                 DrawAnnotations(g)
                 DrawLegend(g)
                 Using f As New Font("Arial", 7.0F)
-                    g.DrawString("Unlicensed stand-in chart", f, Brushes.Gray, 2, bmp.Height - f.Height - 1)
+                    g.DrawString("Unlicensed stand-in chart", f, Brushes.Gray, mFreeArea.Left + 2, mFreeArea.Bottom - f.Height - 1)
                 End Using
             End Using
             mImage = bmp
@@ -296,9 +321,22 @@ Namespace XYChartNet
 
         Private Shared Sub FillGradient(g As Graphics, r As Rectangle, c1 As Color, c2 As Color, o As OrientationOptions, symmetric As Boolean)
             If r.Width < 1 OrElse r.Height < 1 Then Return
-            If o = OrientationOptions.toBOTH OrElse o = OrientationOptions.Radial Then
+            If o = OrientationOptions.toBOTH Then
+                ' Rectangles shrinking to the centre, from c2 outside to c1 inside (libgdiplus
+                ' draws every path gradient round).
+                Const n = 48
+                For k = 0 To n - 1
+                    Dim t = k / (n - 1)
+                    Dim dx = r.Width / 2.0F * k / n, dy = r.Height / 2.0F * k / n
+                    Using br As New SolidBrush(Color.FromArgb(CInt(c2.A + (CInt(c1.A) - c2.A) * t), CInt(c2.R + (CInt(c1.R) - c2.R) * t), CInt(c2.G + (CInt(c1.G) - c2.G) * t), CInt(c2.B + (CInt(c1.B) - c2.B) * t)))
+                        g.FillRectangle(br, r.X + dx, r.Y + dy, r.Width - 2 * dx, r.Height - 2 * dy)
+                    End Using
+                Next
+                Return
+            End If
+            If o = OrientationOptions.Radial Then
                 Using path As New GraphicsPath
-                    If o = OrientationOptions.Radial Then path.AddEllipse(r.X - r.Width \ 4, r.Y - r.Height \ 4, r.Width * 3 \ 2, r.Height * 3 \ 2) Else path.AddRectangle(r)
+                    path.AddEllipse(r.X - r.Width \ 4, r.Y - r.Height \ 4, r.Width * 3 \ 2, r.Height * 3 \ 2)
                     Using br As New PathGradientBrush(path)
                         br.CenterColor = c1
                         br.SurroundColors = {c2}
@@ -334,10 +372,30 @@ Namespace XYChartNet
         Private Sub DrawTitle(g As Graphics)
             If mTitleRect.IsEmpty Then Return
             Using br As New SolidBrush(mTitle.Color), sf As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-                If mTitle.Position = PositionOptions.Left OrElse mTitle.Position = PositionOptions.Right Then sf.FormatFlags = StringFormatFlags.DirectionVertical
-                g.DrawString(mTitle.Label, mTitle.Font, br, mTitleRect, sf)
+                If mTitle.Position = PositionOptions.Left OrElse mTitle.Position = PositionOptions.Right Then
+                    DrawUpText(g, mTitle.Label, mTitle.Font, br, mTitleRect)
+                Else
+                    g.DrawString(mTitle.Label, mTitle.Font, br, mTitleRect, sf)
+                End If
             End Using
         End Sub
+
+        ' Text reading upwards, centred in r. Turned by a transform: libgdiplus does not draw
+        ' StringFormatFlags.DirectionVertical text.
+        Private Shared Sub DrawUpText(g As Graphics, txt As String, f As Font, br As Brush, r As RectangleF)
+            Dim st = g.Save()
+            g.TranslateTransform(r.Left + r.Width / 2, r.Top + r.Height / 2)
+            g.RotateTransform(-90)
+            Using sf As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
+                g.DrawString(txt, f, br, 0, 0, sf)
+            End Using
+            g.Restore(st)
+        End Sub
+
+        ' Lines of a vertical scale label (a trailing line break adds none).
+        Private Shared Function LineCount(txt As String) As Integer
+            Return txt.TrimEnd().Split(ChrW(10)).Length
+        End Function
 
         Private Sub DrawGrid(g As Graphics, s As Integer)
             Dim b = mStacks(s).Bounds
@@ -396,12 +454,13 @@ Namespace XYChartNet
                     If sc.Label <> "" Then
                         Dim lf = If(sc.LabelFont, Font)
                         Dim sz = g.MeasureString(sc.Label, lf)
-                        g.DrawString(sc.Label, lf, lb, If(right, r.Left, r.Right - sz.Width), r.Top - sz.Height - 1)
+                        g.DrawString(sc.Label, lf, lb, If(right, r.Left, Math.Max(0, r.Right - sz.Width)), r.Top - sz.Height - 1)
                     End If
                     If sc.LabelVertical <> "" Then
                         Dim vf = If(sc.LabelVerticalFont, Font)
-                        Using vb As New SolidBrush(sc.LabelVerticalColor), sf As New StringFormat With {.Alignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.DirectionVertical}
-                            g.DrawString(sc.LabelVertical, vf, vb, New RectangleF(If(right, r.Right - vf.Height - 2, r.Left), r.Top, vf.Height + 2, r.Height), sf)
+                        Dim vw = vf.Height * LineCount(sc.LabelVertical) + 2
+                        Using vb As New SolidBrush(sc.LabelVerticalColor)
+                            DrawUpText(g, sc.LabelVertical.TrimEnd(), vf, vb, New RectangleF(If(right, r.Right - vw, r.Left), r.Top, vw, r.Height))
                         End Using
                     End If
                 End If
@@ -610,7 +669,7 @@ Namespace XYChartNet
                 Dim rc = lr.Item1
                 If lr.Item2 >= 0 Then
                     Dim p = mProfiles(lr.Item2)
-                    Dim c = If(p.ChartFeatureType = ChartFeatureOptions.Bar, p.BarFillColor, If(p.LineOption = LineOptions.NoLine, p.MarkerFillColor, p.LineColor))
+                    Dim c = If(p.ChartFeatureType = ChartFeatureOptions.Bar, If(p.BarFillGradientStartColor.IsEmpty, p.BarFillColor, p.BarFillGradientStartColor), If(p.LineOption = LineOptions.NoLine, p.MarkerFillColor, p.LineColor))
                     If p.ChartFeatureType = ChartFeatureOptions.Recession Then c = p.FillColor
                     g.DrawLine(New Pen(c, Math.Max(1, CInt(p.LineWidth))), rc.Left, rc.Top + rc.Height \ 2, rc.Left + 14, rc.Top + rc.Height \ 2)
                     g.DrawString(p.Label, Font, New SolidBrush(c), rc.Left + 18, rc.Top)
