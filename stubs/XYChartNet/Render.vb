@@ -408,18 +408,28 @@ Namespace XYChartNet
             End Using
         End Sub
 
-        ' Points of a profile in pixels, split where a null value leaves a gap.
+        ' Points of a profile in pixels, split where a null value leaves a gap. A point is left out
+        ' when it and the two points on each side of it all lie on one side beside the plot: the
+        ' lines between them are not seen, and a zoomed-in view of a long profile draws quickly.
         Private Function Segments(p As C_Profile) As List(Of List(Of PointF))
             Dim segs As New List(Of List(Of PointF))
             Dim cur As List(Of PointF) = Nothing
             Dim stepSize = Math.Max(1, p.SampleStep)
+            Dim pts As New List(Of PointF?)
             For r = 0 To p.Used - 1 Step stepSize
-                If IsNull(p.X(r)) OrElse IsNull(p.Y(r)) Then
+                pts.Add(If(IsNull(p.X(r)) OrElse IsNull(p.Y(r)), Nothing, New PointF(PixelX(p.XScale, p.X(r)), PixelY(p.YScale, p.Y(r)))))
+            Next
+            Dim b = mStacks(0).Bounds
+            Dim side = Function(k As Integer) If(k < 0 OrElse k >= pts.Count OrElse Not pts(k).HasValue, 2, If(pts(k).Value.X < b.Left, -1, If(pts(k).Value.X > b.Right, 1, 0)))
+            For k = 0 To pts.Count - 1
+                If Not pts(k).HasValue Then
                     cur = Nothing
                     Continue For
                 End If
+                Dim sd = side(k)
+                If sd <> 0 AndAlso side(k - 2) = sd AndAlso side(k - 1) = sd AndAlso side(k + 1) = sd AndAlso side(k + 2) = sd Then Continue For
                 If cur Is Nothing Then cur = New List(Of PointF) : segs.Add(cur)
-                cur.Add(New PointF(PixelX(p.XScale, p.X(r)), PixelY(p.YScale, p.Y(r))))
+                cur.Add(pts(k).Value)
             Next
             Return segs
         End Function
