@@ -334,8 +334,17 @@ Namespace XYChartNet
         Private Sub DrawTitle(g As Graphics)
             If mTitleRect.IsEmpty Then Return
             Using br As New SolidBrush(mTitle.Color), sf As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-                If mTitle.Position = PositionOptions.Left OrElse mTitle.Position = PositionOptions.Right Then sf.FormatFlags = StringFormatFlags.DirectionVertical
-                g.DrawString(mTitle.Label, mTitle.Font, br, mTitleRect, sf)
+                If mTitle.Position = PositionOptions.Left OrElse mTitle.Position = PositionOptions.Right Then
+                    ' Turned a quarter, reading upwards on the left and downwards on the right
+                    ' (libgdiplus draws nothing for StringFormatFlags.DirectionVertical here).
+                    Dim st = g.Save()
+                    g.TranslateTransform(mTitleRect.Left + mTitleRect.Width / 2.0F, mTitleRect.Top + mTitleRect.Height / 2.0F)
+                    g.RotateTransform(If(mTitle.Position = PositionOptions.Left, -90, 90))
+                    g.DrawString(mTitle.Label, mTitle.Font, br, New RectangleF(-mTitleRect.Height / 2.0F, -mTitleRect.Width / 2.0F, mTitleRect.Height, mTitleRect.Width), sf)
+                    g.Restore(st)
+                Else
+                    g.DrawString(mTitle.Label, mTitle.Font, br, mTitleRect, sf)
+                End If
             End Using
         End Sub
 
