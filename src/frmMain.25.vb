@@ -130,7 +130,7 @@ ErrorHandler:
                     .Buttons(4).Pushed = False
 
                     'copy the background.
-                    System.Windows.Forms.Clipboard.SetDataObject(XyChartNETCtl1.BackgroundImage)
+                    System.Windows.Forms.Clipboard.SetImage(XyChartNETCtl1.BackgroundImage)
                     MsgBox("Chart image copied to the Clipboard", MsgBoxStyle.Information)
                 End With
             Case 6 'export data to excel

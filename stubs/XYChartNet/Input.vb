@@ -499,8 +499,8 @@ Namespace XYChartNet
             For r = 0 To rows - 1
                 Dim cells As New List(Of String)
                 For Each p In mProfiles
-                    cells.Add(If(r < p.Used, p.X(r).ToString(), ""))
-                    cells.Add(If(r < p.Used, p.Y(r).ToString(), ""))
+                    cells.Add(If(r < p.Used, p.X(r).ToString("R"), ""))
+                    cells.Add(If(r < p.Used, p.Y(r).ToString("R"), ""))
                 Next
                 sb.AppendLine(String.Join(delimiter, cells))
             Next
@@ -519,6 +519,8 @@ Namespace XYChartNet
         End Sub
 
         Public Sub SaveChartDataToFile(FileName As String, Delimiter As String, Append As Boolean)
+            Dim folder = Path.GetDirectoryName(FileName)
+            If folder <> "" Then Directory.CreateDirectory(folder)
             If Append Then File.AppendAllText(FileName, DataText(Delimiter)) Else File.WriteAllText(FileName, DataText(Delimiter))
         End Sub
 
@@ -536,6 +538,7 @@ Namespace XYChartNet
         ' Printing needs a printer: where there is none, the failure is shown, not thrown.
         Private Sub Printing(action As Action)
             Try
+                If PrinterSettings.InstalledPrinters.Count = 0 Then Throw New InvalidPrinterException(New PrinterSettings)
                 action()
             Catch ex As Exception
                 MessageBox.Show(Me, ex.Message, "Print")

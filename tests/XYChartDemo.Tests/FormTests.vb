@@ -142,6 +142,53 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub OwnToolbarCopiesExportsPrintsAndShowsHelp()
+        Harness.Run(Sub(h)
+                        h.SelectSample("User Interaction", "Use Your Own Toolbar")
+                        Dim tb = h.Form.ToolBar1
+                        Dim said = Function(button As Integer) As String
+                                       Dim seen = Harness.CloseNextDialog()
+                                       ToolButton(tb, button)
+                                       Harness.Pump(200)
+                                       Return seen()
+                                   End Function
+                        Clipboard.Clear()
+                        Assert.Contains("Chart image copied to the Clipboard", said(5))
+                        Assert.True(Clipboard.ContainsImage())
+                        IO.File.Delete("C:\ExportData.xls")
+                        Assert.Contains("ChartData saved to C:\ExportData.xls", said(6))
+                        Dim first = IO.File.ReadAllLines("C:\ExportData.xls")(0).Split(ControlChars.Tab).Select(Function(v) CDbl(v))
+                        Dim d0 = h.Chart.ProfileData(0), d1 = h.Chart.ProfileData(1)
+                        Assert.Equal({d0(0, 0), d0(0, 1), d1(0, 0), d1(0, 1)}, first)
+                        ' No printer here: Page Setup, Preview and Print each tell the user so.
+                        For Each button In {7, 8, 9}
+                            Assert.Contains("No printers", said(button))
+                        Next
+                        Assert.Contains("Display your own help file", said(10))
+                        Assert.Empty(h.Errors())
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClipboardOptionsSendChartImageAndDataToTheClipboard()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Lines, Markers, Null Data, Labels", "Lines")
+                        Clipboard.Clear()
+                        Press(h.Form.chkSaveImageToClipboard, 5, 5)
+                        ChartButton(h.Chart, "Save").PerformClick()
+                        Harness.Pump()
+                        Assert.True(Clipboard.ContainsImage())
+                        Press(h.Form.chkCopyDataToClipboard, 5, 5)
+                        ChartButton(h.Chart, "Export").PerformClick()
+                        Harness.Pump()
+                        Dim d = h.Chart.ProfileData(4)
+                        Dim cells = Clipboard.GetText().Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)(3).Split(ControlChars.Tab)
+                        Assert.Equal({d(3, 0), d(3, 1)}, {CDbl(cells(8)), CDbl(cells(9))})
+                        Assert.Empty(h.Errors())
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OptionsPanelShowsLegendScrollBarsAndCrosshairLines()
         Harness.Run(Sub(h)
                         Dim f = h.Form, c = h.Chart

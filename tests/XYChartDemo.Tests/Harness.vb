@@ -54,15 +54,20 @@ Friend Class Harness
         Pump()
     End Sub
 
-    ''' <summary>Closes the next modal window that opens (message box or dialog) and returns its text.</summary>
-    Friend Shared Function CloseNextDialog(Optional key As Keys = Keys.Escape) As Func(Of String)
+    ''' <summary>
+    ''' Closes the next modal window that opens (message box or dialog) and returns its title and
+    ''' texts. Mono's message box draws its message itself (no label), so the box's own string
+    ''' fields are read too.
+    ''' </summary>
+    Friend Shared Function CloseNextDialog() As Func(Of String)
         Dim seen As String = Nothing
         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
                                        If f.Modal Then
-                                           seen = f.Text & "|" & String.Join("|", AllText(f))
                                            timer.Stop()
+                                           Dim fields = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(fi) fi.FieldType Is GetType(String))
+                                           seen = f.Text & "|" & String.Join("|", AllControls(f).Select(Function(c) c.Text).Concat(fields.Select(Function(fi) CStr(fi.GetValue(f)))))
                                            f.Close()
                                            Exit For
                                        End If
@@ -72,11 +77,11 @@ Friend Class Harness
         Return Function() seen
     End Function
 
-    Private Shared Iterator Function AllText(c As Control) As IEnumerable(Of String)
+    Friend Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
         For Each child As Control In c.Controls
-            Yield child.Text
-            For Each t In AllText(child)
-                Yield t
+            Yield child
+            For Each grand In AllControls(child)
+                Yield grand
             Next
         Next
     End Function

@@ -127,7 +127,7 @@ Public Class InteractionTests
     Public Sub CustomToolbarButtonShowsItsMessage()
         Harness.Run(Sub(h)
                         h.SelectSample("User Interaction", "Custom Toolbar Buttons")
-                        Dim seen = CloseNextMessageBox()
+                        Dim seen = Harness.CloseNextDialog()
                         Click(h, "Button")
                         Assert.Contains("Chart custom toolbar button 1 clicked", seen())
                     End Sub)
@@ -171,7 +171,7 @@ Public Class InteractionTests
                                        If f.Modal Then
                                            timer.Stop()
                                            seen = f.Text
-                                           Dim name = AllControls(f).OfType(Of ComboBox)().First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown)
+                                           Dim name = Harness.AllControls(f).OfType(Of ComboBox)().First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown)
                                            name.Text = fileName
                                            DirectCast(f.AcceptButton, Button).PerformClick()
                                            Exit For
@@ -182,36 +182,6 @@ Public Class InteractionTests
         Return Function() seen
     End Function
 
-    ''' <summary>
-    ''' Closes the next message box and returns its title and message. Mono's message box draws its
-    ''' message itself (no label), so the message is read from the box's own string fields.
-    ''' </summary>
-    Private Shared Function CloseNextMessageBox() As Func(Of String)
-        Dim seen As String = Nothing
-        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.Modal Then
-                                           timer.Stop()
-                                           Dim fields = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                           seen = f.Text & "|" & String.Join("|", fields.Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) fi.GetValue(f)))
-                                           f.Close()
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Return Function() seen
-    End Function
-
-    Private Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
-        For Each child As Control In c.Controls
-            Yield child
-            For Each grand In AllControls(child)
-                Yield grand
-            Next
-        Next
-    End Function
 #End Region
 
 End Class
