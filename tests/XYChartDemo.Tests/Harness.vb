@@ -55,26 +55,36 @@ Friend Class Harness
     End Sub
 
     ''' <summary>
-    ''' Closes the next modal window that opens (message box or dialog) and returns its title and
-    ''' texts. Mono's message box draws its message itself (no label), so the box's own string
-    ''' fields are read too.
+    ''' Answers the next modal window that opens (message box or dialog) from a timer, since
+    ''' ShowDialog does not return until then; returns what the answer returned.
     ''' </summary>
-    Friend Shared Function CloseNextDialog() As Func(Of String)
+    Friend Shared Function OnNextDialog(answer As Func(Of Form, String)) As Func(Of String)
         Dim seen As String = Nothing
         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
                                        If f.Modal Then
                                            timer.Stop()
-                                           Dim fields = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(fi) fi.FieldType Is GetType(String))
-                                           seen = f.Text & "|" & String.Join("|", AllControls(f).Select(Function(c) c.Text).Concat(fields.Select(Function(fi) CStr(fi.GetValue(f)))))
-                                           f.Close()
+                                           seen = answer(f)
                                            Exit For
                                        End If
                                    Next
                                End Sub
         timer.Start()
         Return Function() seen
+    End Function
+
+    ''' <summary>
+    ''' Closes the next modal window and returns its title and texts. Mono's message box draws its
+    ''' message itself (no label), so the box's own string fields are read too.
+    ''' </summary>
+    Friend Shared Function CloseNextDialog() As Func(Of String)
+        Return OnNextDialog(Function(f)
+                                Dim fields = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(fi) fi.FieldType Is GetType(String))
+                                Dim texts = f.Text & "|" & String.Join("|", AllControls(f).Select(Function(c) c.Text).Concat(fields.Select(Function(fi) CStr(fi.GetValue(f)))))
+                                f.Close()
+                                Return texts
+                            End Function)
     End Function
 
     Friend Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)

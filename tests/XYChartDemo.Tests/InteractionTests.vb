@@ -164,22 +164,11 @@ Public Class InteractionTests
     ''' button. Returns the dialog's title once it has been answered.
     ''' </summary>
     Private Shared Function AnswerNextFileDialog(fileName As String) As Func(Of String)
-        Dim seen As String = Nothing
-        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.Modal Then
-                                           timer.Stop()
-                                           seen = f.Text
-                                           Dim name = Harness.AllControls(f).OfType(Of ComboBox)().First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown)
-                                           name.Text = fileName
-                                           DirectCast(f.AcceptButton, Button).PerformClick()
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Return Function() seen
+        Return Harness.OnNextDialog(Function(f)
+                                        Harness.AllControls(f).OfType(Of ComboBox)().First(Function(cb) cb.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                                        DirectCast(f.AcceptButton, Button).PerformClick()
+                                        Return f.Text
+                                    End Function)
     End Function
 
 #End Region
