@@ -497,6 +497,11 @@ Namespace XYChartNet
                     lo = Math.Min(lo, p.BarReference) : hi = Math.Max(hi, p.BarReference)
                 End If
             Next
+            ' Annotations placed on the scale stay in view.
+            For Each a In mAnnotations.Items
+                If Not a.Visible OrElse If(isX, a.XScale, a.YScale) <> index Then Continue For
+                lo = Math.Min(lo, If(isX, a.XVal, a.YVal)) : hi = Math.Max(hi, If(isX, a.XVal, a.YVal))
+            Next
             If isX AndAlso mTrend.Enable Then
                 Dim len = mTrend.DisplayLength
                 If lo > hi Then
