@@ -117,12 +117,12 @@ Namespace XYChartNet
             If sig <> mToolSignature Then
                 mToolSignature = sig
                 ToolStrip.Items.Clear()
-                AddButton("Crosshairs", b.CrosshairsToolTipText, AddressOf ToggleCrosshairs)
+                AddButton("Crosshairs", b.CrosshairsToolTipText, AddressOf ToggleCrosshairs).Tag = ChartMode.Crosshairs
                 If b.ZoomVisible Then
-                    AddButton("Zoom", b.ZoomInOutToolTipText, Sub() SetMode(If(Mode = ChartMode.Zoom, ChartMode.None, ChartMode.Zoom)))
+                    AddButton("Zoom", b.ZoomInOutToolTipText, Sub() SetMode(If(Mode = ChartMode.Zoom, ChartMode.None, ChartMode.Zoom))).Tag = ChartMode.Zoom
                     AddButton("Zoom All", b.ZoomOutAllToolTipText, AddressOf ZoomOutAllFromToolbar)
                 End If
-                If b.PanVisible Then AddButton("Pan", b.PanToolTipText, Sub() SetMode(If(Mode = ChartMode.Pan, ChartMode.None, ChartMode.Pan)))
+                If b.PanVisible Then AddButton("Pan", b.PanToolTipText, Sub() SetMode(If(Mode = ChartMode.Pan, ChartMode.None, ChartMode.Pan))).Tag = ChartMode.Pan
                 AddButton("Save", b.SaveImageToolTipText, AddressOf SaveImageFromToolbar)
                 AddButton("Export", b.ExportDataToolTipText, AddressOf ExportFromToolbar)
                 AddButton("Setup", b.PageSetupToolTipText, AddressOf PageSetup)
@@ -173,16 +173,10 @@ Namespace XYChartNet
             RaiseEvent CustomToolbarItemSelected(index)
         End Sub
 
+        ' The mode buttons (tagged with their mode) show which mode is on.
         Private Sub UpdateModeButtons()
-            For Each tsi As ToolStripItem In ToolStrip.Items
-                If TypeOf tsi Is ToolStripButton AndAlso tsi.Tag Is Nothing Then
-                    Dim btn = DirectCast(tsi, ToolStripButton)
-                    Select Case ToolStrip.Items.IndexOf(tsi)
-                        Case 0 : btn.Checked = Mode = ChartMode.Crosshairs
-                    End Select
-                    If btn.Text = "Zoom" Then btn.Checked = Mode = ChartMode.Zoom
-                    If btn.Text = "Pan" Then btn.Checked = Mode = ChartMode.Pan
-                End If
+            For Each btn In ToolStrip.Items.OfType(Of ToolStripButton)()
+                If TypeOf btn.Tag Is ChartMode Then btn.Checked = CType(btn.Tag, ChartMode) = Mode
             Next
         End Sub
 
