@@ -290,18 +290,19 @@ Namespace XYChartNet
         End Function
 
         ' Zooms every X scale and the Y scales of one stack to a pixel window.
-        Private Sub ZoomToPixels(r As Rectangle, stack As Integer)
+        Private Sub ZoomToPixels(r As Rectangle, stack As Integer, Optional remember As Boolean = True)
             For i = 0 To mNumXScales - 1
-                PushZoom(XAxis(i).Scale, True, i, ValueX(i, r.Left), ValueX(i, r.Right))
+                SetView(XAxis(i).Scale, True, i, ValueX(i, r.Left), ValueX(i, r.Right), remember)
             Next
             For Each i In YScalesOfStack(stack)
-                PushZoom(YAxis(i).Scale, False, i, ValueY(i, r.Bottom), ValueY(i, r.Top))
+                SetView(YAxis(i).Scale, False, i, ValueY(i, r.Bottom), ValueY(i, r.Top), remember)
             Next
             Changed()
         End Sub
 
-        Private Sub PushZoom(sc As C_Scale, isX As Boolean, i As Integer, a As Double, b As Double)
-            sc.ZoomHistory.Push(ViewRange(isX, i))
+        ' Sets a scale's visible range; a zoom remembers the range before it for zooming out.
+        Private Sub SetView(sc As C_Scale, isX As Boolean, i As Integer, a As Double, b As Double, remember As Boolean)
+            If remember Then sc.ZoomHistory.Push(ViewRange(isX, i))
             sc.ZoomMin = Math.Min(a, b)
             sc.ZoomMax = Math.Max(a, b)
         End Sub
@@ -309,8 +310,8 @@ Namespace XYChartNet
         ' Zooms to a window given in displayed units.
         Public Sub SetZoomWindow(XMin As Double, XMax As Double, XScale As Integer, YMin As Double, YMax As Double, YScale As Integer)
             Dim fx = XAxis(XScale).Scale.ScaleFactor, fy = YAxis(YScale).Scale.ScaleFactor
-            PushZoom(XAxis(XScale).Scale, True, XScale, XMin / fx, XMax / fx)
-            PushZoom(YAxis(YScale).Scale, False, YScale, YMin / fy, YMax / fy)
+            SetView(XAxis(XScale).Scale, True, XScale, XMin / fx, XMax / fx, True)
+            SetView(YAxis(YScale).Scale, False, YScale, YMin / fy, YMax / fy, True)
             Changed()
             RaiseEvent ZoomInSelected()
             Refresh()
@@ -455,17 +456,8 @@ Namespace XYChartNet
 
         ' Drags the visible range of every X scale and the Y scales of the stack by some pixels.
         Private Sub PanBy(dx As Integer, dy As Integer)
-            For i = 0 To mNumXScales - 1
-                Dim a = ValueX(i, mStacks(0).Bounds.Left - 1 - dx), b = ValueX(i, mStacks(0).Bounds.Right - 1 - dx)
-                Dim sc = XAxis(i).Scale
-                sc.ZoomMin = Math.Min(a, b) : sc.ZoomMax = Math.Max(a, b)
-            Next
             Dim st = mStacks(mDragStack).Bounds
-            For Each i In YScalesOfStack(mDragStack)
-                Dim a = ValueY(i, st.Bottom - dy), b = ValueY(i, st.Top - dy)
-                Dim sc = YAxis(i).Scale
-                sc.ZoomMin = Math.Min(a, b) : sc.ZoomMax = Math.Max(a, b)
-            Next
+            ZoomToPixels(New Rectangle(st.Left - 1 - dx, st.Top - dy, st.Width, st.Height), mDragStack, False)
             Refresh()
         End Sub
 #End Region
