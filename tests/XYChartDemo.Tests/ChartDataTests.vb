@@ -41,7 +41,7 @@ Public Class ChartDataTests
                         ' A lone null row and a pair of real rows: the line bridges only the pair.
                         Dim gap = Enumerable.Range(1, 28).First(Function(r) ys(r) > 1.0E+300 AndAlso ys(r - 1) < 1.0E+300 AndAlso ys(r + 1) < 1.0E+300)
                         Dim pair = Enumerable.Range(0, 29).First(Function(r) ys(r) < 1.0E+300 AndAlso ys(r + 1) < 1.0E+300)
-                        Dim bmp = Shot(h)
+                        Dim bmp = h.ChartImage()
                         Assert.True(Near(bmp, Pixel(c, 0, (d(pair, 0) + d(pair + 1, 0)) / 2, (ys(pair) + ys(pair + 1)) / 2), Color.Maroon))
                         Assert.False(Near(bmp, Pixel(c, 0, d(gap, 0), (ys(gap - 1) + ys(gap + 1)) / 2), Color.Maroon))
                     End Sub)
@@ -98,7 +98,7 @@ Public Class ChartDataTests
                         h.SelectSample("Scales", "Y Log, X Linear")
                         Dim c = h.Chart, d = c.ChartData
                         Assert.Equal({1.0, 1000.0}, {c.MinYValue(0), c.MaxYValue(0)})
-                        Dim bmp = Shot(h)
+                        Dim bmp = h.ChartImage()
                         Dim b = c.YStack(0)
                         For r = 0 To 98
                             If d(r, 1) > 1000 Then Continue For
@@ -202,14 +202,6 @@ Public Class ChartDataTests
         Next
         Return r
     End Function
-
-    ''' <summary>The chart as drawn after a refresh.</summary>
-    Private Shared Function Shot(h As Harness) As Bitmap
-        h.Chart.Refresh()
-        Harness.Pump()
-        Return New Bitmap(h.Chart.BackgroundImage)
-    End Function
-
     ''' <summary>Pixel of a value on linear scales, as modXYChart.GetPos works it out.</summary>
     Private Shared Function Pixel(c As XYChartNETCtl, stack As Integer, x As Double, y As Double) As Point
         Dim b = c.YStack(stack)

@@ -40,7 +40,7 @@ Public Class DrawingTests
 
                         ' Hatched Elipse & Rectangle: DrawShapeOnCanvas in DrawProfile, into the chart image.
                         h.SelectSample("Hatching & Background Images", "Hatched Elipse & Rectangle")
-                        Using img = Image(h)
+                        Using img = h.ChartImage()
                             Dim a = pos(0, 1), b = pos(2 * Math.PI, 0.5)
                             Dim el = New Rectangle(a.X, a.Y, b.X - a.X, b.Y - a.Y)
                             Dim mid = el.X + el.Width \ 2
@@ -57,7 +57,7 @@ Public Class DrawingTests
 
                         ' Background Image: the blank white map stretched over the manual ranges in DrawGridLines.
                         h.SelectSample("Hatching & Background Images", "Background Image")
-                        Using img = Image(h)
+                        Using img = h.ChartImage()
                             Dim a = pos(c.XAxis(0).Scale.ScaleManualMin, c.YAxis(0).Scale.ScaleManualMax)
                             Dim b = pos(c.XAxis(0).Scale.ScaleManualMax, c.YAxis(0).Scale.ScaleManualMin)
                             Dim r = Rectangle.FromLTRB(a.X, a.Y, b.X, b.Y)
@@ -71,14 +71,6 @@ Public Class DrawingTests
                         Assert.Empty(h.Errors())
                     End Sub)
     End Sub
-
-    ''' <summary>The chart's drawn image after a refresh.</summary>
-    Private Shared Function Image(h As Harness) As Bitmap
-        h.Chart.Refresh()
-        Harness.Pump(100)
-        Return New Bitmap(h.Chart.BackgroundImage)
-    End Function
-
     ''' <summary>The chart as it is on the screen, with what the Paint handler drew.</summary>
     Private Shared Function Screen(h As Harness) As Bitmap
         h.Form.Activate()

@@ -175,11 +175,11 @@ Public Class FormTests
                         h.SelectSample("Lines, Markers, Null Data, Labels", "Lines")
                         Clipboard.Clear()
                         Press(h.Form.chkSaveImageToClipboard, 5, 5)
-                        ChartButton(h.Chart, "Save").PerformClick()
+                        h.ClickChartButton("Save")
                         Harness.Pump()
                         Assert.True(Clipboard.ContainsImage())
                         Press(h.Form.chkCopyDataToClipboard, 5, 5)
-                        ChartButton(h.Chart, "Export").PerformClick()
+                        h.ClickChartButton("Export")
                         Harness.Pump()
                         Dim d = h.Chart.ProfileData(4)
                         Dim cells = Clipboard.GetText().Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)(3).Split(ControlChars.Tab)
@@ -308,7 +308,7 @@ Public Class FormTests
                         Dim c = h.Chart, s = c.YStack(0), n = c.NumProfiles
                         Dim a As New Point(s.Left + s.Width \ 4, s.Top + s.Height \ 4), b As New Point(s.Left + s.Width * 3 \ 4, s.Top + s.Height * 3 \ 4)
                         Dim want = {ValueAt(c, a), ValueAt(c, b)}
-                        Drag(h, b, a)
+                        h.Drag(b, a)
                         Assert.Equal(n + 1, c.NumProfiles)
                         Dim line = c.ProfileData(n)
                         For r = 0 To 1
@@ -326,7 +326,7 @@ Public Class FormTests
                         Dim c = h.Chart, before = c.ProfileData(0)
                         Dim at = PixelOf(c, before(2, 0), before(2, 1))
                         Dim want = ValueAt(c, New Point(at.X, at.Y + 40))(1)
-                        Drag(h, at, New Point(at.X, at.Y + 40))
+                        h.Drag(at, New Point(at.X, at.Y + 40))
                         Assert.InRange(c.ProfileData(0)(2, 1), want - YSpan(c) / 100, want + YSpan(c) / 100)
                         Assert.False(c.Profile(1).Visible)
                         Assert.Empty(h.Errors())
@@ -342,17 +342,17 @@ Public Class FormTests
                         h.Form.cbSampleStep.SelectedItem = "10"
                         Harness.Pump()
                         Assert.Equal(10, p.SampleStep)
-                        ChartButton(c, "Zoom").PerformClick()
+                        h.ClickChartButton("Zoom")
                         Dim window = {New Point(s.Left + 20, s.Top + 20), New Point(s.Left + 20 + s.Width \ 10, s.Top + s.Height - 20)}
-                        Drag(h, window(0), window(1))
+                        h.Drag(window(0), window(1))
                         Assert.True(XSpan(c) <= 200000 AndAlso p.SampleStep = 1, "zoomed in: span " & XSpan(c) & ", step " & p.SampleStep)
                         h.Mouse("Down", MouseButtons.Right, window(0).X, window(0).Y)
                         h.Mouse("Up", MouseButtons.Right, window(0).X, window(0).Y)
                         Assert.Equal(1000000.0, XSpan(c), 3)
                         Assert.Equal(10, p.SampleStep)
-                        Drag(h, window(0), window(1))
+                        h.Drag(window(0), window(1))
                         Assert.Equal(1, p.SampleStep)
-                        ChartButton(c, "Zoom All").PerformClick()
+                        h.ClickChartButton("Zoom All")
                         Assert.Equal(10, p.SampleStep)
                         Assert.Empty(h.Errors())
                     End Sub)
@@ -385,10 +385,6 @@ Public Class FormTests
         Dim r = tb.Buttons(index).Rectangle
         Press(tb, r.Left + 10, r.Top + r.Height \ 2)
     End Sub
-
-    Private Shared Function ChartButton(c As XYChartNETCtl, text As String) As ToolStripButton
-        Return c.Controls.OfType(Of ToolStrip)().Single().Items.OfType(Of ToolStripButton)().First(Function(b) b.Text = text)
-    End Function
 
     ''' <summary>
     ''' A popup menu runs its own loop, in which the form's timers do not tick under Mono, so the
@@ -430,12 +426,6 @@ Public Class FormTests
         Assert.True(found.HasValue, "no legend row for profile " & profile)
         Return found.Value
     End Function
-
-    Private Shared Sub Drag(h As Harness, a As Point, b As Point)
-        h.Mouse("Down", MouseButtons.Left, a.X, a.Y)
-        h.Mouse("Move", MouseButtons.Left, b.X, b.Y)
-        h.Mouse("Up", MouseButtons.Left, b.X, b.Y)
-    End Sub
 
     Private Shared Function XSpan(c As XYChartNETCtl) As Double
         Return c.MaxXValue(0) - c.MinXValue(0)

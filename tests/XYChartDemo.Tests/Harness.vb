@@ -104,6 +104,29 @@ Friend Class Harness
         Pump(10)
     End Sub
 
+    ''' <summary>Clicks a button of the chart's own toolbar, found by its text.</summary>
+    Friend Sub ClickChartButton(text As String)
+        Dim bar = Chart.Controls.OfType(Of ToolStrip)().Single()
+        Assert.True(bar.Visible, "chart toolbar hidden")
+        bar.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = text).PerformClick()
+        Pump()
+    End Sub
+
+    ''' <summary>A left-button drag on the chart from a to b, through the point between.</summary>
+    Friend Sub Drag(a As Point, b As Point)
+        Mouse("Down", MouseButtons.Left, a.X, a.Y)
+        Mouse("Move", MouseButtons.Left, (a.X + b.X) \ 2, (a.Y + b.Y) \ 2)
+        Mouse("Move", MouseButtons.Left, b.X, b.Y)
+        Mouse("Up", MouseButtons.Left, b.X, b.Y)
+    End Sub
+
+    ''' <summary>The chart's drawn image after a refresh.</summary>
+    Friend Function ChartImage() As Bitmap
+        Chart.Refresh()
+        Pump(100)
+        Return New Bitmap(Chart.BackgroundImage)
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Timer1.Enabled = False
         Form.Dispose()

@@ -17,10 +17,10 @@ Public Class InteractionTests
                         Dim xa, ya, xb, yb As Double
                         modXYChart.GetXY(0, 0, 0, x1, y1, xa, ya, c)
                         modXYChart.GetXY(0, 0, 0, x2, y2, xb, yb, c)
-                        Click(h, "Zoom")
-                        Drag(h, MouseButtons.Left, x1, y1, x2, y2)
+                        h.ClickChartButton("Zoom")
+                        h.Drag(New Point(x1, y1), New Point(x2, y2))
                         AssertNear({xa, xb, yb, ya}, Range(c))
-                        Click(h, "Zoom All")
+                        h.ClickChartButton("Zoom All")
                         Assert.Equal(full, Range(c))
                     End Sub)
     End Sub
@@ -32,8 +32,8 @@ Public Class InteractionTests
                         Dim c = h.Chart, s = c.YStack(0)
                         Dim r = Range(c)
                         Dim dx = (r(1) - r(0)) * 40 / s.Width, dy = (r(3) - r(2)) * 30 / s.Height
-                        Click(h, "Pan")
-                        Drag(h, MouseButtons.Left, s.Left + 100, s.Top + 100, s.Left + 140, s.Top + 130)
+                        h.ClickChartButton("Pan")
+                        h.Drag(New Point(s.Left + 100, s.Top + 100), New Point(s.Left + 140, s.Top + 130))
                         AssertNear({r(0) - dx, r(1) - dx, r(2) + dy, r(3) + dy}, Range(c))
                     End Sub)
     End Sub
@@ -46,7 +46,7 @@ Public Class InteractionTests
                         Dim c = h.Chart, p = c.ProfileData(1), row = 20
                         Dim px, py As Double
                         modXYChart.GetPos(1, 1, 0, px, py, p(row, 0), p(row, 1), c)
-                        Click(h, "Crosshairs")
+                        h.ClickChartButton("Crosshairs")
                         h.Mouse("Down", MouseButtons.Right, CInt(px) + 3, CInt(py) + 2)
                         h.Mouse("Up", MouseButtons.Right, CInt(px) + 3, CInt(py) + 2)
                         Assert.Equal(p(row, 0), c.XCoordinate(0, False))
@@ -100,7 +100,7 @@ Public Class InteractionTests
                         h.SelectSample("Lines, Markers, Null Data, Labels", "Lines")
                         Dim target = Path.Combine(Path.GetTempPath(), "export-" & Guid.NewGuid().ToString("N") & ".txt")
                         Dim seen = AnswerNextFileDialog(target)
-                        Click(h, "Export")
+                        h.ClickChartButton("Export")
                         Assert.NotNull(seen())
                         Dim written = File.ReadAllLines(target).Select(Function(l) l.Split(vbTab(0)).Select(Function(v) Val(v)))
                         File.Delete(target)
@@ -114,7 +114,7 @@ Public Class InteractionTests
         Harness.Run(Sub(h)
                         Dim target = Path.Combine(Path.GetTempPath(), "chart-" & Guid.NewGuid().ToString("N") & ".png")
                         Dim seen = AnswerNextFileDialog(target)
-                        Click(h, "Save")
+                        h.ClickChartButton("Save")
                         Assert.NotNull(seen())
                         Using img = Image.FromFile(target)
                             Assert.Equal(h.Chart.ClientSize, img.Size)
@@ -128,7 +128,7 @@ Public Class InteractionTests
         Harness.Run(Sub(h)
                         h.SelectSample("User Interaction", "Custom Toolbar Buttons")
                         Dim seen = Harness.CloseNextDialog()
-                        Click(h, "Button")
+                        h.ClickChartButton("Button")
                         Assert.Contains("Chart custom toolbar button 1 clicked", seen())
                     End Sub)
     End Sub
@@ -143,22 +143,6 @@ Public Class InteractionTests
             Assert.True(Math.Abs(expected(k) - actual(k)) <= 0.000001 * Math.Max(1, Math.Abs(expected(k))), $"value {k}: expected {expected(k)}, got {actual(k)}")
         Next
     End Sub
-
-    ''' <summary>Clicks a button of the chart's own toolbar.</summary>
-    Private Shared Sub Click(h As Harness, text As String)
-        Dim bar = h.Chart.Controls.OfType(Of ToolStrip)().Single()
-        Assert.True(bar.Visible, "chart toolbar hidden")
-        bar.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = text).PerformClick()
-        Harness.Pump()
-    End Sub
-
-    Private Shared Sub Drag(h As Harness, button As MouseButtons, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer)
-        h.Mouse("Down", button, x1, y1)
-        h.Mouse("Move", button, (x1 + x2) \ 2, (y1 + y2) \ 2)
-        h.Mouse("Move", button, x2, y2)
-        h.Mouse("Up", button, x2, y2)
-    End Sub
-
     ''' <summary>
     ''' Answers the next file dialog as a user does: types the file name and presses its accept
     ''' button. Returns the dialog's title once it has been answered.
