@@ -160,10 +160,9 @@ Public Class FormTests
                         Dim first = IO.File.ReadAllLines("C:\ExportData.xls")(0).Split(ControlChars.Tab).Select(Function(v) CDbl(v))
                         Dim d0 = h.Chart.ProfileData(0), d1 = h.Chart.ProfileData(1)
                         Assert.Equal({d0(0, 0), d0(0, 1), d1(0, 0), d1(0, 1)}, first)
-                        ' No printer here: Page Setup, Preview and Print each tell the user so.
-                        For Each button In {7, 8, 9}
-                            Assert.Contains("No printers", said(button))
-                        Next
+                        Assert.StartsWith("Page Setup|", said(7))
+                        Assert.EndsWith("|PrintPreviewDialog", said(8))
+                        Assert.True(Harness.PrintsAPdf(Sub() ToolButton(tb, 9)), "Print wrote no PDF")
                         Assert.Contains("Display your own help file", said(10))
                         Assert.Empty(h.Errors())
                     End Sub)

@@ -75,16 +75,32 @@ Friend Class Harness
     End Function
 
     ''' <summary>
-    ''' Closes the next modal window and returns its title and texts. Mono's message box draws its
-    ''' message itself (no label), so the box's own string fields are read too.
+    ''' Closes the next modal window and returns its title, texts and type name. Mono's message box
+    ''' draws its message itself (no label), so the box's own string fields are read too.
     ''' </summary>
     Friend Shared Function CloseNextDialog() As Func(Of String)
         Return OnNextDialog(Function(f)
                                 Dim fields = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(fi) fi.FieldType Is GetType(String))
-                                Dim texts = f.Text & "|" & String.Join("|", AllControls(f).Select(Function(c) c.Text).Concat(fields.Select(Function(fi) CStr(fi.GetValue(f)))))
+                                Dim texts = f.Text & "|" & String.Join("|", AllControls(f).Select(Function(c) c.Text).Concat(fields.Select(Function(fi) CStr(fi.GetValue(f))))) & "|" & f.GetType().Name
                                 f.Close()
                                 Return texts
                             End Function)
+    End Function
+
+    ''' <summary>
+    ''' Runs a print and waits up to 20 s for the PDF printer (cups-pdf, README) to write a new,
+    ''' non-empty PDF into its output folder ~/PDF.
+    ''' </summary>
+    Friend Shared Function PrintsAPdf(print As Action) As Boolean
+        Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim start = Date.Now.AddSeconds(-1)
+        print()
+        Dim t = Environment.TickCount
+        Do
+            Pump(200)
+            If Directory.Exists(folder) AndAlso New DirectoryInfo(folder).GetFiles("*.pdf").Any(Function(f) f.LastWriteTime >= start AndAlso f.Length > 0) Then Return True
+        Loop While Environment.TickCount - t < 20000
+        Return False
     End Function
 
     Friend Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)

@@ -124,6 +124,19 @@ Public Class InteractionTests
     End Sub
 
     <Fact>
+    Public Sub PageSetupAndPreviewOpenAndPrintReachesThePrinter()
+        Harness.Run(Sub(h)
+                        Dim seen = Harness.CloseNextDialog()
+                        h.ClickChartButton("Setup")
+                        Assert.StartsWith("Page Setup|", seen())
+                        seen = Harness.CloseNextDialog()
+                        h.ClickChartButton("Preview")
+                        Assert.EndsWith("|PrintPreviewDialog", seen())
+                        Assert.True(Harness.PrintsAPdf(Sub() h.ClickChartButton("Print")), "Print wrote no PDF")
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CustomToolbarButtonShowsItsMessage()
         Harness.Run(Sub(h)
                         h.SelectSample("User Interaction", "Custom Toolbar Buttons")
