@@ -720,7 +720,7 @@ ErrorHandler:
                 ReDim PlotData(Timer1.Interval / 2 - 1, XyChartNETCtl1.NumProfiles * 2 - 1)
 
                 '*** Out of data, so stop trend
-                If TrendSample + (Timer1.Interval / 2) > (XyChartNETCtl1.Profile(0).NumSamples - 1) Then
+                If TrendSample + (Timer1.Interval / 2) > XyChartNETCtl1.Profile(0).NumSamples Then
                     Timer1.Enabled = False
                     XyChartNETCtl1.Trend.Enable = False
                 Else

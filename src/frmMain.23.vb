@@ -554,6 +554,7 @@ ErrHndlr:
         strTooltipText = ""
         txtTooltip.Visible = False
         tmrLegendTooltip.Enabled = False
+        tmrDataPointTooltip.Enabled = False
         bLegendTooltipTimerDone = False
         Exit Sub
 ErrHndlr:
@@ -719,7 +720,7 @@ ErrHndlr:
                     ' -----------------------------------
                     '   and show the popup here
                     ' -----------------------------------
-                    ContextMenu1.Show(Me, New System.Drawing.Point(xPos, SplitContainer1.SplitterDistance + XyChartNETCtl1.Top + yPos))
+                    ContextMenu1.Show(XyChartNETCtl1, New System.Drawing.Point(xPos, yPos))
                 End With
             End If
         End If
@@ -785,7 +786,7 @@ L:
                     ' -----------------------------------
                     '   and show the popup here
                     ' -----------------------------------
-                    ContextMenu1.Show(Me, New System.Drawing.Point(xPos, XyChartNETCtl1.Top + yPos))
+                    ContextMenu1.Show(XyChartNETCtl1, New System.Drawing.Point(xPos, yPos))
                 End With
             End If
 

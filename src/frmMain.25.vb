@@ -283,8 +283,8 @@ ErrorHandler:
 
         With ZoomLevelContextMenu
             ' The menu opens at the left edge of button 2, one button height below the
-            ' toolbar's top, in form coordinates.
-            .Show(Me, New Point(ToolBar1.Buttons(2).Rectangle.Left, ToolBar1.Top + ToolBar1.Buttons(2).Rectangle.Height))
+            ' toolbar's top, in the toolbar's coordinates.
+            .Show(ToolBar1, New Point(ToolBar1.Buttons(2).Rectangle.Left, ToolBar1.Buttons(2).Rectangle.Height))
         End With 'with zoomlevelcontextmenu
 
         Exit Sub

@@ -129,7 +129,7 @@ Public Class FormTests
 
                         Dim full = XSpan(c)
                         Dim r = tb.Buttons(2).Rectangle
-                        ClickPopupItem(h.Form.ZoomLevelContextMenu, h.Form.PointToScreen(New Point(r.Left, tb.Top + r.Height)), 3)
+                        ClickPopupItem(h.Form.ZoomLevelContextMenu, tb.PointToScreen(New Point(r.Left, r.Height)), 3)
                         ' Mono's ToolBar never raises ButtonDropDown from its arrow, so the toolbar is
                         ' made to raise it as Windows' toolbar does on an arrow click.
                         GetType(ToolBar).GetMethod("OnButtonDropDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(2))})
@@ -233,7 +233,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub HoverShowsTheValuesOfThePointUnderTheMouse()
+    Public Sub HoverShowsTheValuesOfThePointUnderTheMouseUntilTheSampleChanges()
         Harness.Run(Sub(h)
                         h.SelectSample("User Interaction", "Hover Display X,Y Values")
                         Dim c = h.Chart, d = c.ProfileData(0)
@@ -243,20 +243,25 @@ Public Class FormTests
                         Harness.Pump(800)
                         Assert.True(h.Form.txtTooltip.Visible)
                         Assert.Equal(c.Profile(0).Label & ": " & XYChartDemo.FormatNumbers(d(r, 0)) & ", " & XYChartDemo.FormatNumbers(d(r, 1)), h.Form.txtTooltip.Text)
+                        h.SelectSample("Lines, Markers, Null Data, Labels", "Lines")
+                        Harness.Pump(800)
+                        Assert.False(h.Form.txtTooltip.Visible, "tooltip back in Lines: " & h.Form.txtTooltip.Text)
                     End Sub)
     End Sub
 
     <Fact>
-    Public Sub RightClickOnAYScaleChangesItsUnits()
+    Public Sub RightClickOnAYScaleChangesItsUnitsInTheChartOnlyLayout()
         Harness.Run(Sub(h)
                         h.SelectSample("Scales", "3 Y Scales - 2 Left & 1 Right")
+                        h.Form.mnuViewChart.PerformClick()
+                        Harness.Pump()
                         Dim c = h.Chart, menu = h.Form.ContextMenu1, s = c.YStack(0)
                         Dim lows = {c.MinYValue(0), c.MinYValue(1), c.MinYValue(2)}, highs = {c.MaxYValue(0), c.MaxYValue(1), c.MaxYValue(2)}
                         Dim index = -1, firstChecked = False
                         AddHandler menu.Popup, Sub() firstChecked = menu.MenuItems(0).Checked
                         AddHandler c.YScaleMouseDown, Sub(b, i, x, y) index = i
                         Dim at As New Point(s.Left - 10, s.Top + s.Height \ 2)
-                        ClickPopupItem(menu, h.Form.PointToScreen(New Point(at.X, h.Form.SplitContainer1.SplitterDistance + c.Top + at.Y)), 1)
+                        ClickPopupItem(menu, c.PointToScreen(at), 1)
                         h.Mouse("Down", MouseButtons.Right, at.X, at.Y)
                         Assert.True(index >= 0 AndAlso firstChecked)
                         Dim sc = c.YAxis(index).Scale
@@ -264,6 +269,20 @@ Public Class FormTests
                         Assert.NotEqual(1.0, sc.ScaleFactor)
                         Assert.Equal(lows(index) * sc.ScaleFactor, c.MinYValue(index), 6)
                         Assert.Equal(highs(index) * sc.ScaleFactor, c.MaxYValue(index), 6)
+                        Assert.Empty(h.Errors())
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RightClickOnTheXScaleOpensItsUnitsMenuAtThePointer()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Scales", "3 Y Scales - 2 Left & 1 Right")
+                        Dim c = h.Chart, s = c.YStack(0), sc = c.XAxis(0).Scale
+                        Dim at As New Point(s.Left + s.Width \ 2, s.Top + s.Height + 10)
+                        ClickPopupItem(h.Form.ContextMenu1, c.PointToScreen(at), 1)
+                        h.Mouse("Down", MouseButtons.Right, at.X, at.Y)
+                        Assert.Equal("Time (" & h.Form.ContextMenu1.MenuItems(1).Text & ")", sc.Label)
+                        Assert.NotEqual(1.0, sc.ScaleFactor)
                         Assert.Empty(h.Errors())
                     End Sub)
     End Sub

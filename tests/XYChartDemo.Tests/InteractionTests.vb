@@ -94,6 +94,22 @@ Public Class InteractionTests
     End Sub
 
     <Fact>
+    Public Sub FortyThousandDataPointsReplaysItsWholeFile()
+        Harness.Run(Sub(h)
+                        ' 40,000 Data Points replays the 5,000 rows of Data\084.txt, Interval / 2 rows a tick.
+                        h.SelectSample("Trending", "40,000 Data Points")
+                        h.Form.cbTrendUpdateTime.SelectedItem = "2000"
+                        Dim t = Environment.TickCount
+                        While h.Form.Timer1.Enabled AndAlso Environment.TickCount - t < 60000
+                            Harness.Pump()
+                        End While
+                        Dim d = h.Chart.ProfileData(0)
+                        Dim xs = File.ReadAllLines(Path.Combine(Application.StartupPath, "Data", "084.txt")).Select(Function(l) Val(l.Split(","c)(0)))
+                        Assert.Equal(xs, Enumerable.Range(0, d.GetLength(0)).Select(Function(r) d(r, 0)))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ExportDataWritesTheSampleData()
         Harness.Run(Sub(h)
                         ' Lines shows the 31 rows of Data\011.txt, five X/Y pairs a row.
