@@ -117,16 +117,16 @@ Namespace XYChartNet
             If sig <> mToolSignature Then
                 mToolSignature = sig
                 ToolStrip.Items.Clear()
-                AddButton("Crosshairs", b.CrosshairsToolTipText, AddressOf ToggleCrosshairs).Tag = ChartMode.Crosshairs
+                AddButton("Cross", b.CrosshairsToolTipText, AddressOf ToggleCrosshairs).Tag = ChartMode.Crosshairs
                 If b.ZoomVisible Then
                     AddButton("Zoom", b.ZoomInOutToolTipText, Sub() SetMode(If(Mode = ChartMode.Zoom, ChartMode.None, ChartMode.Zoom))).Tag = ChartMode.Zoom
-                    AddButton("Zoom All", b.ZoomOutAllToolTipText, AddressOf ZoomOutAllFromToolbar)
+                    AddButton("All", b.ZoomOutAllToolTipText, AddressOf ZoomOutAllFromToolbar)
                 End If
                 If b.PanVisible Then AddButton("Pan", b.PanToolTipText, Sub() SetMode(If(Mode = ChartMode.Pan, ChartMode.None, ChartMode.Pan))).Tag = ChartMode.Pan
                 AddButton("Save", b.SaveImageToolTipText, AddressOf SaveImageFromToolbar)
                 AddButton("Export", b.ExportDataToolTipText, AddressOf ExportFromToolbar)
                 AddButton("Setup", b.PageSetupToolTipText, AddressOf PageSetup)
-                AddButton("Preview", b.PrintPreviewToolTipText, AddressOf PrintPreview)
+                AddButton("View", b.PrintPreviewToolTipText, AddressOf PrintPreview)
                 AddButton("Print", b.PrintToolTipText, AddressOf PrintChart)
                 For k = 0 To mCustomToolbar.Items.Count - 1
                     Dim item = mCustomToolbar.Items(k), index = k
@@ -136,6 +136,7 @@ Namespace XYChartNet
                     End If
                     Dim btn = AddButton(item.Name, item.ToolTipText, Sub() CustomItemClicked(index))
                     btn.Enabled = item.Enabled
+                    btn.AutoSize = True
                     btn.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
                     ShowCustomImage(btn, item)
                 Next
@@ -146,8 +147,11 @@ Namespace XYChartNet
             mSyncing = False
         End Sub
 
+        ' The nine buttons are 33 pixels wide, with short labels in a small font: they keep to the
+        ' strip's first 300 pixels, where the demo places nothing of its own. The tooltips name
+        ' them in full.
         Private Function AddButton(text As String, tip As String, action As Action) As ToolStripButton
-            Dim btn As New ToolStripButton(text) With {.ToolTipText = tip, .DisplayStyle = ToolStripItemDisplayStyle.Text}
+            Dim btn As New ToolStripButton(text) With {.ToolTipText = tip, .DisplayStyle = ToolStripItemDisplayStyle.Text, .AutoSize = False, .Width = 33}
             AddHandler btn.Click, Sub() action()
             ToolStrip.Items.Add(btn)
             Return btn

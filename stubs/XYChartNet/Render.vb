@@ -150,7 +150,8 @@ Namespace XYChartNet
                 End Select
             End If
 
-            ' Legend strip: one row a profile shown in the legend, then the Y scale labels
+            ' Legend strip: one row a profile shown in the legend, then the Y scale labels, in as
+            ' many columns as the rows need
             mLegendRows.Clear()
             mLegendRect = Rectangle.Empty
             If mLegend.Visible Then
@@ -160,7 +161,7 @@ Namespace XYChartNet
                 Next
                 If mLegend.YScaleVisible Then
                     For i = 0 To mNumYScales - 1
-                        texts.Add(Tuple.Create("Y" & i & ": " & YAxis(i).Scale.Label, -1, i))
+                        texts.Add(Tuple.Create("Y" & i & ": " & YAxis(i).Scale.Label.Replace(vbNewLine, " "), -1, i))
                     Next
                 End If
                 Dim lh = Font.Height + 2
@@ -168,11 +169,13 @@ Namespace XYChartNet
                 For Each t In texts
                     lw = Math.Max(lw, CInt(mMeasure.MeasureString(t.Item1, Font).Width) + 90)
                 Next
-                lw = Math.Min(lw, Math.Max(60, area.Width \ 3))
+                Dim colW = Math.Min(lw, Math.Max(60, area.Width \ 3))
+                Dim perCol = Math.Max(1, (area.Height - 6) \ lh)
+                lw = colW * Math.Max(1, (texts.Count + perCol - 1) \ perCol)
                 Dim lx = If(mLegend.Position = RLPositionOptions.Left, area.Left, area.Right - lw)
-                mLegendRect = New Rectangle(lx, area.Top, lw, Math.Min(area.Height, texts.Count * lh + 6))
+                mLegendRect = New Rectangle(lx, area.Top, lw, Math.Min(texts.Count, perCol) * lh + 6)
                 For k = 0 To texts.Count - 1
-                    mLegendRows.Add(Tuple.Create(New Rectangle(lx + 3, area.Top + 3 + k * lh, lw - 6, lh), texts(k).Item2, texts(k).Item3))
+                    mLegendRows.Add(Tuple.Create(New Rectangle(lx + 3 + (k \ perCol) * colW, area.Top + 3 + (k Mod perCol) * lh, colW - 6, lh), texts(k).Item2, texts(k).Item3))
                 Next
                 If mLegend.Position = RLPositionOptions.Left Then area = Rectangle.FromLTRB(area.Left + lw + 4, area.Top, area.Right, area.Bottom) Else area = Rectangle.FromLTRB(area.Left, area.Top, area.Right - lw - 4, area.Bottom)
             End If
@@ -302,10 +305,10 @@ Namespace XYChartNet
                     DrawScale(g, True, kv.Key, kv.Value)
                 Next
                 For i = 0 To mProfiles.Count - 1
+                    RaiseEvent DrawProfile(i, g)
                     g.SetClip(mStacks(StackOfYScale(mProfiles(i).YScale)).Bounds)
                     DrawOneProfile(g, mProfiles(i))
                     g.ResetClip()
-                    RaiseEvent DrawProfile(i, g)
                 Next
                 DrawAnnotations(g)
                 DrawLegend(g)
@@ -476,7 +479,7 @@ Namespace XYChartNet
             Dim stepSize = Math.Max(1, p.SampleStep)
             Dim pts As New List(Of PointF?)
             For r = 0 To p.Used - 1 Step stepSize
-                pts.Add(If(IsNull(p.X(r)) OrElse IsNull(p.Y(r)), Nothing, New PointF(PixelX(p.XScale, p.X(r)), PixelY(p.YScale, p.Y(r)))))
+                pts.Add(If(IsNull(p.X(r)) OrElse IsNull(p.Y(r)), New PointF?, New PointF(PixelX(p.XScale, p.X(r)), PixelY(p.YScale, p.Y(r)))))
             Next
             Dim b = mStacks(0).Bounds
             Dim side = Function(k As Integer) If(k < 0 OrElse k >= pts.Count OrElse Not pts(k).HasValue, 2, If(pts(k).Value.X < b.Left, -1, If(pts(k).Value.X > b.Right, 1, 0)))
@@ -491,6 +494,28 @@ Namespace XYChartNet
                 cur.Add(pts(k).Value)
             Next
             Return segs
+        End Function
+
+        ' A long line keeps, of its points in each pixel column, the first, lowest, highest and
+        ' last, put on the column's centre: drawn through them, it looks the same and draws in a
+        ' fraction of the time.
+        Private Function Thin(seg As List(Of PointF)) As List(Of PointF)
+            If seg.Count <= 2 * mStacks(0).Bounds.Width Then Return seg
+            Dim kept As New List(Of PointF)
+            Dim k = 0
+            While k < seg.Count
+                Dim e = k, lo = k, hi = k, col = CSng(Math.Round(seg(k).X))
+                While e + 1 < seg.Count AndAlso Math.Round(seg(e + 1).X) = col
+                    e += 1
+                    If seg(e).Y < seg(lo).Y Then lo = e
+                    If seg(e).Y > seg(hi).Y Then hi = e
+                End While
+                For Each i In New SortedSet(Of Integer) From {k, lo, hi, e}
+                    kept.Add(New PointF(col, seg(i).Y))
+                Next
+                k = e + 1
+            End While
+            Return kept
         End Function
 
         Private Sub DrawOneProfile(g As Graphics, p As C_Profile)
@@ -514,7 +539,7 @@ Namespace XYChartNet
             Dim segs = Segments(p)
             If p.LineOption <> LineOptions.NoLine Then
                 Using pen = MakePen(p.LineColor, p.LineWidth, p.LineStyle)
-                    For Each seg In segs
+                    For Each seg In segs.ConvertAll(AddressOf Thin)
                         Dim pts = seg
                         If p.StairMode Then
                             pts = New List(Of PointF)
@@ -554,7 +579,7 @@ Namespace XYChartNet
         Private Shared Sub DrawMarker(g As Graphics, p As C_Profile, pt As PointF)
             Dim s = Math.Max(2, p.MarkerSize)
             Dim r As New RectangleF(pt.X - s / 2.0F, pt.Y - s / 2.0F, s, s)
-            Using fill As New SolidBrush(p.MarkerFillColor), pen As New Pen(p.MarkerBorderColor)
+            Using fill As New SolidBrush(p.MarkerFillColor), pen As New Pen(p.MarkerBorderColor), mark As New Pen(p.MarkerFillColor)
                 Select Case p.MarkerStyle
                     Case MarkerStyleOptions.Square
                         g.FillRectangle(fill, r) : g.DrawRectangle(pen, r.X, r.Y, r.Width, r.Height)
@@ -562,13 +587,13 @@ Namespace XYChartNet
                         Dim d = {New PointF(pt.X, r.Top), New PointF(r.Right, pt.Y), New PointF(pt.X, r.Bottom), New PointF(r.Left, pt.Y)}
                         g.FillPolygon(fill, d) : g.DrawPolygon(pen, d)
                     Case MarkerStyleOptions.X_Symbol
-                        g.DrawLine(pen, r.Left, r.Top, r.Right, r.Bottom) : g.DrawLine(pen, r.Left, r.Bottom, r.Right, r.Top)
+                        g.DrawLine(mark, r.Left, r.Top, r.Right, r.Bottom) : g.DrawLine(mark, r.Left, r.Bottom, r.Right, r.Top)
                     Case MarkerStyleOptions.Dot
-                        g.FillEllipse(New SolidBrush(p.MarkerBorderColor), pt.X - 1.5F, pt.Y - 1.5F, 3, 3)
+                        g.FillEllipse(fill, pt.X - 1.5F, pt.Y - 1.5F, 3, 3)
                     Case MarkerStyleOptions.Dash
-                        g.DrawLine(pen, r.Left, pt.Y, r.Right, pt.Y)
+                        g.DrawLine(mark, r.Left, pt.Y, r.Right, pt.Y)
                     Case MarkerStyleOptions.NoteHead
-                        g.FillEllipse(New SolidBrush(p.MarkerBorderColor), r.X, r.Y + s / 4.0F, s, s / 2.0F)
+                        g.FillEllipse(fill, r.X, r.Y + s / 4.0F, s, s / 2.0F)
                     Case Else
                         g.FillEllipse(fill, r) : g.DrawEllipse(pen, r)
                 End Select
@@ -684,7 +709,7 @@ Namespace XYChartNet
                     g.DrawLine(New Pen(c, Math.Max(1, CInt(p.LineWidth))), rc.Left, rc.Top + rc.Height \ 2, rc.Left + 14, rc.Top + rc.Height \ 2)
                     g.DrawString(p.Label, Font, New SolidBrush(c), rc.Left + 18, rc.Top)
                 Else
-                    g.DrawString("Y" & lr.Item3 & ": " & YAxis(lr.Item3).Scale.Label, Font, Brushes.Black, rc.Left, rc.Top)
+                    g.DrawString("Y" & lr.Item3 & ": " & YAxis(lr.Item3).Scale.Label.Replace(vbNewLine, " "), Font, Brushes.Black, rc.Left, rc.Top)
                 End If
             Next
         End Sub

@@ -70,6 +70,7 @@ Namespace XYChartNet
         Public Sub New()
             DoubleBuffered = True
             ToolStrip.GripStyle = ToolStripGripStyle.Hidden
+            ToolStrip.Font = New Font("Arial", 6.5F)
             ToolStrip.Visible = False
             mHBar.Visible = False
             mVBar.Visible = False

@@ -44,6 +44,24 @@ Public Class ChartDataTests
                         Dim bmp = h.ChartImage()
                         Assert.True(Near(bmp, Pixel(c, 0, (d(pair, 0) + d(pair + 1, 0)) / 2, (ys(pair) + ys(pair + 1)) / 2), Color.Maroon))
                         Assert.False(Near(bmp, Pixel(c, 0, d(gap, 0), (ys(gap - 1) + ys(gap + 1)) / 2), Color.Maroon))
+                        ' ... and no line runs from the null's neighbour up to the plot's corner.
+                        Dim after = Pixel(c, 0, d(gap + 1, 0), ys(gap + 1))
+                        Dim k = 1 - 15 / Math.Sqrt(after.X ^ 2 + after.Y ^ 2)
+                        Assert.False(Near(bmp, New Point(CInt(after.X * k), CInt(after.Y * k)), Color.Maroon), "line from a null to the corner")
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Markers_SetsShowTheirMarkersInTheirLegendColour()
+        Harness.Run(Sub(h)
+                        ' Sets 3 and 4 (Dot and X) share a red border colour; their fill colours are their legend colours.
+                        h.SelectSample("Lines, Markers, Null Data, Labels", "Markers")
+                        Dim c = h.Chart, bmp = h.ChartImage()
+                        For p = 2 To 3
+                            Dim d = c.ProfileData(p), fill = c.Profile(p).MarkerFillColor
+                            Dim shown = Enumerable.Range(0, d.GetLength(0)).Count(Function(r) Near(bmp, Pixel(c, 0, d(r, 0), d(r, 1)), fill))
+                            Assert.True(shown > d.GetLength(0) \ 2, c.Profile(p).Label & ": " & shown & " markers in " & fill.Name)
+                        Next
                     End Sub)
     End Sub
 

@@ -71,6 +71,17 @@ Public Class DrawingTests
                         Assert.Empty(h.Errors())
                     End Sub)
     End Sub
+    <Fact>
+    Public Sub ProfileTypesRectangleLiesUnderTheFirstProfile()
+        Harness.Run(Sub(h)
+                        ' The form fills 200,40 200x60 at DrawProfile(0); profile 0's line crosses it.
+                        Dim blue = h.Chart.Profile(0).LineColor.ToArgb()
+                        Using img = h.ChartImage()
+                            Assert.True(Has(img, New Rectangle(201, 41, 198, 58), Function(p) p.ToArgb() = blue), "profile 0 hidden under the rectangle")
+                        End Using
+                    End Sub)
+    End Sub
+
     ''' <summary>The chart as it is on the screen, with what the Paint handler drew.</summary>
     Private Shared Function Screen(h As Harness) As Bitmap
         h.Form.Activate()

@@ -221,6 +221,24 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub LegendShowsEveryRowOfFiftyProfilesAndTheYScales()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Miscellaneous", "Overview Y Side by Side")
+                        Dim c = h.Chart, seen As New HashSet(Of String)
+                        Dim onMove As XYChartNETCtl.LegendMouseMoveEventHandler = Sub(b, p, s, x, y) seen.Add(p & "," & s)
+                        AddHandler c.LegendMouseMove, onMove
+                        For x = c.YStack(0).Left + c.YStack(0).Width + 10 To c.Width - 1 Step 40
+                            For y = 0 To c.Height - 1 Step 10
+                                h.Mouse("Move", MouseButtons.None, x, y)
+                            Next
+                        Next
+                        Dim rows = Enumerable.Range(0, c.NumProfiles).Select(Function(p) p & ",-1").Concat(Enumerable.Range(0, c.NumYScales).Select(Function(s) "-1," & s))
+                        Assert.Equal(55, rows.Count())
+                        Assert.Empty(rows.Except(seen))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LegendTooltipShowsTheProfileLabel()
         Harness.Run(Sub(h)
                         h.SelectSample("User Interaction", "Legend Tooltips")
@@ -370,9 +388,23 @@ Public Class FormTests
                         Assert.Equal(10, p.SampleStep)
                         h.Drag(window(0), window(1))
                         Assert.Equal(1, p.SampleStep)
-                        h.ClickChartButton("Zoom All")
+                        h.ClickChartButton("All")
                         Assert.Equal(10, p.SampleStep)
                         Assert.Empty(h.Errors())
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OneMillionPointsDrawInUnderTwoSecondsAtStep1()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Large Data", "1 million points")
+                        h.Form.cbSampleStep.SelectedItem = "1"
+                        Harness.Pump()
+                        Dim t = Environment.TickCount
+                        h.ChartImage().Dispose()
+                        Dim ms = Environment.TickCount - t
+                        Assert.Equal(1, h.Chart.Profile(0).SampleStep)
+                        Assert.True(ms < 2000, "a draw at step 1 took " & ms & " ms")
                     End Sub)
     End Sub
 

@@ -20,7 +20,7 @@ Public Class InteractionTests
                         h.ClickChartButton("Zoom")
                         h.Drag(New Point(x1, y1), New Point(x2, y2))
                         AssertNear({xa, xb, yb, ya}, Range(c))
-                        h.ClickChartButton("Zoom All")
+                        h.ClickChartButton("All")
                         Assert.Equal(full, Range(c))
                     End Sub)
     End Sub
@@ -46,7 +46,7 @@ Public Class InteractionTests
                         Dim c = h.Chart, p = c.ProfileData(1), row = 20
                         Dim px, py As Double
                         modXYChart.GetPos(1, 1, 0, px, py, p(row, 0), p(row, 1), c)
-                        h.ClickChartButton("Crosshairs")
+                        h.ClickChartButton("Cross")
                         h.Mouse("Down", MouseButtons.Right, CInt(px) + 3, CInt(py) + 2)
                         h.Mouse("Up", MouseButtons.Right, CInt(px) + 3, CInt(py) + 2)
                         Assert.Equal(p(row, 0), c.XCoordinate(0, False))
@@ -140,13 +140,30 @@ Public Class InteractionTests
     End Sub
 
     <Fact>
+    Public Sub FormControlsOverTheToolbarStripLeaveItsNineButtonsFree()
+        Harness.Run(Sub(h)
+                        Dim bar = h.Chart.Controls.OfType(Of ToolStrip)().Single()
+                        Dim free = Sub(over As Control)
+                                       Dim covered = over.RectangleToScreen(over.ClientRectangle)
+                                       For Each item In bar.Items.Cast(Of ToolStripItem)().Take(9)
+                                           Assert.False(bar.RectangleToScreen(item.Bounds).IntersectsWith(covered), item.Text & " under " & over.Name)
+                                       Next
+                                   End Sub
+                        h.SelectSample("Trending", "3 Random")
+                        free(h.Form.pnlTrend)
+                        h.SelectSample("Scales", "Swap Scales")
+                        free(h.Form.btnSwapScales)
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PageSetupAndPreviewOpenAndPrintReachesThePrinter()
         Harness.Run(Sub(h)
                         Dim seen = Harness.CloseNextDialog()
                         h.ClickChartButton("Setup")
                         Assert.StartsWith("Page Setup|", seen())
                         seen = Harness.CloseNextDialog()
-                        h.ClickChartButton("Preview")
+                        h.ClickChartButton("View")
                         Assert.EndsWith("|PrintPreviewDialog", seen())
                         Assert.True(Harness.PrintsAPdf(Sub() h.ClickChartButton("Print")), "Print wrote no PDF")
                     End Sub)
