@@ -41,6 +41,8 @@ Namespace XYChartNet
         Private mDragStart As Point?
         Private mDragNow As Point
         Private mDragStack As Integer
+        ' Stack of the last PlotMouseDown, until the button is released.
+        Private mPlotDownStack As Integer?
 
 #Region "Redraw"
         Public Overrides Sub Refresh()
@@ -120,7 +122,7 @@ Namespace XYChartNet
                 AddButton("Cross", b.CrosshairsToolTipText, AddressOf ToggleCrosshairs).Tag = ChartMode.Crosshairs
                 If b.ZoomVisible Then
                     AddButton("Zoom", b.ZoomInOutToolTipText, Sub() SetMode(If(Mode = ChartMode.Zoom, ChartMode.None, ChartMode.Zoom))).Tag = ChartMode.Zoom
-                    AddButton("All", b.ZoomOutAllToolTipText, AddressOf ZoomOutAllFromToolbar)
+                    AddButton("All", b.ZoomOutAllToolTipText, AddressOf SetZoomOutAll)
                 End If
                 If b.PanVisible Then AddButton("Pan", b.PanToolTipText, Sub() SetMode(If(Mode = ChartMode.Pan, ChartMode.None, ChartMode.Pan))).Tag = ChartMode.Pan
                 AddButton("Save", b.SaveImageToolTipText, AddressOf SaveImageFromToolbar)
@@ -340,16 +342,12 @@ Namespace XYChartNet
         End Sub
 
         Public Sub SetZoomOutAll()
+            RaiseEvent ZoomOutAllSelected()
             For Each sc In AllScales()
                 sc.ZoomMin = Nothing : sc.ZoomMax = Nothing
                 sc.ZoomHistory.Clear()
             Next
             Refresh()
-        End Sub
-
-        Private Sub ZoomOutAllFromToolbar()
-            RaiseEvent ZoomOutAllSelected()
-            SetZoomOutAll()
             RaiseEvent ZoomOutAllComplete()
         End Sub
 
@@ -384,6 +382,7 @@ Namespace XYChartNet
             EnsureLayout()
             Dim s = StackAt(e.Location)
             If s >= 0 Then
+                mPlotDownStack = s
                 RaiseEvent PlotMouseDown(e.Button, If(YStacking, s, 0), e.X, e.Y)
                 Select Case Mode
                     Case ChartMode.Crosshairs
@@ -415,8 +414,8 @@ Namespace XYChartNet
             Dim s = StackAt(e.Location)
             If s >= 0 Then RaiseEvent PlotMouseMove(e.Button, If(YStacking, s, 0), e.X, e.Y)
             Dim hit = LegendRowAt(e.Location)
-            If hit IsNot Nothing Then RaiseEvent LegendMouseMove(e.Button, hit.Item2, hit.Item3, e.X, e.Y)
-            If Mode = ChartMode.Crosshairs AndAlso s >= 0 AndAlso e.Button <> MouseButtons.Right Then MoveCross(e.Location)
+            If hit IsNot Nothing AndAlso (hit.Item2 >= 0 OrElse hit.Item3 >= 0) Then RaiseEvent LegendMouseMove(e.Button, hit.Item2, hit.Item3, e.X, e.Y)
+            If Mode = ChartMode.Crosshairs AndAlso s >= 0 AndAlso e.Button = MouseButtons.Left Then MoveCross(e.Location)
             If mDragStart.HasValue Then
                 If Mode = ChartMode.Pan Then PanBy(e.Location.X - mDragNow.X, e.Location.Y - mDragNow.Y)
                 mDragNow = e.Location
@@ -427,7 +426,8 @@ Namespace XYChartNet
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             MyBase.OnMouseUp(e)
             EnsureLayout()
-            Dim s = StackAt(e.Location)
+            Dim s = If(mPlotDownStack, StackAt(e.Location))
+            mPlotDownStack = Nothing
             If s >= 0 Then RaiseEvent PlotMouseUp(e.Button, If(YStacking, s, 0), e.X, e.Y)
             If mDragStart.HasValue Then
                 Dim start = mDragStart.Value

@@ -109,7 +109,7 @@ Namespace XYChartNet
             ZoomWindowColor = Color.Gray
             OverrideSaveImageButton = False
             BackColor = SystemColors.Control
-            Mode = ChartMode.None
+            SetMode(ChartMode.None)
             Row = 0
             Column = 0
             LayoutBars()
@@ -339,13 +339,13 @@ Namespace XYChartNet
             End Set
         End Property
 
-        ' One profile's rows as NumSamples x 2 (X, Y).
+        ' One profile's rows as NumSamples x 2 (X, Y); rows not filled yet hold the null value.
         Public Shadows Property ProfileData(Index As Integer) As Double(,)
             Get
                 Dim p = mProfiles(Index)
-                Dim a(p.Used - 1, 1) As Double
-                For r = 0 To p.Used - 1
-                    a(r, 0) = p.X(r) : a(r, 1) = p.Y(r)
+                Dim a(p.NumSamples - 1, 1) As Double
+                For r = 0 To p.NumSamples - 1
+                    If r < p.Used Then a(r, 0) = p.X(r) : a(r, 1) = p.Y(r) Else a(r, 0) = NullValue : a(r, 1) = NullValue
                 Next
                 Return a
             End Get

@@ -209,6 +209,19 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub ASampleSwitchEndsTheCrosshairsSoTheValueListStaysHidden()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Scales", "3 Y Scales - Side by Side")
+                        h.ClickChartButton("Cross")
+                        h.SelectSample("Scales", "3 Y Scales - 2 Left & 1 Right")
+                        Press(h.Form.chkLegendVisible, 5, 5)
+                        Assert.False(h.Chart.Legend.Visible)
+                        Assert.False(h.Form.CrosshairsListView.Visible, "value list shown with no crosshair")
+                        Assert.Empty(h.Errors())
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LegendClickTogglesTheLineWidth()
         Harness.Run(Sub(h)
                         Dim p = h.Chart.Profile(0), width = CInt(p.LineWidth)
@@ -247,6 +260,11 @@ Public Class FormTests
                         h.Mouse("Move", MouseButtons.None, row.X, row.Y)
                         Assert.True(h.Form.txtTooltip.Visible)
                         Assert.Equal("Tooltip: " & h.Chart.Profile(1).Label, h.Form.txtTooltip.Text)
+                        ' Along the row to the chart's edge, through the legend's blank margin.
+                        For x = row.X To h.Chart.Width - 1
+                            h.Mouse("Move", MouseButtons.None, x, row.Y)
+                        Next
+                        Assert.Empty(h.Errors())
                     End Sub)
     End Sub
 
@@ -356,6 +374,19 @@ Public Class FormTests
     End Sub
 
     <Fact>
+    Public Sub DrawLinesEndsADragReleasedOutsideThePlot()
+        Harness.Run(Sub(h)
+                        h.SelectSample("User Interaction", "Draw Lines")
+                        Dim c = h.Chart, s = c.YStack(0), n = c.NumProfiles
+                        h.Drag(New Point(s.Left + s.Width \ 2, s.Top + s.Height \ 2), New Point(s.Left + s.Width + 20, s.Top + s.Height \ 4))
+                        Dim line = c.ProfileData(n)
+                        h.Mouse("Move", MouseButtons.None, s.Left + s.Width \ 4, s.Top + s.Height * 3 \ 4)
+                        Assert.Equal(line, c.ProfileData(n))
+                        Assert.Empty(h.Errors())
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MoveDataPointsDragsAPoint()
         Harness.Run(Sub(h)
                         h.SelectSample("User Interaction", "Move Data Points")
@@ -388,7 +419,8 @@ Public Class FormTests
                         Assert.Equal(10, p.SampleStep)
                         h.Drag(window(0), window(1))
                         Assert.Equal(1, p.SampleStep)
-                        h.ClickChartButton("All")
+                        h.Mouse("DoubleClick", MouseButtons.Left, window(0).X, window(0).Y, 2)
+                        Assert.Equal(1000000.0, XSpan(c), 3)
                         Assert.Equal(10, p.SampleStep)
                         Assert.Empty(h.Errors())
                     End Sub)

@@ -49,10 +49,30 @@ Public Class InteractionTests
                         h.ClickChartButton("Cross")
                         h.Mouse("Down", MouseButtons.Right, CInt(px) + 3, CInt(py) + 2)
                         h.Mouse("Up", MouseButtons.Right, CInt(px) + 3, CInt(py) + 2)
+                        ' Mono sends a move after the release: with no button down the crosshair stays.
+                        h.Mouse("Move", MouseButtons.None, CInt(px) + 20, CInt(py) + 20)
                         Assert.Equal(p(row, 0), c.XCoordinate(0, False))
                         Assert.Equal(p(row, 1), c.YCoordinate(1, False))
                         Assert.True(h.Form.CrosshairsListView.Visible)
                         Assert.Equal(p(row, 1), CDbl(h.Form.CrosshairsListView.Items(1).SubItems(1).Text), 0.05)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RightButtonSnapsInATrendNotFullYet()
+        Harness.Run(Sub(h)
+                        ' 3 Random with Y Stacking trends from the start; its 500-row profiles fill slowly.
+                        h.SelectSample("Trending", "3 Random with Y Stacking")
+                        Harness.Pump(1000)
+                        h.Form.btnStopTrend.PerformClick()
+                        Dim c = h.Chart, p = c.ProfileData(0), row = 3
+                        Dim px, py As Double
+                        modXYChart.GetPos(0, 0, 0, px, py, p(row, 0), p(row, 1), c)
+                        h.ClickChartButton("Cross")
+                        h.Mouse("Down", MouseButtons.Right, CInt(px) + 2, CInt(py) + 1)
+                        h.Mouse("Up", MouseButtons.Right, CInt(px) + 2, CInt(py) + 1)
+                        Assert.Equal(p(row, 0), c.XCoordinate(0, False))
+                        Assert.Equal(p(row, 1), c.YCoordinate(0, False))
                     End Sub)
     End Sub
 
@@ -62,16 +82,16 @@ Public Class InteractionTests
                         h.SelectSample("Trending", "3 Random")
                         Dim c = h.Chart
                         h.Form.btnStopTrend.PerformClick()
-                        Dim n = c.ProfileData(0).GetLength(0)
+                        Dim n = Filled(c.ProfileData(0))
                         h.Form.btnStartTrend.PerformClick()
                         Harness.Pump(1000)
-                        Dim d = c.ProfileData(0), m = d.GetLength(0)
+                        Dim d = c.ProfileData(0), m = Filled(d)
                         Assert.True(m > n + 2, n & " -> " & m)
                         Assert.Equal(d(m - 1, 0), c.MaxXValue(0))
                         Assert.Equal(c.Trend.DisplayLength, c.MaxXValue(0) - c.MinXValue(0))
                         h.Form.btnStopTrend.PerformClick()
                         Harness.Pump(300)
-                        Assert.Equal(m, c.ProfileData(0).GetLength(0))
+                        Assert.Equal(m, Filled(c.ProfileData(0)))
                     End Sub)
     End Sub
 
@@ -180,6 +200,11 @@ Public Class InteractionTests
     End Sub
 
 #Region "Helpers"
+    ''' <summary>Rows of NumSamples x 2 profile data that a trend has filled (the rest hold the null value).</summary>
+    Private Shared Function Filled(d As Double(,)) As Integer
+        Return Enumerable.Range(0, d.GetLength(0)).Count(Function(r) d(r, 0) < 1.0E+300)
+    End Function
+
     Private Shared Function Range(c As XYChartNet.XYChartNETCtl) As Double()
         Return {c.MinXValue(0), c.MaxXValue(0), c.MinYValue(0), c.MaxYValue(0)}
     End Function
