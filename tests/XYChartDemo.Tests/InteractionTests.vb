@@ -101,10 +101,7 @@ Public Class InteractionTests
                         ' Capture replays the 61 rows of Data\083.txt; the user picks the fastest update time.
                         h.SelectSample("Trending", "Capture")
                         h.Form.cbTrendUpdateTime.SelectedIndex = 0
-                        Dim t = Environment.TickCount
-                        While h.Form.Timer1.Enabled AndAlso Environment.TickCount - t < 30000
-                            Harness.Pump()
-                        End While
+                        WaitForTrendEnd(h, 30000)
                         Assert.False(h.Form.Timer1.Enabled)
                         Dim d = h.Chart.ProfileData(0)
                         Assert.Equal(61, d.GetLength(0))
@@ -119,10 +116,7 @@ Public Class InteractionTests
                         ' 40,000 Data Points replays the 5,000 rows of Data\084.txt, Interval / 2 rows a tick.
                         h.SelectSample("Trending", "40,000 Data Points")
                         h.Form.cbTrendUpdateTime.SelectedItem = "2000"
-                        Dim t = Environment.TickCount
-                        While h.Form.Timer1.Enabled AndAlso Environment.TickCount - t < 60000
-                            Harness.Pump()
-                        End While
+                        WaitForTrendEnd(h, 60000)
                         Dim d = h.Chart.ProfileData(0)
                         Dim xs = File.ReadAllLines(Path.Combine(Application.StartupPath, "Data", "084.txt")).Select(Function(l) Val(l.Split(","c)(0)))
                         Assert.Equal(xs, Enumerable.Range(0, d.GetLength(0)).Select(Function(r) d(r, 0)))
@@ -200,6 +194,14 @@ Public Class InteractionTests
     End Sub
 
 #Region "Helpers"
+    ''' <summary>Pumps until the form's trend timer stops at the end of its data, at most ms milliseconds.</summary>
+    Private Shared Sub WaitForTrendEnd(h As Harness, ms As Integer)
+        Dim t = Environment.TickCount
+        While h.Form.Timer1.Enabled AndAlso Environment.TickCount - t < ms
+            Harness.Pump()
+        End While
+    End Sub
+
     ''' <summary>Rows of NumSamples x 2 profile data that a trend has filled (the rest hold the null value).</summary>
     Private Shared Function Filled(d As Double(,)) As Integer
         Return Enumerable.Range(0, d.GetLength(0)).Count(Function(r) d(r, 0) < 1.0E+300)
