@@ -4,9 +4,8 @@ Imports XYChartNet
 
 ''' <summary>
 ''' The chart holds what each sample computed from its data and settings: data read back, manual
-''' and automatic ranges, log mapping, stack geometry, Swap Scales, Row/Column/Data writes, null
-''' points and a profile added at run time. Expected values come from the data files and the
-''' samples' own constants.
+''' and automatic ranges, log mapping, stack geometry, Swap Scales, Row/Column/Data writes and null
+''' points. Expected values come from the data files and the samples' own constants.
 ''' </summary>
 Public Class ChartDataTests
 
@@ -166,34 +165,6 @@ Public Class ChartDataTests
                         Dim used = {6, 112, 6, 1}
                         Dim torque = Enumerable.Range(0, 4).SelectMany(Function(p) Enumerable.Range(0, used(p)).Select(Function(r) f(r, 2 * p + 1))).ToArray()
                         Assert.Equal({torque.Min(), torque.Max()}, {c.MinXValue(0), c.MaxXValue(0)})
-                    End Sub)
-    End Sub
-
-    ' ---------------------------------------------------------------- User Interaction
-
-    <Fact>
-    Public Sub DrawLines_DraggedLineBecomesANewProfileAndKeepsTheFirst()
-        Harness.Run(Sub(h)
-                        h.SelectSample("User Interaction", "Draw Lines")
-                        Dim c = h.Chart
-                        Dim before = c.ProfileData(0)
-                        Dim b = c.YStack(0)
-                        Dim x0 = b.Left + b.Width \ 4, y0 = b.Top + b.Height \ 4
-                        Dim x1 = b.Left + b.Width * 3 \ 4, y1 = b.Top + b.Height * 3 \ 4
-                        h.Mouse("Down", MouseButtons.Left, x1, y1)
-                        h.Mouse("Move", MouseButtons.Left, x0, y0)
-                        h.Mouse("Up", MouseButtons.Left, x0, y0)
-                        Assert.Equal(2, c.NumProfiles)
-                        Assert.Equal(before, c.ProfileData(0))
-                        Assert.Equal("Random 1", c.Profile(0).Label)
-                        ' X manual 37000..38000, Y manual 0..100; rows ordered by X on mouse up.
-                        Dim line = c.ProfileData(1)
-                        Dim px = 1000.0 / b.Width, py = 100.0 / b.Height
-                        Assert.Equal(37000 + (x0 - b.Left) * px, line(0, 0), 6)
-                        Assert.Equal(100 - (y0 - b.Top) * py, line(0, 1), 6)
-                        Assert.Equal(37000 + (x1 - b.Left) * px, line(1, 0), 6)
-                        Assert.Equal(100 - (y1 - b.Top) * py, line(1, 1), 6)
-                        Assert.Empty(h.Errors())
                     End Sub)
     End Sub
 

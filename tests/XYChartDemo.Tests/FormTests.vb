@@ -361,9 +361,11 @@ Public Class FormTests
                         h.SelectSample("User Interaction", "Draw Lines")
                         Dim c = h.Chart, s = c.YStack(0), n = c.NumProfiles
                         Dim a As New Point(s.Left + s.Width \ 4, s.Top + s.Height \ 4), b As New Point(s.Left + s.Width * 3 \ 4, s.Top + s.Height * 3 \ 4)
-                        Dim want = {ValueAt(c, a), ValueAt(c, b)}
+                        Dim want = {ValueAt(c, a), ValueAt(c, b)}, before = c.ProfileData(0)
                         h.Drag(b, a)
                         Assert.Equal(n + 1, c.NumProfiles)
+                        Assert.Equal(before, c.ProfileData(0))
+                        Assert.Equal("Random 1", c.Profile(0).Label)
                         Dim line = c.ProfileData(n)
                         For r = 0 To 1
                             Assert.InRange(line(r, 0), want(r)(0) - XSpan(c) / 100, want(r)(0) + XSpan(c) / 100)
