@@ -161,7 +161,7 @@ Namespace XYChartNet
                 Next
                 If mLegend.YScaleVisible Then
                     For i = 0 To mNumYScales - 1
-                        texts.Add(Tuple.Create("Y" & i & ": " & YAxis(i).Scale.Label.Replace(vbNewLine, " "), -1, i))
+                        texts.Add(Tuple.Create(YLegendText(i), -1, i))
                     Next
                 End If
                 Dim lh = Font.Height + 2
@@ -697,6 +697,11 @@ Namespace XYChartNet
             Next
         End Sub
 
+        ' A Y scale's legend row, on one line: its label's line breaks become spaces.
+        Private Function YLegendText(i As Integer) As String
+            Return "Y" & i & ": " & YAxis(i).Scale.Label.Replace(vbNewLine, " ")
+        End Function
+
         Private Sub DrawLegend(g As Graphics)
             If mLegendRect.IsEmpty Then Return
             If mLegend.BorderVisible Then g.DrawRectangle(Pens.Black, mLegendRect)
@@ -709,7 +714,7 @@ Namespace XYChartNet
                     g.DrawLine(New Pen(c, Math.Max(1, CInt(p.LineWidth))), rc.Left, rc.Top + rc.Height \ 2, rc.Left + 14, rc.Top + rc.Height \ 2)
                     g.DrawString(p.Label, Font, New SolidBrush(c), rc.Left + 18, rc.Top)
                 Else
-                    g.DrawString("Y" & lr.Item3 & ": " & YAxis(lr.Item3).Scale.Label.Replace(vbNewLine, " "), Font, Brushes.Black, rc.Left, rc.Top)
+                    g.DrawString(YLegendText(lr.Item3), Font, Brushes.Black, rc.Left, rc.Top)
                 End If
             Next
         End Sub
