@@ -151,7 +151,7 @@ Public Const Unit_None As Short = -1
 		UnitsUnits(u).Display(1) = "mm/s²" : UnitsUnits(u).Value(1) = 1000.0#
 		UnitsUnits(u).Display(2) = "in/s²" : UnitsUnits(u).Value(2) = 39.37007874015748
 		UnitsUnits(u).Display(3) = "ft/s²" : UnitsUnits(u).Value(3) = 3.280839895013124
-		UnitsUnits(u).Display(4) = "ft/min²" : UnitsUnits(u).Value(4) = 196.85039370078744
+		UnitsUnits(u).Display(4) = "ft/min²" : UnitsUnits(u).Value(4) = 11811.023622047244
 
 		' Units of jerk ///////////////////////////////////////////////////////
 		u = Unit_Jerk + uIndex
@@ -196,11 +196,11 @@ Public Const Unit_None As Short = -1
 		ReDim UnitsUnits(u).Display(5)
 		ReDim UnitsUnits(u).Value(5)
 		UnitsUnits(u).Display(0) = "°/s²" : UnitsUnits(u).Value(0) = 1.0#
-		UnitsUnits(u).Display(1) = "°/min²" : UnitsUnits(u).Value(1) = 60.0#
+		UnitsUnits(u).Display(1) = "°/min²" : UnitsUnits(u).Value(1) = 3600.0#
 		UnitsUnits(u).Display(2) = "rad/s²" : UnitsUnits(u).Value(2) = 0.017453292519943278
-		UnitsUnits(u).Display(3) = "rad/min²" : UnitsUnits(u).Value(3) = 1.0471975511965967
+		UnitsUnits(u).Display(3) = "rad/min²" : UnitsUnits(u).Value(3) = 62.83185307179586
 		UnitsUnits(u).Display(4) = "rev/s²" : UnitsUnits(u).Value(4) = 0.002777777777777778
-		UnitsUnits(u).Display(5) = "rev/min²" : UnitsUnits(u).Value(5) = 0.16666666666666669
+		UnitsUnits(u).Display(5) = "rev/min²" : UnitsUnits(u).Value(5) = 10.0#
 
 		' Units of angular jerk ///////////////////////////////////////////////
 		u = Unit_AngularJerk + uIndex
@@ -265,7 +265,7 @@ Public Const Unit_None As Short = -1
 		ReDim UnitsUnits(u).Value(3)
 		UnitsUnits(u).Display(0) = "rev/m" : UnitsUnits(u).Value(0) = 1.0#
 		UnitsUnits(u).Display(1) = "mm/rev" : UnitsUnits(u).Value(1) = 1000.0#
-		UnitsUnits(u).Display(2) = "rev/in" : UnitsUnits(u).Value(2) = 39.37007874015748
+		UnitsUnits(u).Display(2) = "rev/in" : UnitsUnits(u).Value(2) = 0.0254
 		UnitsUnits(u).Display(3) = "in/rev" : UnitsUnits(u).Value(3) = 39.37007874015748
 
 		' Units of mass ///////////////////////////////////////////////////////
@@ -285,7 +285,7 @@ Public Const Unit_None As Short = -1
 		' One kg/m³ equals 1000 g spread over 1,000,000 cm³, which is 0.001 g/cm³.
 		UnitsUnits(u).Display(1) = "g/cm³" : UnitsUnits(u).Value(1) = 0.001
 		UnitsUnits(u).Display(2) = "lb/in³" : UnitsUnits(u).Value(2) = 0.000036127292
-		UnitsUnits(u).Display(3) = "oz/in³" : UnitsUnits(u).Value(3) = 0.00062992125984252
+		UnitsUnits(u).Display(3) = "oz/in³" : UnitsUnits(u).Value(3) = 0.000578036672
 
 		' Units of inertia ////////////////////////////////////////////////////
 		u = Unit_Inertia + uIndex
@@ -295,7 +295,7 @@ Public Const Unit_None As Short = -1
 		' One square metre is 100 * 100 = 10000 square centimetres.
 		UnitsUnits(u).Display(1) = "kg-cm²" : UnitsUnits(u).Value(1) = 10000.0#
 		UnitsUnits(u).Display(2) = "lb-ft-s²" : UnitsUnits(u).Value(2) = 0.737562
-		UnitsUnits(u).Display(3) = "lb-in-s²" : UnitsUnits(u).Value(3) = 8.8527
+		UnitsUnits(u).Display(3) = "lb-in-s²" : UnitsUnits(u).Value(3) = 8.85075
 		UnitsUnits(u).Display(4) = "oz-in-s²" : UnitsUnits(u).Value(4) = 141.643
 
 		' Units of force //////////////////////////////////////////////////////

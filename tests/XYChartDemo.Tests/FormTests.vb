@@ -305,6 +305,11 @@ Public Class FormTests
                         Assert.NotEqual(1.0, sc.ScaleFactor)
                         Assert.Equal(lows(index) * sc.ScaleFactor, c.MinYValue(index), 6)
                         Assert.Equal(highs(index) * sc.ScaleFactor, c.MaxYValue(index), 6)
+                        ' The right scale is Y scale 2, an acceleration: its fifth unit, ft/min², is 3600 ft/s².
+                        at = New Point(s.Left + s.Width + 10, s.Top + s.Height \ 2)
+                        ClickPopupItem(menu, c.PointToScreen(at), 4)
+                        h.Mouse("Down", MouseButtons.Right, at.X, at.Y)
+                        Assert.Equal({2.0, 11811.02}, {index, Math.Round(c.YAxis(2).Scale.ScaleFactor, 2)})
                         Assert.Empty(h.Errors())
                     End Sub)
     End Sub
