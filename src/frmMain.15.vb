@@ -667,7 +667,7 @@ ErrHandler:
            ' Profile(0), more than the two used by the limit-line profiles.
            For iProfile = 0 To (2 * .NumProfiles) - 1
                For iSample = 0 To .Profile(0).NumSamples - 1
-                   If iProfile = 0 Or iProfile = 2 Then
+                   If iProfile = 0 Or iProfile = 2 Or iProfile = 4 Or iProfile = 6 Then
                        ' X
                        If iSample = 0 Then
                            ' This uses the same layout as Display85. Only sample 0 is one minute

@@ -399,7 +399,7 @@ Display161_Error:
             .Profile(0).CandleBodyWidth = 15
             .Profile(0).CandleShadowWidth = 1
             .Profile(0).SellSignalData = SellData ' Should be array
-            .Profile(0).SellSignal = SignalOptions.Disabled
+            .Profile(0).SellSignal = SignalOptions.Enabled
             .Profile(0).SellSignalSize = cTV_CHILD4_NODE_LINES_IDX
             .Profile(0).SellSignalDisplayOffset = 5
             .Profile(0).SellSignalBorderColor = Color.Black

@@ -168,6 +168,33 @@ Public Class ChartDataTests
                     End Sub)
     End Sub
 
+    ' ---------------------------------------------------------------- Trending and Financial
+
+    <Fact>
+    Public Sub AnalogAndBoolean_LimitLinesSpanTheTrendWindowFromTheStart()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Trending", "Analog and Boolean")
+                        h.Form.btnStopTrend.PerformClick()
+                        Dim c = h.Chart
+                        Assert.Equal(New Double(,) {{c.MinXValue(0), 22.75}, {c.MaxXValue(0), 22.75}}, c.ProfileData(2))
+                        Assert.Equal(New Double(,) {{c.MinXValue(0), 19.75}, {c.MaxXValue(0), 19.75}}, c.ProfileData(3))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Candle_SellSignalIsDrawnAboveItsCandle()
+        Harness.Run(Sub(h)
+                        h.SelectSample("Financial", "Candle")
+                        Dim c = h.Chart, d = c.ChartData, sell = c.Profile(0).SellSignalData(0)
+                        Dim r = Enumerable.Range(0, 10).Single(Function(i) d(i, 0) = sell)
+                        Dim px, py As Double
+                        modXYChart.GetPos(0, 0, 0, px, py, sell, d(r, 2), c)
+                        ' SellSignalDisplayOffset 5 and SellSignalSize 14 put the black marker 5 to 19 pixels above the high.
+                        Dim bmp = h.ChartImage()
+                        Assert.True(Near(bmp, New Point(CInt(px), CInt(py) - 10), Color.Black), "no sell signal above " & Date.FromOADate(sell))
+                    End Sub)
+    End Sub
+
     ' ---------------------------------------------------------------- helpers
 
     ''' <summary>A data file as the sample reads it: comma-separated rows.</summary>
