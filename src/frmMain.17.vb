@@ -359,7 +359,7 @@ ErrorHandler:
             ' The array is sized by profile 0's five samples. Columns 2 and 3 hold profile 1's x
             ' and y, and only row 0 of them is filled because profile 1 has one sample.
             dChartData(0, 2) = dChartData(0, 0)
-            dChartData(0, 3) = dChartData(1, 0)
+            dChartData(0, 3) = dChartData(0, 1)
 
             .ChartData = dChartData
 

@@ -153,7 +153,7 @@ ErrorHandler:
         Resume Next
     End Sub
 
-    Private Function GetNearestDataPoint(ByVal Index As Integer, ByVal xPos As Integer, ByVal yPos As Integer, ByVal Profile As Integer, ByRef XValue As Double, ByRef YValue As Double) As Boolean
+    Private Function GetNearestDataPoint(ByVal Index As Integer, ByVal xPos As Integer, ByVal yPos As Integer, ByRef Profile As Integer, ByRef XValue As Double, ByRef YValue As Double) As Boolean
         On Error GoTo ErrorHandler
 
         Dim lRow As Long
@@ -179,7 +179,7 @@ ErrorHandler:
         GetXY(Index, xPos + lXPad, yPos - lYPad, dXMax, dYMax)
 
         With XyChartNETCtl1
-            ' The incoming Profile value is not used; it serves only as the loop counter.
+            ' The incoming Profile value is not used; the loop counter returns the profile of the hit.
             For Profile = 0 To .NumProfiles - 1
                 Data = New Double(.Profile(Profile).NumSamples - 1, 1) {}
                 Data = .ProfileData(Profile)
@@ -444,7 +444,7 @@ ErrorHandler:
                 ElseIf bDataPointHover = True Then
                     If .Toolbar.Buttons.CrosshairsPressed = False And .Toolbar.Buttons.PanPressed = False And .Toolbar.Buttons.ZoomInOutPressed = False Then
                         iMouseXPos = xPos
-                        iMouseYPos = yPos + cTV_CHILD4_NODE_LINES_IDX
+                        iMouseYPos = yPos + 14
                         If GetNearestDataPoint(Index, xPos, yPos, iMovingPointProfile, dX, dY) = True Then
                             tmrDataPointTooltip.Enabled = True
                             ' The hover point is captured only while the tooltip is hidden, so a

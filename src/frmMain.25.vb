@@ -486,7 +486,7 @@ ErrorHandler:
                             Y >= .MinYValue(0) And Y <= .MaxYValue(0) Then
                             'point in chart window
 
-                            sMsg = "[" & FormatNumber(CharData(SampleIndex, 0), 1) & ", " & FormatNumber(CharData(SampleIndex, 1), 1) & "]" 'use first profile to determine time
+                            sMsg = "[" & FormatNumber(X, 1) & ", " & FormatNumber(Y, 1) & "]"
                             ' The label's size is used below to keep the drawn text inside the
                             ' plot area.
                             lblDataPoints.Text = sMsg
