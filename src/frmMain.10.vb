@@ -33,7 +33,7 @@ Partial Friend Class frmMain
          'Set BackColor, PlotBackColor, Border, BorderColor
          .BackColor = Color.LightGray
          .Plot.BackColor = Color.White
-         .Plot.Border.LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
+         .Plot.Border.LineOption = XYChartNetCtl.LineOptions.On
          .Plot.Border.LineColor = Color.DarkSlateGray
 
          'Legend
@@ -54,14 +54,14 @@ Partial Friend Class frmMain
             .VerticalVisible = True
             .HorizontalVisible = False
             .CoordsBackcolor = Color.Yellow
-            .Width = XYChartNetCtl.WidthOptions.wdMedium
+            .Width = XYChartNetCtl.WidthOptions.Medium
          End With
 
          'Y Scales
          With .YAxis(0)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Gray
             End With
             'Primary y-scale mapped to y-scale 0
@@ -79,7 +79,7 @@ Partial Friend Class frmMain
             ' Only scale 0 draws grid lines. Scales 1 and 2 have theirs off, so the shared plot
             ' shows a single set of grid lines.
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionOff
+               .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
                .Label = UnitsUnits(1).Display(0)
@@ -91,7 +91,7 @@ Partial Friend Class frmMain
 
          With .YAxis(2)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionOff
+               .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
                .Label = UnitsUnits(2).Display(0)
@@ -104,8 +104,8 @@ Partial Friend Class frmMain
          'X Scales (time)
          With .XAxis(0)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Gray
             End With
             With .Scale
@@ -125,33 +125,33 @@ Partial Friend Class frmMain
             .YScale = 0
             .NumSamples = 600
             .Label = "Position"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Red
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          With .Profile(1)
             .YScale = 1
             .NumSamples = 600
             .Label = "Velocity"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Blue
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          With .Profile(2)
             .YScale = 2
             .NumSamples = 600
             .Label = "Accel"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Teal
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          ' The data is assigned only after every profile is configured, and Refresh follows it so
@@ -204,7 +204,7 @@ ERROR_HANDLER:
          'Set BackColor, PlotBackColor, Border, BorderColor
          .BackColor = Color.LightGray
          .Plot.BackColor = Color.White
-         .Plot.Border.LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
+         .Plot.Border.LineOption = XYChartNetCtl.LineOptions.On
          .Plot.Border.LineColor = Color.DarkSlateGray
 
          .YStacking = True
@@ -234,14 +234,14 @@ ERROR_HANDLER:
             .VerticalVisible = True
             .HorizontalVisible = False
             .CoordsBackcolor = Color.Yellow
-            .Width = XYChartNetCtl.WidthOptions.wdMedium
+            .Width = XYChartNetCtl.WidthOptions.Medium
          End With
 
          'Y Scales
          With .YAxis(0)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Gray
             End With
             With .Scale
@@ -254,8 +254,8 @@ ERROR_HANDLER:
 
          With .YAxis(1)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Gray
             End With
             With .Scale
@@ -268,8 +268,8 @@ ERROR_HANDLER:
 
          With .YAxis(2)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Gray
             End With
             With .Scale
@@ -283,8 +283,8 @@ ERROR_HANDLER:
          'X Scales (time)
          With .XAxis(0)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Gray
             End With
             With .Scale
@@ -303,33 +303,33 @@ ERROR_HANDLER:
             .YScale = 0
             .NumSamples = 600
             .Label = "Position"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Red
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          With .Profile(1)
             .YScale = 1
             .NumSamples = 600
             .Label = "Velocity"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Blue
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          With .Profile(2)
             .YScale = 2
             .NumSamples = 600
             .Label = "Accel"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Teal
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          ' The data is assigned only after every profile is configured, then Refresh draws the
@@ -389,7 +389,7 @@ ERROR_HANDLER:
          'Set BackColor, PlotBackColor, Border, BorderColor
          .BackColor = Color.Lavender
          .Plot.BackColor = Color.White
-         .Plot.Border.LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
+         .Plot.Border.LineOption = XYChartNetCtl.LineOptions.On
          .Plot.Border.LineColor = Color.DarkSlateGray
 
          .YStacking = True
@@ -415,14 +415,14 @@ ERROR_HANDLER:
             .VerticalVisible = True
             .HorizontalVisible = False
             .CoordsBackcolor = Color.Yellow
-            .Width = XYChartNetCtl.WidthOptions.wdThick
+            .Width = XYChartNetCtl.WidthOptions.Thick
          End With
 
          'Y Scales
          With .YAxis(0)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Silver
             End With
             'Primary y-scale mapped to y-scale 0
@@ -436,7 +436,7 @@ ERROR_HANDLER:
 
          With .YAxis(1)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionOff
+               .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
                .Label = UnitsUnits(1).Display(0)
@@ -448,7 +448,7 @@ ERROR_HANDLER:
 
          With .YAxis(2)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionOff
+               .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
                .Label = UnitsUnits(2).Display(0)
@@ -462,8 +462,8 @@ ERROR_HANDLER:
             With .Grid
                ' Scales 0 and 3 are the only ones with grid lines in this view. The other scales
                ' have theirs off.
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Silver
             End With
             With .Scale
@@ -478,7 +478,7 @@ ERROR_HANDLER:
 
          With .YAxis(4)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionOff
+               .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
                .Label = UnitsUnits(25).Display(0)
@@ -490,8 +490,8 @@ ERROR_HANDLER:
          'X Scales (time)
          With .XAxis(0)
             With .Grid
-               .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-               .LineStyle = XYChartNetCtl.StyleOptions.stDot
+               .LineOption = XYChartNetCtl.LineOptions.On
+               .LineStyle = XYChartNetCtl.StyleOptions.Dot
                .LineColor = Color.Silver
             End With
             With .Scale
@@ -500,7 +500,7 @@ ERROR_HANDLER:
                .LabelColor = Color.Black
                ' A manual range fixes the time axis at 0 to 3 seconds instead of letting the scale
                ' follow the data.
-               .ScaleMode = XYChartNetCtl.ScaleModes.ScaleManual
+               .ScaleMode = XYChartNetCtl.ScaleModes.Manual
                .ScaleManualMin = 0
                .ScaleManualMax = 3
                .Visible = True
@@ -514,53 +514,53 @@ ERROR_HANDLER:
             .YScale = 0
             .NumSamples = 600
             .Label = "Position"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Red
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          With .Profile(1)
             .YScale = 1
             .NumSamples = 600
             .Label = "Velocity"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Blue
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          With .Profile(2)
             .YScale = 2
             .NumSamples = 600
             .Label = "Accel"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Teal
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
          With .Profile(3)
             .YScale = 3
             .NumSamples = 600
             .Label = "Motor"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Navy
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
          With .Profile(4)
             .YScale = 4
             .NumSamples = 600
             .Label = "Inverter"
-            .LineOption = XYChartNetCtl.LineOptions.lnOptionSolid
-            .LineWidth = XYChartNetCtl.WidthOptions.wdMedium
-            .LineStyle = XYChartNetCtl.StyleOptions.stDot
+            .LineOption = XYChartNetCtl.LineOptions.On
+            .LineWidth = XYChartNetCtl.WidthOptions.Medium
+            .LineStyle = XYChartNetCtl.StyleOptions.Dot
             .LineColor = Color.Maroon
-            .MarkerOption = XYChartNetCtl.LineOptions.lnOptionOff
+            .MarkerOption = XYChartNetCtl.LineOptions.Off
          End With
 
          ' The data is assigned only after all five profiles are configured, then Refresh draws

@@ -44,7 +44,7 @@ Partial Friend Class frmMain
             .BackColor = Color.LightSteelBlue
 
             .Plot.BackColor = Color.Transparent
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lsNone
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
             .YStacking = True
             ' Each stack holds one Y scale, so the per-stack counts add up to NumYScales (2). The
@@ -67,13 +67,13 @@ Partial Friend Class frmMain
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = XYChartNETCtl.WidthOptions.wdThick
+                .Width = XYChartNETCtl.WidthOptions.Thick
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                    .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Maroon
                 End With
 
@@ -83,7 +83,7 @@ Partial Friend Class frmMain
                     ' The font fields are only read here. They must be assigned before any display
                     ' routine runs.
                     .TicksFont = fArial14BoldFont
-                    .ScaleMode = XYChartNETCtl.ScaleModes.smManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 200
                     .Visible = True
@@ -92,8 +92,8 @@ Partial Friend Class frmMain
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                    .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.DarkBlue
                 End With
 
@@ -101,7 +101,7 @@ Partial Friend Class frmMain
                     .LabelColor = Color.DarkBlue
                     .TicksColor = Color.DarkBlue
                     .TicksFont = fArial10BoldFont
-                    .ScaleMode = XYChartNETCtl.ScaleModes.smManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 1000
                     .Visible = True
@@ -110,8 +110,8 @@ Partial Friend Class frmMain
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                    .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Maroon
                 End With
 
@@ -126,8 +126,8 @@ Partial Friend Class frmMain
 
             With .XAxis(1)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                    .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.DarkBlue
                 End With
 
@@ -147,11 +147,11 @@ Partial Friend Class frmMain
                 .NumSamples = 30
                 .Label = "Profile 1"
 
-                .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                .LineWidth = XYChartNETCtl.WidthOptions.wdThickest
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thickest
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Maroon
-                .MarkerOption = XYChartNETCtl.LineOptions.lsNone
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
 
             End With
 
@@ -164,11 +164,11 @@ Partial Friend Class frmMain
                 .NumSamples = 30
                 .Label = "Profile 2"
 
-                .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                .LineWidth = XYChartNETCtl.WidthOptions.wdThickest
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thickest
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.DarkBlue
-                .MarkerOption = XYChartNETCtl.LineOptions.lsNone
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
 
             End With
 
@@ -237,7 +237,7 @@ ErrorHandler:
 			.BackColor = Color.DarkSlateGray 
 			
 			.Plot.BackColor = Color.DarkSlateGray 
-			.Plot.Border.LineOption = XYChartNETCtl.LineOptions.lsNone 
+			.Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off 
 			
 			With .Legend
 				.Visible = True 
@@ -251,13 +251,13 @@ ErrorHandler:
 				.VerticalVisible = True 
 				.HorizontalVisible = False 
 				.CoordsBackcolor = Color.DarkSlateBlue 
-				.Width = XYChartNETCtl.WidthOptions.wdThick 
+				.Width = XYChartNETCtl.WidthOptions.Thick 
 			End With
 			
 			With .YAxis(0)
 				With .Grid
-					.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-					.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+					.LineOption = XYChartNETCtl.LineOptions.On 
+					.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 					.LineColor = Color.Green 
 				End With
 				With .Scale
@@ -273,8 +273,8 @@ ErrorHandler:
 			
 			With .XAxis(0)
 				With .Grid
-					.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-					.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+					.LineOption = XYChartNETCtl.LineOptions.On 
+					.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 					.LineColor = Color.Green 
 				End With
 				With .Scale
@@ -282,11 +282,11 @@ ErrorHandler:
 					.LabelColor = Color.White 
 					.TicksColor = Color.White 
 					.TickLabelSpacing = 0.1 
-					.FormatStyle = XYChartNETCtl.FormatStyles.fsDateTime 
+					.FormatStyle = XYChartNETCtl.FormatStyles.DateTime 
 					' hh is the 12-hour clock and tt is the AM/PM designator. Without tt, morning
 					' and evening times would read the same.
 					.DateTimeFormat = "hh:mm:ss tt" 
-					.ScaleMode = XYChartNETCtl.ScaleModes.smManual 
+					.ScaleMode = XYChartNETCtl.ScaleModes.Manual 
 					' The manual x range is exactly 1.0 wide. Data068's x values must lie between
 					' 38045 and 38046 to appear in the plot.
 					.ScaleManualMin = 38045 
@@ -301,11 +301,11 @@ ErrorHandler:
 				.NumSamples = 288
 				.Label = "Demand"
 
-				.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-				.LineWidth = XYChartNETCtl.WidthOptions.wdThickest 
-				.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+				.LineOption = XYChartNETCtl.LineOptions.On 
+				.LineWidth = XYChartNETCtl.WidthOptions.Thickest 
+				.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 				.LineColor = Color.Red 
-				.MarkerOption = XYChartNETCtl.LineOptions.lsNone 
+				.MarkerOption = XYChartNETCtl.LineOptions.Off 
 				
 				.FillEnabled = True 
 				' An alpha of 190 out of 255 makes the fill about 75% opaque, so the grid lines
@@ -361,9 +361,9 @@ ErrorHandler:
 			.BackColor = Color.Gray 
 			
 			.Plot.BackColor = Color.LightYellow 
-			.Plot.Border.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-			.Plot.Border.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
-			.Plot.Border.LineWidth = XYChartNETCtl.WidthOptions.wdThin 
+			.Plot.Border.LineOption = XYChartNETCtl.LineOptions.On 
+			.Plot.Border.LineStyle = XYChartNETCtl.StyleOptions.Solid 
+			.Plot.Border.LineWidth = XYChartNETCtl.WidthOptions.Thin 
 			.Plot.Border.LineColor = Color.DarkSlateGray 
 			
 			With .Legend
@@ -378,13 +378,13 @@ ErrorHandler:
 				.VerticalVisible = True 
 				.HorizontalVisible = False 
 				.CoordsBackcolor = Color.DarkSlateBlue 
-				.Width = XYChartNETCtl.WidthOptions.wdThick 
+				.Width = XYChartNETCtl.WidthOptions.Thick 
 			End With
 			
 			With .YAxis(0)
 				With .Grid
-					.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-					.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+					.LineOption = XYChartNETCtl.LineOptions.On 
+					.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 					.LineColor = Color.DarkSlateGray 
 				End With
 				With .Scale
@@ -403,8 +403,8 @@ ErrorHandler:
 			
 			With .XAxis(0)
 				With .Grid
-					.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-					.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+					.LineOption = XYChartNETCtl.LineOptions.On 
+					.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 					.LineColor = Color.DarkSlateGray 
 				End With
 				With .Scale
@@ -412,9 +412,9 @@ ErrorHandler:
 					.LabelColor = Color.White 
 					.TicksColor = Color.White 
 					.TickLabelSpacing = 0.1 
-					.FormatStyle = XYChartNETCtl.FormatStyles.fsDateTime 
+					.FormatStyle = XYChartNETCtl.FormatStyles.DateTime 
 					.DateTimeFormat = "MMM dd yyyy" 
-					.ScaleMode = XYChartNETCtl.ScaleModes.smManual 
+					.ScaleMode = XYChartNETCtl.ScaleModes.Manual 
 					' The x range is 362 units wide. The 12 samples of each profile must have x
 					' values inside it to be drawn.
 					.ScaleManualMin = 37636 
@@ -429,11 +429,11 @@ ErrorHandler:
 				.NumSamples = 12
 				.Label = "Max"
 
-				.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-				.LineWidth = XYChartNETCtl.WidthOptions.wdThickest 
-				.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+				.LineOption = XYChartNETCtl.LineOptions.On 
+				.LineWidth = XYChartNETCtl.WidthOptions.Thickest 
+				.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 				.LineColor = Color.Red 
-				.MarkerOption = XYChartNETCtl.LineOptions.lsNone 
+				.MarkerOption = XYChartNETCtl.LineOptions.Off 
 
 			End With
 			
@@ -445,11 +445,11 @@ ErrorHandler:
 				.NumSamples = 12
 				.Label = "Min"
 
-				.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-				.LineWidth = XYChartNETCtl.WidthOptions.wdThickest 
-				.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+				.LineOption = XYChartNETCtl.LineOptions.On 
+				.LineWidth = XYChartNETCtl.WidthOptions.Thickest 
+				.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 				.LineColor = Color.Blue 
-				.MarkerOption = XYChartNETCtl.LineOptions.lsNone 
+				.MarkerOption = XYChartNETCtl.LineOptions.Off 
 
 			End With
 			
@@ -504,7 +504,7 @@ ErrorHandler:
             .BackColor = Color.SlateBlue
 
             .Plot.BackColor = Color.LightGray
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lsNone
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
             With .Legend
                 .Visible = True
@@ -518,13 +518,13 @@ ErrorHandler:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Green
-                .Width = XYChartNETCtl.WidthOptions.wdThickest
+                .Width = XYChartNETCtl.WidthOptions.Thickest
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                    .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Gray
                 End With
 
@@ -532,7 +532,7 @@ ErrorHandler:
                     .Label = ""
                     .LabelColor = Color.White
                     .TicksColor = Color.White
-                    .ScaleMode = XYChartNETCtl.ScaleModes.smManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 100
                     .Visible = True
@@ -541,8 +541,8 @@ ErrorHandler:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                    .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Gray
                 End With
 
@@ -551,12 +551,12 @@ ErrorHandler:
                     .LabelColor = Color.White
                     .TicksColor = Color.White
                     .TickLabelSpacing = 0.1
-                    .FormatStyle = XYChartNETCtl.FormatStyles.fsDateTime
+                    .FormatStyle = XYChartNETCtl.FormatStyles.DateTime
                     ' The three spaces separate the date part from the time part in each tick
                     ' label. An example label is "Jan 05, 2001   03:00:00 PM", and month names
                     ' follow the current culture.
                     .DateTimeFormat = "MMM dd, yyyy   hh:mm:ss tt"
-                    .ScaleMode = XYChartNETCtl.ScaleModes.smManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 37000
                     .ScaleManualMax = 38000
                     .Visible = True
@@ -569,11 +569,11 @@ ErrorHandler:
                 .NumSamples = 100
                 .Label = "Random 1"
 
-                .LineOption = XYChartNETCtl.LineOptions.lsMajor
-                .LineWidth = XYChartNETCtl.WidthOptions.wdThin
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Maroon
-                .MarkerOption = XYChartNETCtl.LineOptions.lsNone
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
 
             End With
 
@@ -632,7 +632,7 @@ ErrorHandler:
 			.BackColor = Color.Lavender 
 			
 			.Plot.BackColor = Color.LightSteelBlue 
-			.Plot.Border.LineOption = XYChartNETCtl.LineOptions.lsNone 
+			.Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off 
 			
 			With .Legend
 				.Visible = True 
@@ -646,13 +646,13 @@ ErrorHandler:
 				.VerticalVisible = True 
 				.HorizontalVisible = False 
 				.CoordsBackcolor = Color.Yellow 
-				.Width = XYChartNETCtl.WidthOptions.wdThick 
+				.Width = XYChartNETCtl.WidthOptions.Thick 
 			End With
 			
 			With .YAxis(0)
 				With .Grid
-					.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-					.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+					.LineOption = XYChartNETCtl.LineOptions.On 
+					.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 					.LineColor = Color.Gray 
 				End With
 				With .Scale
@@ -661,8 +661,8 @@ ErrorHandler:
 					.TicksColor = Color.Black 
 					' A logarithmic scale needs a positive minimum. The manual range 1 to 1000
 					' spans three decades.
-					.ScaleType = XYChartNETCtl.ScaleTypes.sclLogarithmic 
-					.ScaleMode = XYChartNETCtl.ScaleModes.smManual 
+					.ScaleType = XYChartNETCtl.ScaleTypes.Log 
+					.ScaleMode = XYChartNETCtl.ScaleModes.Manual 
 					.ScaleManualMin = 1 
 					.ScaleManualMax = 1000 
 					.Visible = True 
@@ -671,15 +671,15 @@ ErrorHandler:
 			
 			With .XAxis(0)
 				With .Grid
-					.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-					.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+					.LineOption = XYChartNETCtl.LineOptions.On 
+					.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 					.LineColor = Color.Gray 
 				End With
 				With .Scale
 					.Label = "" 
 					.LabelColor = Color.Black 
 					.TicksColor = Color.Black 
-					.ScaleMode = XYChartNETCtl.ScaleModes.smManual 
+					.ScaleMode = XYChartNETCtl.ScaleModes.Manual 
 					.ScaleManualMin = 0 
 					.ScaleManualMax = 1000 
 					.Visible = True 
@@ -692,11 +692,11 @@ ErrorHandler:
 				.NumSamples = 100
 				.Label = "Profile 1"
 
-				.LineOption = XYChartNETCtl.LineOptions.lsMajor 
-				.LineWidth = XYChartNETCtl.WidthOptions.wdThick 
-				.LineStyle = XYChartNETCtl.StyleOptions.stSolid 
+				.LineOption = XYChartNETCtl.LineOptions.On 
+				.LineWidth = XYChartNETCtl.WidthOptions.Thick 
+				.LineStyle = XYChartNETCtl.StyleOptions.Solid 
 				.LineColor = Color.Maroon 
-				.MarkerOption = XYChartNETCtl.LineOptions.lsNone 
+				.MarkerOption = XYChartNETCtl.LineOptions.Off 
 
 			End With
 			

@@ -85,7 +85,7 @@ Partial Friend Class frmMain
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Green
-                .Width = WidthOptions.Two
+                .Width = WidthOptions.Medium
             End With
 
             '********************************************************************
@@ -94,7 +94,7 @@ Partial Friend Class frmMain
             With .YAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.Dot
                     .LineColor = Color.Lime
                 End With
@@ -120,7 +120,7 @@ Partial Friend Class frmMain
             With .XAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.Dot
                     .LineColor = Color.Lime
                 End With
@@ -145,8 +145,8 @@ Partial Friend Class frmMain
                 .YScale = 0
                 .NumSamples = 100
                 .Label = "Profile 1"
-                .LineOption = LineOptions.Major
-                .LineWidth = WidthOptions.Two
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
                 .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Maroon
                 .MarkerOption = LineOptions.Off
@@ -223,7 +223,7 @@ EH:
             .Plot.BackColor = Color.White
 
             ' Draw Plot Border
-            .Plot.Border.LineOption = LineOptions.Major
+            .Plot.Border.LineOption = LineOptions.On
 
             '********************************************************************
             'Configure Legend Style Options
@@ -243,7 +243,7 @@ EH:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = WidthOptions.Two
+                .Width = WidthOptions.Medium
             End With
 
             '********************************************************************
@@ -252,7 +252,7 @@ EH:
             With .YAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.Dot
                     .LineColor = Color.Green
                 End With
@@ -301,7 +301,7 @@ EH:
             With .XAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.Dot
                     .LineColor = Color.Green
                 End With
@@ -350,8 +350,8 @@ EH:
                 .XScale = 0
                 .NumSamples = 30
                 .Label = "Log"
-                .LineOption = LineOptions.Major
-                .LineWidth = WidthOptions.Two
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
                 .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Red
                 .MarkerOption = LineOptions.Off
@@ -362,8 +362,8 @@ EH:
                 .XScale = 1
                 .NumSamples = 30
                 .Label = "Linear"
-                .LineOption = LineOptions.Major
-                .LineWidth = WidthOptions.Two
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
                 .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Blue
                 .MarkerOption = LineOptions.Off
@@ -473,7 +473,7 @@ EH:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Green
-                .Width = WidthOptions.Two
+                .Width = WidthOptions.Medium
             End With
 
             '********************************************************************
@@ -482,7 +482,7 @@ EH:
             With .YAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.Dot
                     .LineColor = Color.Green
                 End With
@@ -511,7 +511,7 @@ EH:
             With .XAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.Dot
                     .LineColor = Color.Green
                 End With
@@ -535,11 +535,11 @@ EH:
                 .XScale = 0
                 .NumSamples = 30
                 .Label = "Profile 1"
-                .LineOption = LineOptions.Major
-                .LineWidth = WidthOptions.Two
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
                 .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Maroon
-                .MarkerOption = LineOptions.Major
+                .MarkerOption = LineOptions.On
                 .MarkerStyle = MarkerStyleOptions.Circle
                 .MarkerSize = 4
                 .MarkerFillColor = Color.Maroon
@@ -633,7 +633,7 @@ EH:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = WidthOptions.Two
+                .Width = WidthOptions.Medium
             End With
 
             '********************************************************************
@@ -642,7 +642,7 @@ EH:
             With .YAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.Dot
                     .LineColor = Color.DarkGray
                 End With
@@ -669,7 +669,7 @@ EH:
             With .XAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.Dot
                     .LineColor = Color.DarkGray
                 End With
@@ -698,8 +698,8 @@ EH:
                 .XScale = 0
                 .NumSamples = 100
                 .Label = "Profile 1"
-                .LineOption = LineOptions.Major
-                .LineWidth = WidthOptions.One
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thin
                 .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Red
                 .MarkerOption = LineOptions.Off
@@ -806,7 +806,7 @@ EH:
             .Plot.BackColor = Color.White
 
             ' Draw Plot Border
-            .Plot.Border.LineOption = LineOptions.Major
+            .Plot.Border.LineOption = LineOptions.On
             .Plot.Border.LineColor = Color.DarkSlateGray
 
             '********************************************************************
@@ -818,7 +818,7 @@ EH:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = WidthOptions.Two
+                .Width = WidthOptions.Medium
             End With
 
             '********************************************************************
@@ -828,7 +828,7 @@ EH:
             With .YAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.DashDot
                     .LineColor = Color.DarkGray
                 End With
@@ -849,7 +849,7 @@ EH:
             With .YAxis(1)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.DashDot
                     .LineColor = Color.DarkGray
                 End With
@@ -872,7 +872,7 @@ EH:
             With .XAxis(0)
                 'Grid Lines
                 With .Grid
-                    .LineOption = LineOptions.Major
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.DashDot
                     .LineColor = Color.DarkGray
                 End With
@@ -900,8 +900,8 @@ EH:
                 .YScale = 0
                 .NumSamples = 31
                 .Label = "Gain"
-                .LineOption = LineOptions.Major
-                .LineWidth = WidthOptions.Two
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
                 .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Navy
                 .MarkerOption = LineOptions.Off
@@ -913,8 +913,8 @@ EH:
                 .YScale = 1
                 .NumSamples = 31
                 .Label = "Phase"
-                .LineOption = LineOptions.Major
-                .LineWidth = WidthOptions.Two
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
                 .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Navy
                 .MarkerOption = LineOptions.Off
@@ -929,8 +929,8 @@ EH:
                 ' Two samples draw a single dashed marker segment.
                 .NumSamples = 2
                 .Label = "Crossover"
-                .LineOption = LineOptions.Major
-                .LineWidth = WidthOptions.One
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thin
                 .LineStyle = StyleOptions.Dash
                 .LineColor = Color.Red
                 .MarkerOption = LineOptions.Off

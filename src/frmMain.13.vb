@@ -106,8 +106,8 @@ Partial Class frmMain
             .Plot.BackColor = Color.GhostWhite
 
             ' Remove the border around the plot area
-            .Plot.Border.LineOption = LineOptions.loNoLine
-            .Plot.Border.LineWidth = WidthOptions.wNormal
+            .Plot.Border.LineOption = LineOptions.Off
+            .Plot.Border.LineWidth = WidthOptions.Medium
             .Plot.Border.LineColor = Color.DimGray
 
             ' Format the legend
@@ -125,7 +125,7 @@ Partial Class frmMain
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = WidthOptions.wMedium
+                .Width = WidthOptions.Medium
             End With
 
             ' Format both of the Y scales. Add a label to the vertical portion of the axis
@@ -133,8 +133,8 @@ Partial Class frmMain
             With .YAxis(0)
                 ' Set the line property of the grid
                 With .Grid
-                    .LineOption = LineOptions.loSolid
-                    .LineStyle = StyleOptions.X1
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.DarkGray
                 End With
 
@@ -160,8 +160,8 @@ Partial Class frmMain
             With .YAxis(1)
                 ' Set the line property of the grid
                 With .Grid
-                    .LineOption = LineOptions.loSolid
-                    .LineStyle = StyleOptions.X1
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.DarkGray
                 End With
 
@@ -188,8 +188,8 @@ Partial Class frmMain
             With .XAxis(0)
                 ' Set the line property of the grid
                 With .Grid
-                    .LineOption = LineOptions.loSolid
-                    .LineStyle = StyleOptions.X1
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.DarkGray
                 End With
 
@@ -218,12 +218,12 @@ Partial Class frmMain
                 .NumSamples = 300
                 .Label = "Temp"
 
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wMedium
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Red
 
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
             End With
 
             With .Profile(1)
@@ -232,12 +232,12 @@ Partial Class frmMain
                 .NumSamples = 300
                 .Label = "Fan"
 
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wMedium
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Blue
 
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
             End With
 
             With .Profile(2)
@@ -246,12 +246,12 @@ Partial Class frmMain
                 .NumSamples = 2
                 .Label = "Upper Limit"
 
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wMedium
-                .LineStyle = StyleOptions.X3
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Maroon
 
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
                 ' Leaving the two limit lines out of the legend means only Temp and Fan are
                 ' listed.
                 .DisplayInLegend = False
@@ -263,12 +263,12 @@ Partial Class frmMain
                 .NumSamples = 2
                 .Label = "Lower Limit"
 
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wMedium
-                .LineStyle = StyleOptions.X3
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Dot
                 .LineColor = Color.Maroon
 
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
                 .DisplayInLegend = False
             End With
 
@@ -377,7 +377,7 @@ ErrorHandler:
 
             ' Remove the border around the plot area
             .Plot.BackColor = Color.Transparent
-            .Plot.Border.LineOption = LineOptions.loNoLine
+            .Plot.Border.LineOption = LineOptions.Off
 
             .YStacking = True
             .NumYStacks = 2
@@ -405,7 +405,7 @@ ErrorHandler:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = WidthOptions.wMedium
+                .Width = WidthOptions.Medium
             End With
 
             ' Format the Y scale and set the grid. Also modify the minimum and maximum
@@ -413,8 +413,8 @@ ErrorHandler:
             With .YAxis(0)
                 ' Set the line property of the grid
                 With .Grid
-                    .LineOption = LineOptions.loSolid
-                    .LineStyle = StyleOptions.X1
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.LightSlateGray
                 End With
 
@@ -433,8 +433,8 @@ ErrorHandler:
             With .YAxis(1)
                 ' Set the line property of the grid
                 With .Grid
-                    .LineOption = LineOptions.loSolid
-                    .LineStyle = StyleOptions.X1
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.LightSlateGray
                 End With
 
@@ -462,8 +462,8 @@ ErrorHandler:
             With .XAxis(0)
                 ' Set the line property of the grid
                 With .Grid
-                    .LineOption = LineOptions.loSolid
-                    .LineStyle = StyleOptions.X1
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.LightSlateGray
                 End With
 
@@ -490,12 +490,12 @@ ErrorHandler:
                 .NumSamples = 30
                 .Label = "Profile 0"
 
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wThick
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thick
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.DarkBlue
 
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
 
                 .FillEnabled = True
                 .FillColor = Color.LightSalmon
@@ -508,12 +508,12 @@ ErrorHandler:
                 .NumSamples = 30
                 .Label = "Profile 1"
 
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wThick
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thick
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.DarkBlue
 
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
 
                 .FillEnabled = True
                 .FillColor = Color.LightSalmon
@@ -620,7 +620,7 @@ ErrorHandler:
             .Plot.BackColor = .BackColor
             ' The plot area takes the chart's own Lavender, so plot and chart blend with no
             ' visible border.
-            .Plot.Border.LineOption = LineOptions.loNoLine
+            .Plot.Border.LineOption = LineOptions.Off
 
             ' Format the legend
             With .Legend
@@ -632,7 +632,7 @@ ErrorHandler:
             ' Format the X Scale
             With .XAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.loSolid
+                    .LineOption = LineOptions.On
                     .LineColor = Color.White
                 End With
                 With .Scale
@@ -646,7 +646,7 @@ ErrorHandler:
             ' Format the Y Scale
             With .YAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.loSolid
+                    .LineOption = LineOptions.On
                     .LineColor = Color.White
                 End With
                 With .Scale
@@ -669,11 +669,11 @@ ErrorHandler:
                 ' Profiles take 6, 112, 6 and 1 samples. With rows as samples, Data041 needs at
                 ' least 112 rows and an X,Y column pair for each of the four profiles.
                 .NumSamples = 6
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wNormal
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.MediumVioletRed
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
                 .FillEnabled = True
                 ' An alpha of 90 out of 255 (about 35 percent opaque) lets the grid and the other
                 ' fill show through. Rated Cont uses 80 (about 31 percent).
@@ -683,21 +683,21 @@ ErrorHandler:
             With .Profile(1)
                 .YScale = 0
                 .NumSamples = 112
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wMedium
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Teal
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
                 .Label = "Req'd Peak"
             End With
             With .Profile(2)
                 .YScale = 0
                 .NumSamples = 6
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wNormal
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.MediumBlue
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
                 .FillEnabled = True
                 .FillColor = Color.FromArgb(80, 0, 128, 255)
                 .Label = "Rated Cont"
@@ -707,8 +707,8 @@ ErrorHandler:
                 .NumSamples = 1
                 ' With no line, this one-sample profile is drawn only as a size 4 marker, since a
                 ' single point has nothing to connect to.
-                .LineOption = LineOptions.loNoLine
-                .MarkerOption = LineOptions.loSolid
+                .LineOption = LineOptions.Off
+                .MarkerOption = LineOptions.On
                 .MarkerSize = 4
                 .MarkerFillColor = Color.Blue
                 .MarkerBorderColor = Color.Blue
@@ -717,7 +717,7 @@ ErrorHandler:
 
             With .Crosshairs
                 .Color = Color.MediumSlateBlue
-                .Width = WidthOptions.wMedium
+                .Width = WidthOptions.Medium
                 .HorizontalVisible = True
                 .VerticalVisible = True
                 .CoordsBackcolor = Color.Yellow
@@ -793,7 +793,7 @@ ErrorHandler:
 
             ' Format the background of the plot area and remove the border
             .Plot.BackColor = Color.LightGray
-            .Plot.Border.LineOption = LineOptions.loNoLine
+            .Plot.Border.LineOption = LineOptions.Off
 
             ' Show the legend with no border
             With .Legend
@@ -812,7 +812,7 @@ ErrorHandler:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Green
-                .Width = WidthOptions.wThick
+                .Width = WidthOptions.Thick
             End With
 
             ' Format the Y axis to white with a green grid line.
@@ -820,8 +820,8 @@ ErrorHandler:
             With .YAxis(0)
                 With .Grid
                     ' Turn on a solid grid line and make the color green.
-                    .LineOption = LineOptions.loSolid
-                    .LineStyle = StyleOptions.X1
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.Green
                 End With
 
@@ -842,8 +842,8 @@ ErrorHandler:
             ' Format the X scale to white with a green grid line.
             With .XAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.loSolid
-                    .LineStyle = StyleOptions.X1
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.Green
                 End With
 
@@ -863,33 +863,33 @@ ErrorHandler:
                 .XScale = 0
                 .NumSamples = 500
                 .Label = "Random 1"
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wThin
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thin
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Red
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
             End With
             With .Profile(1)
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 500
                 .Label = "Random 2"
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wThin
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thin
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Blue
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
             End With
             With .Profile(2)
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 500
                 .Label = "Random 3"
-                .LineOption = LineOptions.loSolid
-                .LineWidth = WidthOptions.wThin
-                .LineStyle = StyleOptions.X1
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thin
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Yellow
-                .MarkerOption = LineOptions.loNoLine
+                .MarkerOption = LineOptions.Off
             End With
 
             ' Removes data left by the previously shown sample so the trend starts empty before

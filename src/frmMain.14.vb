@@ -47,7 +47,7 @@ Partial Friend Class frmMain
 
             .BackColor = Color.MidnightBlue
             .Plot.BackColor = Color.LightGray
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.eOff
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
             ' Only this screen assigns YStacking and Trend.StartPosition, and it does not set
             ' NumXScales; the other two screens leave the first two unassigned.
@@ -74,12 +74,12 @@ Partial Friend Class frmMain
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Green
-                .Width = XYChartNETCtl.WidthOptions.w3px
+                .Width = XYChartNETCtl.WidthOptions.Thick
             End With
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eSelect
-                    .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Green
                 End With
                 With .Scale
@@ -87,7 +87,7 @@ Partial Friend Class frmMain
                     .LabelColor = Color.White
                     .TicksColor = Color.White
 
-                    .ScaleMode = XYChartNETCtl.ScaleModes.eManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 100
 
@@ -96,8 +96,8 @@ Partial Friend Class frmMain
             End With
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eSelect
-                    .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Green
                 End With
                 With .Scale
@@ -105,7 +105,7 @@ Partial Friend Class frmMain
                     .LabelColor = Color.White
                     .TicksColor = Color.White
 
-                    .ScaleMode = XYChartNETCtl.ScaleModes.eManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 100
 
@@ -114,8 +114,8 @@ Partial Friend Class frmMain
             End With
             With .YAxis(2)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eSelect
-                    .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Green
                 End With
                 With .Scale
@@ -123,7 +123,7 @@ Partial Friend Class frmMain
                     .LabelColor = Color.White
                     .TicksColor = Color.White
 
-                    .ScaleMode = XYChartNETCtl.ScaleModes.eManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 100
 
@@ -134,8 +134,8 @@ Partial Friend Class frmMain
             'Set up X Scale object
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eSelect
-                    .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Green
                 End With
                 With .Scale
@@ -156,11 +156,11 @@ Partial Friend Class frmMain
                 ' trace is five times the width of the window.
                 .NumSamples = 500
                 .Label = "Random 1"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w1px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Red
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Set up profile object with or profiles 2&3--------------------------
@@ -168,21 +168,21 @@ Partial Friend Class frmMain
                 .YScale = 1
                 .NumSamples = 500
                 .Label = "Random 2"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w1px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Blue
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
             With .Profile(2)
                 .YScale = 2
                 .NumSamples = 500
                 .Label = "Random 3"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w1px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Yellow
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
             'empty datapoints for startup
             .ClearChartData()
@@ -281,8 +281,8 @@ ErrHand:
 
             .BackColor = Color.SteelBlue
             .Plot.BackColor = Color.LightGray
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.eSelect
-            .Plot.Border.LineWidth = XYChartNETCtl.WidthOptions.w1px
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.On
+            .Plot.Border.LineWidth = XYChartNETCtl.WidthOptions.Thin
             .Plot.Border.LineColor = Color.Green
 
             With .Legend
@@ -297,7 +297,7 @@ ErrHand:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Green
-                .Width = XYChartNETCtl.WidthOptions.w3px
+                .Width = XYChartNETCtl.WidthOptions.Thick
             End With
 
             'Set up Y Scale object
@@ -305,8 +305,8 @@ ErrHand:
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eSelect
-                    .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Green
                 End With
                 With .Scale
@@ -318,7 +318,7 @@ ErrHand:
                     .LabelColor = Color.White
                     .TicksColor = Color.White
 
-                    .ScaleMode = XYChartNETCtl.ScaleModes.eManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     ' The 0 to 160 range is shared by all four temperature traces, since they all
                     ' map to this scale.
@@ -330,8 +330,8 @@ ErrHand:
             'Set up X Scale object
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eSelect
-                    .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Green
                 End With
                 With .Scale
@@ -348,13 +348,13 @@ ErrHand:
                 .YScale = 0
                 .NumSamples = 61
                 .Label = "Temp1 SP"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w2px
-                ' Setpoints are dashed (eDash1, eDash2) and measured values solid, so each SP/PV
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                ' Setpoints are dashed (Dash, DashDot) and measured values solid, so each SP/PV
                 ' pair can be told apart on the shared scale.
-                .LineStyle = XYChartNETCtl.StyleOptions.eDash1
+                .LineStyle = XYChartNETCtl.StyleOptions.Dash
                 .LineColor = Color.DarkRed
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Set up profile object with or profiles 2&3--------------------------
@@ -362,33 +362,33 @@ ErrHand:
                 .YScale = 0
                 .NumSamples = 61
                 .Label = "Temp1 PV"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w2px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Red
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             With .Profile(2)
                 .YScale = 0
                 .NumSamples = 61
                 .Label = "Temp2 SP"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w2px
-                .LineStyle = XYChartNETCtl.StyleOptions.eDash2
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.DashDot
                 .LineColor = Color.Navy
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             With .Profile(3)
                 .YScale = 0
                 .NumSamples = 61
                 .Label = "Temp2 PV"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w2px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Blue
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'empty datapoints for startup
@@ -437,8 +437,8 @@ ErrHand:
             .Trend.DisplayLength = 10
             .BackColor = Color.LightGray
             .Plot.BackColor = Color.White
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.eSelect
-            .Plot.Border.LineWidth = XYChartNETCtl.WidthOptions.w1px
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.On
+            .Plot.Border.LineWidth = XYChartNETCtl.WidthOptions.Thin
             .Plot.Border.LineColor = Color.DarkSlateGray
 
             With .Legend
@@ -455,13 +455,13 @@ ErrHand:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = XYChartNETCtl.WidthOptions.w3px
+                .Width = XYChartNETCtl.WidthOptions.Thick
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eSelect
-                    .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Silver
                 End With
                 With .Scale
@@ -469,7 +469,7 @@ ErrHand:
                     .LabelColor = Color.Red
                     .TicksColor = Color.Red
 
-                    .ScaleMode = XYChartNETCtl.ScaleModes.eManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 85
 
@@ -481,14 +481,14 @@ ErrHand:
                 With .Grid
                     ' Grid lines are off on scales 1 to 3, so only scale 0 and the X axis draw
                     ' grid lines behind traces of differing ranges.
-                    .LineOption = XYChartNETCtl.LineOptions.eOff
+                    .LineOption = XYChartNETCtl.LineOptions.Off
                 End With
                 With .Scale
                     .Label = "mm/s"
                     .LabelColor = Color.Navy
                     .TicksColor = Color.Navy
 
-                    .ScaleMode = XYChartNETCtl.ScaleModes.eManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     ' The only range on this screen that goes below zero, symmetric at ±55 so
                     ' velocity can be drawn in both directions.
                     .ScaleManualMin = -55
@@ -500,14 +500,14 @@ ErrHand:
 
             With .YAxis(2)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eOff
+                    .LineOption = XYChartNETCtl.LineOptions.Off
                 End With
                 With .Scale
                     .Label = "Pa"
                     .LabelColor = Color.Green
                     .TicksColor = Color.Green
 
-                    .ScaleMode = XYChartNETCtl.ScaleModes.eManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 2500
 
@@ -517,14 +517,14 @@ ErrHand:
 
             With .YAxis(3)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eOff
+                    .LineOption = XYChartNETCtl.LineOptions.Off
                 End With
                 With .Scale
                     .Label = "rpm"
                     .LabelColor = Color.Blue
                     .TicksColor = Color.Blue
 
-                    .ScaleMode = XYChartNETCtl.ScaleModes.eManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 200
 
@@ -534,8 +534,8 @@ ErrHand:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.eSelect
-                    .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Silver
                 End With
                 With .Scale
@@ -556,13 +556,13 @@ ErrHand:
                 .YScale = 0
                 .NumSamples = 5000
                 .Label = "Position PV"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
+                .LineOption = XYChartNETCtl.LineOptions.On
                 ' PV traces use 2 px lines and their SP partners 1 px, so each pair on a shared
                 ' scale is distinguished by width.
-                .LineWidth = XYChartNETCtl.WidthOptions.w2px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Red
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Position SP
@@ -570,11 +570,11 @@ ErrHand:
                 .YScale = 0
                 .NumSamples = 5000
                 .Label = "Position SP"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w1px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Maroon
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Velocity PV
@@ -582,11 +582,11 @@ ErrHand:
                 .YScale = 1
                 .NumSamples = 5000
                 .Label = "Velocity PV"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w2px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Blue
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Velocity SP
@@ -594,22 +594,22 @@ ErrHand:
                 .YScale = 1
                 .NumSamples = 5000
                 .Label = "Velocity SP"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w1px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Navy
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
             'Pressure PV
             With .Profile(4)
                 .YScale = 2
                 .NumSamples = 5000
                 .Label = "Pressure PV"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w2px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Lime
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Pressure SP
@@ -617,11 +617,11 @@ ErrHand:
                 .YScale = 2
                 .NumSamples = 5000
                 .Label = "Pressure SP"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w1px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Green
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Speed PV
@@ -629,11 +629,11 @@ ErrHand:
                 .YScale = 3
                 .NumSamples = 5000
                 .Label = "Speed PV"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w2px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.CornflowerBlue
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Speed SP
@@ -641,11 +641,11 @@ ErrHand:
                 .YScale = 3
                 .NumSamples = 5000
                 .Label = "Speed SP"
-                .LineOption = XYChartNETCtl.LineOptions.eSelect
-                .LineWidth = XYChartNETCtl.WidthOptions.w1px
-                .LineStyle = XYChartNETCtl.StyleOptions.eSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Teal
-                .MarkerOption = XYChartNETCtl.LineOptions.eOff
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'empty datapoints for startup

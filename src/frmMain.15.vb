@@ -51,8 +51,8 @@ Partial Class frmMain
            ' Background
            .BackColor = Color.Silver
            .Plot.BackColor = Color.WhiteSmoke
-           .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-           .Plot.Border.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wdNormal
+           .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+           .Plot.Border.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
            .Plot.Border.LineColor = Color.DimGray
 
            ' Legend
@@ -69,7 +69,7 @@ Partial Class frmMain
                .VerticalVisible = True
                .HorizontalVisible = False
                .CoordsBackcolor = Color.Yellow
-               .Width = XYChartNet.XYChartNETCtl.WidthOptions.wd2Points
+               .Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
            End With
 
            ' Y Scale 0
@@ -77,8 +77,8 @@ Partial Class frmMain
 
                ' Grid
                With .Grid
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                    .LineColor = Color.DimGray
                End With
 
@@ -87,7 +87,7 @@ Partial Class frmMain
                    .Label = ""
                    .LabelColor = Color.Black
                    .TicksColor = Color.Black
-                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.scFixed
+                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                    .ScaleManualMin = 0
                    .ScaleManualMax = 100
                    .Visible = True
@@ -98,8 +98,8 @@ Partial Class frmMain
 
                ' Grid
                With .Grid
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                    .LineColor = Color.DimGray
                End With
 
@@ -108,7 +108,7 @@ Partial Class frmMain
                    .Label = ""
                    .LabelColor = Color.Black
                    .TicksColor = Color.Black
-                   .FormatStyle = XYChartNet.XYChartNETCtl.FormatStyles.fsDateTime
+                   .FormatStyle = XYChartNet.XYChartNETCtl.FormatStyles.DateTime
                    .DateTimeFormat = "dd-MMM-yyyy  HH:mm:ss"
                    .TickLabelSpacing = 0.1
                    .Visible = True
@@ -123,22 +123,22 @@ Partial Class frmMain
                ' because the data array takes its row count from Profile(0).
                .NumSamples = 300
                .Label = "Profile 1"
-               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wd2Points
-               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                .LineColor = Color.Red
-               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
            End With
 
            With .Profile(1)
                .YScale = 0
                .NumSamples = 300
                .Label = "Profile 2"
-               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wd2Points
-               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                .LineColor = Color.Blue
-               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
            End With
 
            ' Generate data
@@ -266,7 +266,7 @@ ErrHandler:
            ' Background
            .BackColor = Color.MidnightBlue
            .Plot.BackColor = Color.Lavender
-           .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+           .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 
            ' Legend
            With .Legend
@@ -282,7 +282,7 @@ ErrHandler:
                .VerticalVisible = True
                .HorizontalVisible = False
                .CoordsBackcolor = Color.Green
-               .Width = XYChartNet.XYChartNETCtl.WidthOptions.wd3Points
+               .Width = XYChartNet.XYChartNETCtl.WidthOptions.Thick
            End With
 
            ' Y Scale 0 
@@ -290,8 +290,8 @@ ErrHandler:
 
                ' Grid
                With .Grid
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                    .LineColor = Color.Green
                End With
 
@@ -300,7 +300,7 @@ ErrHandler:
                    .Label = "Y0"
                    .LabelColor = Color.White
                    .TicksColor = Color.White
-                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.scFixed
+                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                    .ScaleManualMin = 0
                    .ScaleManualMax = 100
                    .Visible = True
@@ -314,7 +314,7 @@ ErrHandler:
                With .Grid
                    ' Only scale 0 draws grid lines. A second grid for the 0 to 1000 range would
                    ' not line up with the 0 to 100 one.
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                End With
 
                ' Scale
@@ -322,7 +322,7 @@ ErrHandler:
                    .Label = "Y1"
                    .LabelColor = Color.White
                    .TicksColor = Color.White
-                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.scFixed
+                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                    .ScaleManualMin = 0
                    .ScaleManualMax = 1000
                    .Visible = True
@@ -334,8 +334,8 @@ ErrHandler:
 
                ' Grid
                With .Grid
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                    .LineColor = Color.Green
                End With
 
@@ -354,7 +354,7 @@ ErrHandler:
 
                ' Grid
                With .Grid
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                End With
 
                ' Scale
@@ -373,11 +373,11 @@ ErrHandler:
                .XScale = 0
                .NumSamples = 500
                .Label = "Y0 & X0 "
-               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wd2Points
-               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                .LineColor = Color.Red
-               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
            End With
 
            With .Profile(1)
@@ -387,11 +387,11 @@ ErrHandler:
                .XScale = 1
                .NumSamples = 500
                .Label = "Y1 & X1 "
-               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wd2Points
-               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                .LineColor = Color.Blue
-               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
            End With
 
            ' Plot the data (if data is generated it must be connected to the ChartData property)
@@ -487,8 +487,8 @@ ErrHandler:
            ' Background
            .BackColor = Color.Silver
            .Plot.BackColor = Color.WhiteSmoke
-           .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-           .Plot.Border.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wdNormal
+           .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+           .Plot.Border.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
            .Plot.Border.LineColor = Color.DimGray
 
            ' Legend
@@ -505,7 +505,7 @@ ErrHandler:
                .VerticalVisible = True
                .HorizontalVisible = False
                .CoordsBackcolor = Color.Yellow
-               .Width = XYChartNet.XYChartNETCtl.WidthOptions.wd2Points
+               .Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
            End With
 
            ' Title
@@ -529,8 +529,8 @@ ErrHandler:
 
                ' Grid
                With .Grid
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                    .LineColor = Color.DarkGray
                End With
 
@@ -545,7 +545,7 @@ ErrHandler:
                    ' Chr(176) is the degree sign. Read as a .NET custom numeric format, "0.0#"
                    ' keeps one or two decimals: 22.75 shows as 22.75°C and 22 as 22.0°C.
                    .NumericFormat = "0.0#" & Chr(176) & "C"
-                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.scFixed
+                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                    .ScaleManualMin = 16
                    .ScaleManualMax = 26
                    .Visible = True
@@ -558,8 +558,8 @@ ErrHandler:
 
                ' Grid
                With .Grid
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                    .LineColor = Color.DarkGray
                End With
 
@@ -572,7 +572,7 @@ ErrHandler:
                    .LabelVerticalFont = fArial10BoldFont
                    .LabelVerticalColor = Color.Black
                    .NumericFormat = "On/Off"
-                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.scFixed
+                   .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                    ' The 0.05 margin on each side keeps the 0 and 1 levels of the on/off trace
                    ' off the plot edges, giving a span of 1.1.
                    .ScaleManualMin = -0.05
@@ -586,8 +586,8 @@ ErrHandler:
 
                ' Grid
                With .Grid
-                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+                   .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                   .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                    .LineColor = Color.DarkGray
                End With
 
@@ -596,7 +596,7 @@ ErrHandler:
                    .Label = ""
                    .LabelColor = Color.Black
                    .TicksColor = Color.Black
-                   .FormatStyle = XYChartNet.XYChartNETCtl.FormatStyles.fsDateTime
+                   .FormatStyle = XYChartNet.XYChartNETCtl.FormatStyles.DateTime
                    ' hh and tt give a 12-hour clock with an AM/PM designator, unlike the 24-hour
                    ' HH used in Display85.
                    .DateTimeFormat = "hh:mm:ss tt"
@@ -611,11 +611,11 @@ ErrHandler:
                .XScale = 0
                .NumSamples = 300
                .Label = "Temp"
-               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wd2Points
-               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                .LineColor = Color.Red
-               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
            End With
 
            With .Profile(1)
@@ -623,11 +623,11 @@ ErrHandler:
                .XScale = 0
                .NumSamples = 300
                .Label = "Fan"
-               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wd2Points
-               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsSolid
+               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                .LineColor = Color.Blue
-               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
            End With
 
            ' Profile Limit lines
@@ -638,11 +638,11 @@ ErrHandler:
                ' rows 0 and 1 after ChartData is assigned.
                .NumSamples = 2
                .Label = "Upper Limit"
-               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wdNormal
-               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsDashed
+               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
                .LineColor = Color.Maroon
-               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                ' Kept out of the legend, so only the Temp and Fan traces are listed.
                .DisplayInLegend = False
            End With
@@ -652,11 +652,11 @@ ErrHandler:
                .XScale = 0
                .NumSamples = 2
                .Label = "Lower Limit"
-               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.loOn
-               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.wdNormal
-               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.lsDashed
+               .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+               .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+               .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
                .LineColor = Color.Maroon
-               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.loOff
+               .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                .DisplayInLegend = False
            End With
 

@@ -38,7 +38,7 @@ Partial Friend Class frmMain
 
             .BackColor = Color.SlateBlue
             .Plot.BackColor = Color.Transparent
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lnNONE
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
             With .Gradient
                 .GradientOption = XYChartNETCtl.GradientOptions.gtTRANSVERSE
@@ -59,7 +59,7 @@ Partial Friend Class frmMain
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = XYChartNETCtl.WidthOptions.widthTHIN2
+                .Width = XYChartNETCtl.WidthOptions.Medium
             End With
 
             'get styles from YScale(0) and apply to all others.
@@ -69,7 +69,7 @@ Partial Friend Class frmMain
                     .LabelColor = Color.Maroon
                     .TicksColor = Color.Maroon
                     .TicksFont = fArial14BoldFont
-                    .ScaleMode = XYChartNETCtl.ScaleModes.modeMANUALmin_max
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 200
                     .Visible = True
@@ -93,11 +93,11 @@ Partial Friend Class frmMain
                 .XScale = 0
                 .NumSamples = 10
                 .Label = "Profile 0"
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                .LineWidth = XYChartNETCtl.WidthOptions.widthTHIN2
-                .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Maroon
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNONE
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
 
                 .SplineTension = 0
             End With
@@ -107,11 +107,11 @@ Partial Friend Class frmMain
                 .XScale = 0
                 .NumSamples = 10
                 .Label = "Profile 1"
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                .LineWidth = XYChartNETCtl.WidthOptions.widthTHIN2
-                .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.DarkBlue
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNONE
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
 
                 .SplineTension = 0.5!
             End With
@@ -121,11 +121,11 @@ Partial Friend Class frmMain
                 .XScale = 0
                 .NumSamples = 10
                 .Label = "Profile 2"
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                .LineWidth = XYChartNETCtl.WidthOptions.widthTHIN2
-                .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.DarkGreen
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNONE
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
 
                 .SplineTension = 1
             End With
@@ -197,7 +197,7 @@ ErrorHandler:
 
             .BackColor = Color.SlateBlue
             .Plot.BackColor = Color.Transparent
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lnNONE
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
             With .Gradient
                 .GradientOption = XYChartNETCtl.GradientOptions.gtTRANSVERSE
@@ -227,21 +227,21 @@ ErrorHandler:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = XYChartNETCtl.WidthOptions.widthTHIN2
+                .Width = XYChartNETCtl.WidthOptions.Medium
             End With
 
             'get styles from YScale(0) and apply to all others.
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                    .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Maroon
                 End With
                 With .Scale
                     .LabelColor = Color.Maroon
                     .TicksColor = Color.Maroon
                     .TicksFont = fArial10BoldFont
-                    .ScaleMode = XYChartNETCtl.ScaleModes.modeMANUALmin_max
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 200
                     .Visible = True
@@ -250,15 +250,15 @@ ErrorHandler:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                    .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.DarkBlue
                 End With
                 With .Scale
                     .LabelColor = Color.DarkBlue
                     .TicksColor = Color.DarkBlue
                     .TicksFont = fArial10BoldFont
-                    .ScaleMode = XYChartNETCtl.ScaleModes.modeMANUALmin_max
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 200
                     .Visible = True
@@ -269,8 +269,8 @@ ErrorHandler:
             With .XAxis(0)
                 'define the XScale gridlines
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                    .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.Maroon
                 End With
                 With .Scale
@@ -287,11 +287,11 @@ ErrorHandler:
                 .XScale = 0
                 .NumSamples = 30
                 .Label = "Profile 0"
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                .LineWidth = XYChartNETCtl.WidthOptions.widthTHIN3
-                .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thick
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.Maroon
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNONE
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
 
                 .FillEnabled = True
                 .FillColor = Color.Salmon
@@ -303,11 +303,11 @@ ErrorHandler:
                 .XScale = 0
                 .NumSamples = 30
                 .Label = "Profile 1"
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                .LineWidth = XYChartNETCtl.WidthOptions.widthTHIN3
-                .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thick
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = Color.DarkBlue
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNONE
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
 
                 .FillEnabled = True
                 .FillColor = Color.LightSteelBlue
@@ -369,11 +369,11 @@ ErrorHandler:
             .ZoomWindowColor = Color.Yellow
             .BackColor = Color.Black
             .Plot.Transparent = True
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lnNONE
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
             .Toolbar.Visible = True
             .Toolbar.BackColor = Color.LightSteelBlue
-            .Toolbar.Dock = XYChartNETCtl.PositionOptions.poLEFT
+            .Toolbar.Dock = XYChartNETCtl.PositionOptions.Left
 
             .Legend.Visible = True
             .Legend.BorderVisible = False
@@ -382,20 +382,20 @@ ErrorHandler:
             With .Crosshairs
                 .YCoordInLegend = True
                 .Color = Color.Yellow
-                .Width = XYChartNETCtl.WidthOptions.widthTHIN2
+                .Width = XYChartNETCtl.WidthOptions.Medium
                 .CoordsBackcolor = Color.Brown
                 .HorizontalVisible = False
                 .VerticalVisible = True
             End With
 
             With .XAxis(0).Grid
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
+                .LineOption = XYChartNETCtl.LineOptions.On
                 ' The constant serves here as each RGB component, giving the gray (45, 45, 45); it
                 ' must stay within 0 to 255 or FromArgb throws.
                 .LineColor = Color.FromArgb(cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX)
             End With
             With .YAxis(0).Grid
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
+                .LineOption = XYChartNETCtl.LineOptions.On
                 .LineColor = Color.FromArgb(cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX)
             End With
 
@@ -416,10 +416,10 @@ ErrorHandler:
                 .Label = "SINE"
                 .YScale = 0
                 .NumSamples = 73
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                .LineWidth = XYChartNETCtl.WidthOptions.widthTHIN3
-                .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNONE
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thick
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .LineColor = Color.Blue
             End With
 
@@ -427,10 +427,10 @@ ErrorHandler:
                 .Label = "COSINE"
                 .YScale = 0
                 .NumSamples = 73
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                .LineWidth = XYChartNETCtl.WidthOptions.widthTHIN3
-                .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNONE
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thick
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .LineColor = Color.Red
             End With
 
@@ -485,12 +485,12 @@ ErrorHandler:
 
             .BackColor = Color.FromArgb(153, 179, 204)
             .Plot.Transparent = True
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lnAUTO
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.On
             .Plot.Border.LineColor = Color.Gray
 
             .Toolbar.Visible = True
             .Toolbar.BackColor = Color.LightSteelBlue
-            .Toolbar.Dock = XYChartNETCtl.PositionOptions.poTOP
+            .Toolbar.Dock = XYChartNETCtl.PositionOptions.Top
 
             'don't display legend
             .Legend.Visible = False
@@ -502,18 +502,18 @@ ErrorHandler:
             With .Crosshairs
                 .YCoordInLegend = True
                 .Color = Color.Salmon
-                .Width = XYChartNETCtl.WidthOptions.widthTHIN2
+                .Width = XYChartNETCtl.WidthOptions.Medium
                 .CoordsBackcolor = Color.Salmon
                 .HorizontalVisible = True
                 .VerticalVisible = True
             End With
 
             With .XAxis(0).Grid
-                .LineOption = XYChartNETCtl.LineOptions.lnNONE
+                .LineOption = XYChartNETCtl.LineOptions.Off
                 .LineColor = Color.FromArgb(210, 210, 210)
             End With
             With .YAxis(0).Grid
-                .LineOption = XYChartNETCtl.LineOptions.lnNONE
+                .LineOption = XYChartNETCtl.LineOptions.Off
                 .LineColor = Color.FromArgb(210, 210, 210)
             End With
 
@@ -522,7 +522,7 @@ ErrorHandler:
                 .Label = "[km]"
                 .LabelColor = Color.Black
                 .TicksColor = Color.Black
-                .ScaleMode = XYChartNETCtl.ScaleModes.modeMANUALmin_max
+                .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                 .ScaleManualMin = 0
                 .ScaleManualMax = 6000
             End With
@@ -532,7 +532,7 @@ ErrorHandler:
                 .Label = "[km]"
                 .LabelColor = Color.Black
                 .TicksColor = Color.Black
-                .ScaleMode = XYChartNETCtl.ScaleModes.modeMANUALmin_max
+                .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                 .ScaleManualMin = 0
                 .ScaleManualMax = 4688
             End With
@@ -591,7 +591,7 @@ ErrorHandler:
             .BackColor = Color.Black
             With .Plot
                 .BackColor = Color.Black
-                .Border.LineOption = XYChartNETCtl.LineOptions.lnNONE
+                .Border.LineOption = XYChartNETCtl.LineOptions.Off
             End With
 
             With .Legend
@@ -603,7 +603,7 @@ ErrorHandler:
             With .Crosshairs
                 .Color = Color.Lime
                 .CoordsBackcolor = Color.DarkSlateBlue
-                .Width = XYChartNETCtl.WidthOptions.widthTHIN2
+                .Width = XYChartNETCtl.WidthOptions.Medium
                 .HorizontalVisible = False
                 .VerticalVisible = True
                 .YCoordInLegend = True
@@ -617,14 +617,14 @@ ErrorHandler:
             'get styles from XScale(0) and apply to all others.
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnAUTO
+                    .LineOption = XYChartNETCtl.LineOptions.On
                     .LineColor = Color.DarkGreen
                 End With
                 With .Scale
                     .Label = ""
                     .TicksColor = Color.White
                     .LabelColor = Color.White
-                    .ScaleMode = XYChartNETCtl.ScaleModes.modeMANUALmin_max
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     ' The fixed maximum equals the sample count, which covers the last X value of
                     ' 999,999.
@@ -636,7 +636,7 @@ ErrorHandler:
             'get styles from YScale(0) and apply to all others.
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnAUTO
+                    .LineOption = XYChartNETCtl.LineOptions.On
                     .LineColor = Color.DarkGreen
                 End With
                 With .Scale
@@ -651,10 +651,10 @@ ErrorHandler:
             With .Profile(0)
                 .YScale = 0
                 .NumSamples = 1000000
-                .LineOption = XYChartNETCtl.LineOptions.lnAUTO
-                .LineWidth = XYChartNETCtl.WidthOptions.widthTHIN1
-                .LineStyle = XYChartNETCtl.StyleOptions.styleSOLID
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNONE
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .LineColor = Color.Blue
                 .Label = "Random"
                 ' Only when bSetSampleStep is true is SampleStep set to 1 and the combo box shown;

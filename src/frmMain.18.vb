@@ -44,7 +44,7 @@ Partial Friend Class frmMain
 
             With .Plot
                 .BackColor = Color.Lavender
-                .Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.xyNoLine
+                .Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
             End With
 
             With .Legend
@@ -56,7 +56,7 @@ Partial Friend Class frmMain
             With .Crosshairs
                 .Color = Color.Black
                 .CoordsBackcolor = Color.Green
-                .Width = XYChartNet.XYChartNETCtl.WidthOptions.xyVeryThin2
+                .Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
                 .HorizontalVisible = False
                 .VerticalVisible = True
                 .YCoordInLegend = True
@@ -69,7 +69,7 @@ Partial Friend Class frmMain
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = Color.Green
                 End With
 
@@ -83,7 +83,7 @@ Partial Friend Class frmMain
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.xySolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineColor = Color.Green
                 End With
 
@@ -104,14 +104,14 @@ Partial Friend Class frmMain
                 .NumSamples = 30
                 .Label = "Profile 0"
 
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.xySolid
-                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.xyVeryThin1
-                .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
+                .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dot
                 .LineColor = Color.Maroon
 
                 'Add a circle to the profile
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                .MarkerStyle = XYChartNet.XYChartNETCtl.MarkerStyleOptions.xyCircleMarker
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                .MarkerStyle = XYChartNet.XYChartNETCtl.MarkerStyleOptions.Circle
                 .MarkerSize = 4
                 .MarkerFillColor = Color.Maroon
                 .MarkerBorderColor = Color.Maroon
@@ -237,11 +237,11 @@ ErrorHandler:
 
             ' A transparent plot lets the shaded gradient set below show through the plot area.
             .Plot.BackColor = Color.Transparent
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.xyNoLine
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 
             With .Gradient
                 .GradientOption = XYChartNet.XYChartNETCtl.GradientOptions.xyShade
-                .Orientation = XYChartNet.XYChartNETCtl.OrientationOptions.xyHorz
+                .Orientation = XYChartNet.XYChartNETCtl.OrientationOptions.Horizontal
                 .StartColor = Color.LightSteelBlue
                 .EndColor = Color.SteelBlue
             End With
@@ -268,13 +268,13 @@ ErrorHandler:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = XYChartNet.XYChartNETCtl.WidthOptions.xyVeryThin2
+                .Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Maroon
                 End With
 
@@ -284,7 +284,7 @@ ErrorHandler:
                     .TicksFont = fArial14BoldFont
                     ' The manual range holds the axis at 0 to 200 whatever the data. Profile 0's Y
                     ' values, 25 to just under 175, stay inside it.
-                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.xyManualMinMax
+                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 200
                     .Visible = True
@@ -293,8 +293,8 @@ ErrorHandler:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.DarkBlue
                 End With
 
@@ -304,7 +304,7 @@ ErrorHandler:
                     .TicksFont = fArial10BoldFont
                     ' Fixed at 0 to 1000. Profile 1's Y values, 75 to just under 975, stay inside
                     ' it.
-                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.xyManualMinMax
+                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 1000
                     .Visible = True
@@ -313,8 +313,8 @@ ErrorHandler:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Maroon
                 End With
 
@@ -329,8 +329,8 @@ ErrorHandler:
 
             With .XAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.DarkBlue
                 End With
 
@@ -350,12 +350,12 @@ ErrorHandler:
                 .NumSamples = 30
                 .Label = "Profile 1"
 
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.xyVeryThick
-                .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thickest
+                .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                 .LineColor = Color.Maroon
 
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.xyNoLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 
             End With
             With .Profile(1)
@@ -369,12 +369,12 @@ ErrorHandler:
                 .NumSamples = 30
                 .Label = "Profile 2"
 
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.xySolid
-                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.xyVeryThick
-                .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thickest
+                .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dot
                 .LineColor = Color.DarkBlue
 
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.xyNoLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
             End With
 
             ' Two profiles give four columns: 0 and 1 are profile 0's X and Y, and 2 and 3 are
@@ -475,11 +475,11 @@ ErrorHandler:
             .BackColor = Color.SlateBlue
 
             .Plot.BackColor = Color.Transparent
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.xyNoLine
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 
             With .Gradient
                 .GradientOption = XYChartNet.XYChartNETCtl.GradientOptions.xyShade
-                .Orientation = XYChartNet.XYChartNETCtl.OrientationOptions.xyHorz
+                .Orientation = XYChartNet.XYChartNETCtl.OrientationOptions.Horizontal
                 .StartColor = Color.LightSteelBlue
                 .EndColor = Color.SteelBlue
             End With
@@ -506,13 +506,13 @@ ErrorHandler:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = XYChartNet.XYChartNETCtl.WidthOptions.xyVeryThin2
+                .Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Maroon
                 End With
 
@@ -521,7 +521,7 @@ ErrorHandler:
                     .TicksColor = Color.Maroon
                     .TicksFont = fArial14BoldFont
                     ' Fixed at 0 to 200. The data generated below stays between 25 and 175.
-                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.xyManualMinMax
+                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 200
                     .Visible = True
@@ -530,8 +530,8 @@ ErrorHandler:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.DarkBlue
                 End With
 
@@ -540,7 +540,7 @@ ErrorHandler:
                     .TicksColor = Color.DarkBlue
                     .TicksFont = fArial10BoldFont
                     ' Fixed at 0 to 1000. The data generated below stays between 75 and 975.
-                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.xyManualMinMax
+                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 1000
                     .Visible = True
@@ -549,8 +549,8 @@ ErrorHandler:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Maroon
                 End With
 
@@ -565,8 +565,8 @@ ErrorHandler:
 
             With .XAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.DarkBlue
                 End With
 
@@ -586,12 +586,12 @@ ErrorHandler:
                 .NumSamples = 30
                 .Label = "Profile 1"
 
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.xyVeryThick
-                .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thickest
+                .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                 .LineColor = Color.Maroon
 
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.xyNoLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 
             End With
             With .Profile(1)
@@ -603,12 +603,12 @@ ErrorHandler:
                 .NumSamples = 30
                 .Label = "Profile 2"
 
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.xySolid
-                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.xyVeryThick
-                .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.xyDotLineStyle
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thickest
+                .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dot
                 .LineColor = Color.DarkBlue
 
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.xyNoLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
             End With
 
             ' Columns 0 and 1 are profile 0's X and Y, and columns 2 and 3 are profile 1's X and

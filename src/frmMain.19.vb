@@ -28,7 +28,7 @@ Partial Friend Class frmMain
             .BackColor = System.Drawing.Color.DarkSlateGray
 
             .Plot.BackColor = System.Drawing.Color.DarkSlateGray
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 
 
             With .Legend
@@ -43,13 +43,13 @@ Partial Friend Class frmMain
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = System.Drawing.Color.DarkSlateBlue
-                .Width = XYChartNet.XYChartNETCtl.WidthOptions.Two
+                .Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.ShortDash
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -66,8 +66,8 @@ Partial Friend Class frmMain
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.ShortDash
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -94,11 +94,11 @@ Partial Friend Class frmMain
                 ' the points in Data068 are evenly spaced.
                 .NumSamples = 288
                 .Label = "Demand"
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Three
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thick
                 .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Red
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .FillEnabled = True
                 ' The green channel is the constant equal to 128, so changing that constant also
                 ' changes this fill color. Alpha 190 leaves the fill partly see-through.
@@ -129,7 +129,7 @@ Partial Friend Class frmMain
                     .Visible = True
                     .LineColor = System.Drawing.Color.FromArgb(255, 168, 0)
                     .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
-                    .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Two
+                    .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
                     With .Fill
                         .Visible = True
                         ' The blue channel is the constant equal to 92, so changing that constant
@@ -163,7 +163,7 @@ Partial Friend Class frmMain
                     .Visible = True
                     .LineColor = System.Drawing.Color.FromArgb(255, 168, 0)
                     .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
-                    .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Two
+                    .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
                     With .Fill
                         .Visible = True
                         .SolidColor = Color.FromArgb(64, 254, 255, cTV_CHILD2_NODE_INTERPOLATION_IDX)
@@ -404,7 +404,7 @@ ErrHandler:
             .Scrollbars.HorizontalVisible = False
             .BackColor = System.Drawing.Color.LightSteelBlue
             .Plot.BackColor = System.Drawing.Color.Transparent
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
             .YStacking = True
             ' Two stacks with one Y scale each. The height percentages below add up to 100.
             .NumYStacks = 2
@@ -425,7 +425,7 @@ ErrHandler:
                 .VerticalVisible = True
                 .HorizontalVisible = True
                 .CoordsBackcolor = System.Drawing.Color.Yellow
-                .Width = XYChartNet.XYChartNETCtl.WidthOptions.Two
+                .Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
             End With
 
             With .Toolbar.Buttons
@@ -448,8 +448,8 @@ ErrHandler:
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.ShortDash
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = System.Drawing.Color.Maroon
                 End With
                 With .Scale
@@ -474,8 +474,8 @@ ErrHandler:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.ShortDash
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = System.Drawing.Color.DarkBlue
                 End With
                 With .Scale
@@ -497,8 +497,8 @@ ErrHandler:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.ShortDash
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = System.Drawing.Color.Maroon
                 End With
                 With .Scale
@@ -507,16 +507,16 @@ ErrHandler:
                     .LabelFont = fArial10BoldFont
                     .TicksColor = System.Drawing.Color.Maroon
                     .TicksFont = fArial10BoldFont
-                    ' X scale 0 sits at the Max position, while XAxis(1) sets no position here.
-                    .Position = XYChartNet.XYChartNETCtl.ScalePositionOptions.Max
+                    ' X scale 0 sits at the top, while XAxis(1) sets no position here.
+                    .Position = XYChartNet.XYChartNETCtl.ScalePositionOptions.Top
                     .Visible = True
                 End With
             End With
 
             With .XAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.ShortDash
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = System.Drawing.Color.DarkBlue
                 End With
                 With .Scale
@@ -534,22 +534,22 @@ ErrHandler:
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 30
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Three
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thick
                 .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Maroon
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
             End With
             With .Profile(1)
                 .Label = sProfile1Label
                 .YScale = 1
                 .XScale = 1
                 .NumSamples = 30
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Major
-                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Three
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thick
                 .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.DarkBlue
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
             End With
 
             ' Data holds one X column and one Y column per profile, so columns 2p and 2p+1 belong

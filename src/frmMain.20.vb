@@ -170,12 +170,12 @@ Partial Friend Class frmMain
             .Gradient.EndColor = Color.SteelBlue
             .Gradient.Orientation = OrientationOptions.TopLeft
             .Plot.Border.LineWidth = WidthOptions.Thickest
-            .Plot.Border.LineOption = LineOptions.SolidLine
+            .Plot.Border.LineOption = LineOptions.On
             .Plot.Border.LineColor = Color.Black
 
-            .XAxis(0).Grid.LineOption = LineOptions.NoLine
+            .XAxis(0).Grid.LineOption = LineOptions.Off
             .XAxis(0).Grid.LineColor = Color.Green
-            .YAxis(0).Grid.LineOption = LineOptions.NoLine
+            .YAxis(0).Grid.LineOption = LineOptions.Off
             .YAxis(0).Grid.LineColor = Color.Green
 
             .XAxis(0).Scale.LabelColor = Color.Black
@@ -199,8 +199,8 @@ Partial Friend Class frmMain
                 .YScale = 0
                 ' Must equal the 8 rows of Rec1.
                 .NumSamples = 8
-                .MarkerOption = LineOptions.NoLine
-                .LineOption = LineOptions.NoLine
+                .MarkerOption = LineOptions.Off
+                .LineOption = LineOptions.Off
                 .ChartFeatureType = ChartFeatureOptions.Recession
                 .FillEnabled = True
                 .FillColor = Color.Red
@@ -214,7 +214,7 @@ Partial Friend Class frmMain
                 ' Must equal the 27 rows of Rec2.
                 .NumSamples = 27
                 .LineColor = Color.Blue
-                .MarkerOption = LineOptions.NoLine
+                .MarkerOption = LineOptions.Off
                 .DisplayInLegend = True
             End With
 
@@ -224,7 +224,7 @@ Partial Friend Class frmMain
                 ' The constant is 17, which equals the 17 rows of Rec3.
                 .NumSamples = cTV_CHILD7_NODE_LINES_IDX
                 .LineColor = Color.Green
-                .MarkerOption = LineOptions.NoLine
+                .MarkerOption = LineOptions.Off
                 .DisplayInLegend = True
             End With
 
@@ -316,7 +316,7 @@ Display161_Error:
             .ZoomWindowColor = Color.DarkGreen
             .BackColor = Color.White
             .Plot.BackColor = Color.White
-            .Plot.Border.LineOption = LineOptions.NoLine
+            .Plot.Border.LineOption = LineOptions.Off
             With .Legend
                 .Visible = True
                 .BorderVisible = False
@@ -334,7 +334,7 @@ Display161_Error:
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.CustomLine
                     .LineColor = Color.LightGray
                 End With
@@ -350,7 +350,7 @@ Display161_Error:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.CustomLine
                     .LineColor = Color.LightGray
                 End With
@@ -368,7 +368,7 @@ Display161_Error:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     .LineStyle = StyleOptions.CustomLine
                     .LineColor = Color.LightGray
                 End With
@@ -420,9 +420,9 @@ Display161_Error:
             .Profile(1).YScale = 1
             .Profile(1).NumSamples = 10
             .Profile(1).Label = "Volume"
-            .Profile(1).LineOption = LineOptions.SolidLine
-            .Profile(1).MarkerOption = LineOptions.SolidLine
-            .Profile(1).ChartFeatureType = ChartFeatureOptions.BarSimple
+            .Profile(1).LineOption = LineOptions.On
+            .Profile(1).MarkerOption = LineOptions.On
+            .Profile(1).ChartFeatureType = ChartFeatureOptions.Bar
             .Profile(1).BarReference = 0
             .Profile(1).BarBorderColor = Color.CadetBlue
             .Profile(1).BarFillColor = Color.LightBlue

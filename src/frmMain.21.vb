@@ -59,9 +59,9 @@ Partial Friend Class frmMain
                 .BackColor = Color.White
 
                 With .Border
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-                    .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W2
+                    .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Medium
                     .LineColor = Color.DarkSlateGray
                 End With
             End With
@@ -81,7 +81,7 @@ Partial Friend Class frmMain
             With .Crosshairs
                 .Color = Color.Red
                 .CoordsBackcolor = Color.Yellow
-                .Width = XYChartNET.XYChartNETCtl.WidthOptions.W2
+                .Width = XYChartNET.XYChartNETCtl.WidthOptions.Medium
                 .HorizontalVisible = True
                 .VerticalVisible = True
                 ' The Y coordinate at the crosshair is also shown in the legend.
@@ -112,7 +112,7 @@ Partial Friend Class frmMain
             '----------------------------------
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.MediumBlue
                 End With
@@ -133,7 +133,7 @@ Partial Friend Class frmMain
             '----------------------------------
             With .XAxis(1)
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = Color.Black
                 End With
@@ -155,7 +155,7 @@ Partial Friend Class frmMain
             With .YAxis(0)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.MediumBlue
                 End With
@@ -180,7 +180,7 @@ Partial Friend Class frmMain
             With .YAxis(1)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = Color.MediumBlue
                 End With
@@ -202,7 +202,7 @@ Partial Friend Class frmMain
             With .YAxis(2)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = Color.MediumBlue
                 End With
@@ -225,7 +225,7 @@ Partial Friend Class frmMain
             With .YAxis(3)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = Color.MediumBlue
                 End With
@@ -248,7 +248,7 @@ Partial Friend Class frmMain
             With .YAxis(4)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = Color.MediumBlue
                 End With
@@ -276,10 +276,10 @@ Partial Friend Class frmMain
                     .YScale = 0
                     .NumSamples = 2
                     .Label = "Profile" & sProfile
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
-                    .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W1
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                    .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-                    .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionNone
+                    .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
                     ' Rnd returns values from 0 up to but not including 1, so each channel lies in
                     ' 0 to 255. FromOle converts the Win32 RGB value to a Color.
                     .LineColor = ColorTranslator.FromOle(RGB(255 * Rnd(), 255 * Rnd(), 255 * Rnd()))
@@ -450,10 +450,10 @@ ErrHandler:
                 .BackColor = Color.White
 
                 With .Border
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-                    ' The border here is W1, half the W2 width of the side-by-side example.
-                    .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W1
+                    ' The border here is Thin, half the Medium width of the side-by-side example.
+                    .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
                     .LineColor = Color.DarkSlateGray
                 End With
             End With
@@ -485,7 +485,7 @@ ErrHandler:
             With .Crosshairs
                 .Color = Color.Red
                 .CoordsBackcolor = Color.Yellow
-                .Width = XYChartNET.XYChartNETCtl.WidthOptions.W2
+                .Width = XYChartNET.XYChartNETCtl.WidthOptions.Medium
                 .HorizontalVisible = True
                 .VerticalVisible = True
                 .YCoordInLegend = True
@@ -514,7 +514,7 @@ ErrHandler:
             '----------------------------------
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.MediumBlue
                 End With
@@ -534,7 +534,7 @@ ErrHandler:
             '----------------------------------
             With .XAxis(1)
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dash
                     .LineColor = Color.Black
                 End With
@@ -555,7 +555,7 @@ ErrHandler:
             With .YAxis(0)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.MediumBlue
                 End With
@@ -579,7 +579,7 @@ ErrHandler:
             With .YAxis(1)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                     ' Unlike Display201, the grids on Y1-Y4 are solid, since each scale is drawn
                     ' in its own stack.
@@ -603,7 +603,7 @@ ErrHandler:
             With .YAxis(2)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.MediumBlue
                 End With
@@ -626,7 +626,7 @@ ErrHandler:
             With .YAxis(3)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.MediumBlue
                 End With
@@ -649,7 +649,7 @@ ErrHandler:
             With .YAxis(4)
                 'Grid Properties
                 With .Grid
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = Color.MediumBlue
                 End With
@@ -676,10 +676,10 @@ ErrHandler:
                     .YScale = 0
                     .NumSamples = 2
                     .Label = "Profile" & sProfile
-                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionSolid
-                    .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W1
+                    .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                    .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
                     .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-                    .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineOptionNone
+                    .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
                     ' Each channel is a random value from 0 to 255, so the colours change on every
                     ' call.
                     .LineColor = ColorTranslator.FromOle(RGB(255 * Rnd(), 255 * Rnd(), 255 * Rnd()))

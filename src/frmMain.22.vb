@@ -48,9 +48,9 @@ Partial Friend Class frmMain
 
                 '*** Border
                 With .Border
-                    .LineOption = LineOptions.SolidLine
-                    .LineStyle = StyleOptions.Style1
-                    .LineWidth = WidthOptions.Width2
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
+                    .LineWidth = WidthOptions.Medium
                     .LineColor = Color.DarkSlateGray
                 End With
             End With
@@ -76,7 +76,7 @@ Partial Friend Class frmMain
                 .CoordsBackcolor = Color.Yellow
 
                 '*** Width of lines
-                .Width = WidthOptions.Width2
+                .Width = WidthOptions.Medium
 
                 '*** Horizontal crosshair visibility
                 .HorizontalVisible = True
@@ -112,9 +112,9 @@ Partial Friend Class frmMain
                 '*** X0 Grid
                 With .Grid
                     '*** Line type
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     '*** Line style
-                    .LineStyle = StyleOptions.Style1
+                    .LineStyle = StyleOptions.Solid
                     '*** Color of line
                     .LineColor = Color.MediumBlue
                 End With
@@ -128,7 +128,7 @@ Partial Friend Class frmMain
                     '*** Color of axis label
                     .LabelColor = Color.Black
                     '*** 1 = manual scale
-                    .ScaleMode = ScaleModes.ManualScale
+                    .ScaleMode = ScaleModes.Manual
 
                     '*** Set scale allocation
                     .ScaleManualMin = -1
@@ -144,9 +144,9 @@ Partial Friend Class frmMain
                 '*** X1 Grid
                 With .Grid
                     '*** Line type
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     '*** Line style
-                    .LineStyle = StyleOptions.Style3
+                    .LineStyle = StyleOptions.Dot
                     '*** Color of line
                     .LineColor = Color.Black
                 End With
@@ -160,7 +160,7 @@ Partial Friend Class frmMain
                     '*** Color of axis label
                     .LabelColor = Color.Black
                     '*** 1 = manual scale
-                    .ScaleMode = ScaleModes.ManualScale
+                    .ScaleMode = ScaleModes.Manual
 
                     '*** Set scale allocation
                     .ScaleManualMin = -2
@@ -178,9 +178,9 @@ Partial Friend Class frmMain
                 '*** Y0 Grid
                 With .Grid
                     '*** Line type
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     '*** Line style
-                    .LineStyle = StyleOptions.Style1
+                    .LineStyle = StyleOptions.Solid
                     '*** Color of line
                     .LineColor = Color.MediumBlue
                 End With
@@ -200,7 +200,7 @@ Partial Friend Class frmMain
                     .LabelVerticalColor = Color.MediumBlue
 
                     '*** 1 = manual scale
-                    .ScaleMode = ScaleModes.ManualScale
+                    .ScaleMode = ScaleModes.Manual
 
                     '*** Set scale allocation
                     .ScaleManualMin = -1
@@ -214,9 +214,9 @@ Partial Friend Class frmMain
                 '*** Y1 Grid
                 With .Grid
                     '*** Line type
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     '*** Line style
-                    .LineStyle = StyleOptions.Style3
+                    .LineStyle = StyleOptions.Dot
                     '*** Color of line
                     .LineColor = Color.MediumBlue
                 End With
@@ -237,7 +237,7 @@ Partial Friend Class frmMain
                     .LabelVerticalColor = Color.MediumVioletRed
 
                     '*** 1 = manual scale
-                    .ScaleMode = ScaleModes.ManualScale
+                    .ScaleMode = ScaleModes.Manual
 
                     '*** Set scale allocation
                     .ScaleManualMin = -2
@@ -251,9 +251,9 @@ Partial Friend Class frmMain
                 '*** Y2 Grid
                 With .Grid
                     '*** Line type
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     '*** Line style
-                    .LineStyle = StyleOptions.Style3
+                    .LineStyle = StyleOptions.Dot
                     '*** Color of line
                     .LineColor = Color.MediumBlue
                 End With
@@ -274,7 +274,7 @@ Partial Friend Class frmMain
                     .LabelVerticalColor = Color.Teal
 
                     '*** 1 = manual scale
-                    .ScaleMode = ScaleModes.ManualScale
+                    .ScaleMode = ScaleModes.Manual
 
                     '*** Set scale allocation
                     .ScaleManualMin = -3
@@ -291,9 +291,9 @@ Partial Friend Class frmMain
                 '*** Y3 Grid
                 With .Grid
                     '*** Line type
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
                     '*** Line style
-                    .LineStyle = StyleOptions.Style3
+                    .LineStyle = StyleOptions.Dot
                     '*** Color of line
                     .LineColor = Color.MediumBlue
                 End With
@@ -313,7 +313,7 @@ Partial Friend Class frmMain
                     .LabelVerticalColor = Color.Purple
 
                     '*** 1 = manual scale
-                    .ScaleMode = ScaleModes.ManualScale
+                    .ScaleMode = ScaleModes.Manual
 
                     '*** Set scale allocation
                     .ScaleManualMin = -4
@@ -335,16 +335,16 @@ Partial Friend Class frmMain
                     .Label = "Profile" & CStr(i)
 
                     '*** Line type
-                    .LineOption = LineOptions.SolidLine
+                    .LineOption = LineOptions.On
 
                     '*** Width of profile
-                    .LineWidth = WidthOptions.Width1
+                    .LineWidth = WidthOptions.Thin
 
                     '*** Style of profile
-                    .LineStyle = StyleOptions.Style1
+                    .LineStyle = StyleOptions.Solid
 
                     '*** Marker option
-                    .MarkerOption = LineOptions.NoLine
+                    .MarkerOption = LineOptions.Off
 
                     '*** Line color
                     .LineColor = ColorTranslator.FromOle(RGB(255 * Rnd(), 255 * Rnd(), 255 * Rnd()))

@@ -24,7 +24,7 @@ Partial Friend Class frmMain
                         .Legend.Position = XYChartNETCtl.RLPositionOptions.Right
                     Case 5 To 9 'yscale
                         ' List index 7 selects YAxis(2).
-                        .YAxis(LBObjects.SelectedIndex - 5).Scale.Position = XYChartNETCtl.ScalePositionOptions.RightOfAxis
+                        .YAxis(LBObjects.SelectedIndex - 5).Scale.Position = XYChartNETCtl.ScalePositionOptions.Right
                     Case 3, 4 'x scales   have no y (12 o clock) scales
                         'this can never happen
                 End Select
@@ -54,7 +54,7 @@ ErrorHandler:
                         .Toolbar.Dock = XYChartNETCtl.PositionOptions.Bottom
                     Case 3 To 4 'x scales
                         ' List index 4 selects XAxis(1).
-                        .XAxis(LBObjects.SelectedIndex - 3).Scale.Position = XYChartNETCtl.ScalePositionOptions.BelowAxis
+                        .XAxis(LBObjects.SelectedIndex - 3).Scale.Position = XYChartNETCtl.ScalePositionOptions.Bottom
                     Case 2, 5 To 9 'both x and y  have no y(9 o clock) scales
                         'this can never happen
                 End Select

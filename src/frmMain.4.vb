@@ -470,7 +470,7 @@ ErrorHandler:
             End With
 
             .Plot.Transparent = True
-            .Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.NoLine
+            .Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 
             .Toolbar.Visible = True
             ' This is read after the Gradient block, so the toolbar takes the start colour just
@@ -487,7 +487,7 @@ ErrorHandler:
             With .Crosshairs
                 .YCoordInLegend = True
                 .Color = System.Drawing.Color.Firebrick
-                .Width = XYChartNET.XYChartNETCtl.WidthOptions.W3
+                .Width = XYChartNET.XYChartNETCtl.WidthOptions.Thick
                 .CoordsBackcolor = System.Drawing.Color.Yellow
                 .HorizontalVisible = False
                 .VerticalVisible = True
@@ -495,28 +495,28 @@ ErrorHandler:
 
             'X Grids
             With .get_XAxis(0).Grid
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .LineColor = System.Drawing.Color.Green
             End With
 
             'Y Grids
             With .get_YAxis(0).Grid
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .LineColor = System.Drawing.Color.Green
             End With
 
             With .get_YAxis(1).Grid
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .LineColor = System.Drawing.Color.Green
             End With
 
             With .get_YAxis(2).Grid
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .LineColor = System.Drawing.Color.Green
             End With
 
             With .get_YAxis(3).Grid
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .LineColor = System.Drawing.Color.Green
             End With
 
@@ -562,10 +562,10 @@ ErrorHandler:
                 .Label = "Line"
                 .YScale = 0
                 .NumSamples = 73
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
-                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W3
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
                 .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.NoLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
                 .LineColor = System.Drawing.Color.Blue
             End With
 
@@ -573,10 +573,10 @@ ErrorHandler:
                 .Label = "Line & Fill"
                 .YScale = 0
                 .NumSamples = 73
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
-                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W3
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
                 .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.NoLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
                 .LineColor = System.Drawing.Color.Red
                 .FillEnabled = True
                 .FillReference = 0
@@ -588,10 +588,10 @@ ErrorHandler:
                 .YScale = 1
                 .NumSamples = 8
                 .StairMode = True
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
-                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W3
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
                 .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.NoLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.Off
                 .LineColor = System.Drawing.Color.DarkGreen
                 .FillEnabled = True
                 .FillReference = 20
@@ -604,18 +604,18 @@ ErrorHandler:
                 ' Profiles 3 and 4 each have seven samples, at x = 0 to 6.
                 .NumSamples = 7
                 .SplineTension = 1
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
-                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W3
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
                 .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Orange
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Square
                 .MarkerSize = 5
                 .MarkerBorderColor = System.Drawing.Color.Yellow
                 .MarkerFillColor = System.Drawing.Color.Transparent
-                .ChartFeatureType = XYChartNET.XYChartNETCtl.ChartFeatureOptions.Bars
+                .ChartFeatureType = XYChartNET.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarReference = 0
-                .BarBorderWidth = XYChartNET.XYChartNETCtl.WidthOptions.W3
+                .BarBorderWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
                 .BarWidth = 0.5
                 .BarBorderColor = System.Drawing.Color.Crimson
                 .BarFillColor = System.Drawing.Color.DimGray
@@ -626,19 +626,19 @@ ErrorHandler:
                 .YScale = 3
                 .NumSamples = 7
                 .SplineTension = 0.4
-                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
-                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.W2
-                .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dotted
+                .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dot
                 .LineColor = System.Drawing.Color.MediumVioletRed
-                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.SolidLine
+                .MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Circle
                 .MarkerSize = 4
                 .MarkerBorderColor = System.Drawing.Color.DarkKhaki
                 .MarkerFillColor = System.Drawing.Color.Sienna
-                .ChartFeatureType = XYChartNET.XYChartNETCtl.ChartFeatureOptions.Bars
+                .ChartFeatureType = XYChartNET.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarReference = 3
                 .BarHorizontal = True
-                .BarBorderWidth = XYChartNET.XYChartNETCtl.WidthOptions.W1
+                .BarBorderWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
                 .BarWidth = 0.5
                 .BarBorderColor = System.Drawing.Color.DarkKhaki
                 .BarFillColor = System.Drawing.Color.DarkOrchid

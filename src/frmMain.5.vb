@@ -80,7 +80,7 @@ Partial Friend Class frmMain
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.LINESOLID
+                    .LineOption = LineOptions.On
                     .LineColor = Color.DarkGreen
                 End With
 
@@ -91,7 +91,7 @@ Partial Friend Class frmMain
                     .LabelVertical = ""
                     ' With a manual range of 0 to 8 and an interval of 4, the Y ticks fall at 0, 4
                     ' and 8 at any chart size.
-                    .ScaleMode = ScaleModes.ScaleManual
+                    .ScaleMode = ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 8
                     .ScaleInterval = 4
@@ -101,7 +101,7 @@ Partial Friend Class frmMain
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.LINESOLID
+                    .LineOption = LineOptions.On
                     .LineColor = Color.DarkGreen
                 End With
 
@@ -118,7 +118,7 @@ Partial Friend Class frmMain
 
             .BackColor = Color.Lavender
             .Plot.BackColor = Color.Lavender
-            .Plot.Border.LineOption = LineOptions.LINENOLINE
+            .Plot.Border.LineOption = LineOptions.Off
             With .Gradient
                 .GradientOption = GradientOptions.Color
                 .Orientation = OrientationOptions.DIAGONAL
@@ -132,10 +132,10 @@ Partial Friend Class frmMain
             With .Profile(0)
                 .YScale = 0
                 .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
-                .LineOption = LineOptions.LINESOLID
-                .LineWidth = WidthOptions.ThinWidth
-                .LineStyle = StyleOptions.LineStyleSolid
-                .MarkerOption = LineOptions.LINENOLINE
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thin
+                .LineStyle = StyleOptions.Solid
+                .MarkerOption = LineOptions.Off
                 .LineColor = Color.Blue
                 .Label = "Profile 0"
             End With
@@ -144,10 +144,10 @@ Partial Friend Class frmMain
             With .Profile(1)
                 .YScale = 0
                 .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
-                .LineOption = LineOptions.LINESOLID
-                .LineWidth = WidthOptions.ThinWidth
-                .LineStyle = StyleOptions.LineStyleSolid
-                .MarkerOption = LineOptions.LINENOLINE
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thin
+                .LineStyle = StyleOptions.Solid
+                .MarkerOption = LineOptions.Off
                 .LineColor = Color.Red
                 .Label = "Profile 1"
             End With
@@ -156,10 +156,10 @@ Partial Friend Class frmMain
             With .Profile(2)
                 .YScale = 0
                 .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
-                .LineOption = LineOptions.LINESOLID
-                .LineWidth = WidthOptions.ThinWidth
-                .LineStyle = StyleOptions.LineStyleSolid
-                .MarkerOption = LineOptions.LINENOLINE
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Thin
+                .LineStyle = StyleOptions.Solid
+                .MarkerOption = LineOptions.Off
                 .LineColor = Color.DarkGoldenrod
                 .Label = "Profile 2"
             End With
@@ -170,7 +170,7 @@ Partial Friend Class frmMain
             With .Crosshairs
                 .YCoordInLegend = True
                 .Color = Color.LightGreen
-                .Width = WidthOptions.NormalWidth
+                .Width = WidthOptions.Medium
                 .CoordsBackcolor = Color.LightGreen
                 .HorizontalVisible = False
                 .VerticalVisible = True
@@ -242,7 +242,7 @@ ERROR_HANDLER:
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.LINESOLID
+                    .LineOption = LineOptions.On
                     .LineColor = Color.DarkGreen
                 End With
 
@@ -257,7 +257,7 @@ ERROR_HANDLER:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.LINESOLID
+                    .LineOption = LineOptions.On
                     .LineColor = Color.DarkGreen
                 End With
 
@@ -266,7 +266,7 @@ ERROR_HANDLER:
                     .TicksColor = Color.White
                     .LabelColor = Color.White
                     .TicksColor = Color.White
-                    .ScaleMode = ScaleModes.ScaleManual
+                    .ScaleMode = ScaleModes.Manual
                     .ScaleManualMin = 0
                     ' The X range is fixed at 0 to 6.2 in the units labelled "Time (ms)".
                     .ScaleManualMax = 6.2
@@ -281,7 +281,7 @@ ERROR_HANDLER:
 
             .BackColor = Color.Black
             .Plot.BackColor = Color.Black
-            .Plot.Border.LineOption = LineOptions.LINENOLINE
+            .Plot.Border.LineOption = LineOptions.Off
 
             '----------------------------------------------------------------------PROFILES
             For count = CShort(0) To CShort(.NumProfiles - 1)
@@ -291,10 +291,10 @@ ERROR_HANDLER:
                     ' The label is "Profile" followed by the index with no space, for example
                     ' "Profile7".
                     .Label = "Profile" & count
-                    .LineOption = LineOptions.LINESOLID
-                    .LineWidth = WidthOptions.ThinWidth
-                    .LineStyle = StyleOptions.LineStyleSolid
-                    .MarkerOption = LineOptions.LINENOLINE
+                    .LineOption = LineOptions.On
+                    .LineWidth = WidthOptions.Thin
+                    .LineStyle = StyleOptions.Solid
+                    .MarkerOption = LineOptions.Off
                     ' Each channel is CInt(255 * Rnd()), so after rounding it is 0 to 255. RGB
                     ' packs the three channels into an OLE colour and FromOle converts it to a
                     ' Color. The colours change on every call as Rnd advances.
@@ -310,7 +310,7 @@ ERROR_HANDLER:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .Color = Color.Lime
-                .Width = WidthOptions.NormalWidth
+                .Width = WidthOptions.Medium
                 .CoordsBackcolor = Color.DarkSlateBlue
             End With
             '------------------------------------------------------------------------------------------------
@@ -406,10 +406,10 @@ ERROR_HANDLER:
             .Scrollbars.HorizontalVisible = False
 
             .BackColor = Color.Lavender
-            .Border.LineOption = LineOptions.LINESOLID
+            .Border.LineOption = LineOptions.On
             .Border.LineColor = Color.DarkSlateGray
             .Plot.BackColor = Color.White
-            .Plot.Border.LineOption = LineOptions.LINESOLID
+            .Plot.Border.LineOption = LineOptions.On
             .Plot.Border.LineColor = Color.DarkSlateGray
 
             .YStacking = False
@@ -439,13 +439,13 @@ ERROR_HANDLER:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = Color.Yellow
-                .Width = WidthOptions.ThickWidth
+                .Width = WidthOptions.Thick
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.LINESOLID
-                    .LineStyle = StyleOptions.LineStyleSolid
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.Silver
                 End With
 
@@ -460,7 +460,7 @@ ERROR_HANDLER:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = LineOptions.LINENOLINE
+                    .LineOption = LineOptions.Off
                 End With
 
                 With .Scale
@@ -474,7 +474,7 @@ ERROR_HANDLER:
 
             With .YAxis(2)
                 With .Grid
-                    .LineOption = LineOptions.LINENOLINE
+                    .LineOption = LineOptions.Off
                 End With
 
                 With .Scale
@@ -487,8 +487,8 @@ ERROR_HANDLER:
 
             With .YAxis(3)
                 With .Grid
-                    .LineOption = LineOptions.LINESOLID
-                    .LineStyle = StyleOptions.LineStyleSolid
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.Silver
                 End With
 
@@ -502,7 +502,7 @@ ERROR_HANDLER:
 
             With .YAxis(4)
                 With .Grid
-                    .LineOption = LineOptions.LINENOLINE
+                    .LineOption = LineOptions.Off
                 End With
 
                 With .Scale
@@ -516,8 +516,8 @@ ERROR_HANDLER:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.LINESOLID
-                    .LineStyle = StyleOptions.LineStyleSolid
+                    .LineOption = LineOptions.On
+                    .LineStyle = StyleOptions.Solid
                     .LineColor = Color.Silver
                 End With
 
@@ -532,7 +532,7 @@ ERROR_HANDLER:
 
             With .XAxis(1)
                 With .Grid
-                    .LineOption = LineOptions.LINENOLINE
+                    .LineOption = LineOptions.Off
                 End With
 
                 With .Scale
@@ -550,33 +550,33 @@ ERROR_HANDLER:
                 .YScale = 0
                 .NumSamples = 600
                 .Label = "Position"
-                .LineOption = LineOptions.LINESOLID
-                .LineWidth = WidthOptions.NormalWidth
-                .LineStyle = StyleOptions.LineStyleSolid
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Red
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
             End With
 
             With .Profile(1)
                 .YScale = 1
                 .NumSamples = 600
                 .Label = "Velocity"
-                .LineOption = LineOptions.LINESOLID
-                .LineWidth = WidthOptions.NormalWidth
-                .LineStyle = StyleOptions.LineStyleSolid
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Blue
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
             End With
 
             With .Profile(2)
                 .YScale = 2
                 .NumSamples = 600
                 .Label = "Accel"
-                .LineOption = LineOptions.LINESOLID
-                .LineWidth = WidthOptions.NormalWidth
-                .LineStyle = StyleOptions.LineStyleSolid
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Teal
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
             End With
             With .Profile(3)
                 .YScale = 3
@@ -585,22 +585,22 @@ ERROR_HANDLER:
                 .XScale = 1
                 .NumSamples = 600
                 .Label = "Motor"
-                .LineOption = LineOptions.LINESOLID
-                .LineWidth = WidthOptions.NormalWidth
-                .LineStyle = StyleOptions.LineStyleSolid
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Navy
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
             End With
             With .Profile(4)
                 .YScale = 4
                 .XScale = 1
                 .NumSamples = 600
                 .Label = "Inverter"
-                .LineOption = LineOptions.LINESOLID
-                .LineWidth = WidthOptions.NormalWidth
-                .LineStyle = StyleOptions.LineStyleSolid
+                .LineOption = LineOptions.On
+                .LineWidth = WidthOptions.Medium
+                .LineStyle = StyleOptions.Solid
                 .LineColor = Color.Maroon
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
             End With
 
             ' Data066 is expected to cover 5 profiles of 600 samples.
@@ -648,7 +648,7 @@ ERROR_HANDLER:
             With .Crosshairs
                 .YCoordInLegend = True
                 .Color = Color.DarkTurquoise
-                .Width = WidthOptions.ThickWidth
+                .Width = WidthOptions.Thick
                 .HorizontalVisible = False
                 .VerticalVisible = True
                 .CoordsBackcolor = Color.Blue
@@ -656,7 +656,7 @@ ERROR_HANDLER:
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.LINENOLINE
+                    .LineOption = LineOptions.Off
                 End With
 
                 With .Scale
@@ -664,7 +664,7 @@ ERROR_HANDLER:
                     .TicksColor = Color.White
                     .LabelColor = Color.White
                     .Visible = True
-                    .ScaleMode = ScaleModes.ScaleManual
+                    .ScaleMode = ScaleModes.Manual
                     ' The Y range is fixed at 0 to 16, so all five lines are drawn against the
                     ' same scale whatever their data.
                     .ScaleManualMax = 16
@@ -674,7 +674,7 @@ ERROR_HANDLER:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = LineOptions.LINENOLINE
+                    .LineOption = LineOptions.Off
                 End With
 
                 With .Scale
@@ -685,19 +685,19 @@ ERROR_HANDLER:
             End With
             .BackColor = Color.Black
             .Plot.BackColor = Color.Black
-            .Plot.Border.LineOption = LineOptions.LINENOLINE
+            .Plot.Border.LineOption = LineOptions.Off
 
             '----------------------------------------------------------------------PROFILE # 0
             With .Profile(0)
                 .YScale = 0
                 .NumSamples = 31
-                .LineOption = LineOptions.LINESOLID
+                .LineOption = LineOptions.On
                 ' The five profiles share LineOption, width and sample count. Only LineStyle and
                 ' LineColor differ, so the styles can be compared directly.
-                .LineStyle = StyleOptions.LineStyleSolid
-                .LineWidth = WidthOptions.ThickWidth
+                .LineStyle = StyleOptions.Solid
+                .LineWidth = WidthOptions.Thick
                 .LineColor = Color.Red
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
                 .Label = "Solid"
             End With
 
@@ -705,11 +705,11 @@ ERROR_HANDLER:
             With .Profile(1)
                 .YScale = 0
                 .NumSamples = 31
-                .LineOption = LineOptions.LINESOLID
-                .LineStyle = StyleOptions.LineStyleDot
-                .LineWidth = WidthOptions.ThickWidth
+                .LineOption = LineOptions.On
+                .LineStyle = StyleOptions.Dot
+                .LineWidth = WidthOptions.Thick
                 .LineColor = Color.Lime
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
                 .Label = "Dot"
             End With
 
@@ -717,11 +717,11 @@ ERROR_HANDLER:
             With .Profile(2)
                 .YScale = 0
                 .NumSamples = 31
-                .LineOption = LineOptions.LINESOLID
-                .LineStyle = StyleOptions.LineStyleDash
-                .LineWidth = WidthOptions.ThickWidth
+                .LineOption = LineOptions.On
+                .LineStyle = StyleOptions.Dash
+                .LineWidth = WidthOptions.Thick
                 .LineColor = Color.Blue
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
                 .Label = "Dash"
             End With
 
@@ -730,11 +730,11 @@ ERROR_HANDLER:
             With .Profile(3)
                 .YScale = 0
                 .NumSamples = 31
-                .LineOption = LineOptions.LINESOLID
-                .LineStyle = StyleOptions.LineStyleDashDot
-                .LineWidth = WidthOptions.ThickWidth
+                .LineOption = LineOptions.On
+                .LineStyle = StyleOptions.DashDot
+                .LineWidth = WidthOptions.Thick
                 .LineColor = Color.DarkOrange
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
                 .Label = "DashDot"
             End With
 
@@ -743,11 +743,11 @@ ERROR_HANDLER:
             With .Profile(4)
                 .YScale = 0
                 .NumSamples = 31
-                .LineOption = LineOptions.LINESOLID
-                .LineStyle = StyleOptions.LineStyleDashDotDot
-                .LineWidth = WidthOptions.ThickWidth
+                .LineOption = LineOptions.On
+                .LineStyle = StyleOptions.DashDotDot
+                .LineWidth = WidthOptions.Thick
                 .LineColor = Color.DeepPink
-                .MarkerOption = LineOptions.LINENOLINE
+                .MarkerOption = LineOptions.Off
                 .Label = "DashDotDot"
             End With
 

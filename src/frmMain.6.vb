@@ -52,7 +52,7 @@ Partial Friend Class frmMain
 			
 			.Crosshairs.YCoordInLegend = True
 			.Crosshairs.Color = System.Drawing.Color.DarkTurquoise
-			.Crosshairs.Width = XYChartNet.XYChartNETCtl.WidthOptions.Width3
+			.Crosshairs.Width = XYChartNet.XYChartNETCtl.WidthOptions.Thick
 			.Crosshairs.HorizontalVisible = False
 			.Crosshairs.VerticalVisible = True
 			.Crosshairs.CoordsBackcolor = System.Drawing.Color.Blue
@@ -62,7 +62,7 @@ Partial Friend Class frmMain
 			With .YAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 				End With
 				
 				With .Scale
@@ -70,7 +70,7 @@ Partial Friend Class frmMain
 					.TicksColor = System.Drawing.Color.White
 					.LabelColor = System.Drawing.Color.White
 					.Visible = True
-					.ScaleMode = XYChartNET.XYChartNETCtl.ScaleModes.ManuallyScaledMode
+					.ScaleMode = XYChartNET.XYChartNETCtl.ScaleModes.Manual
 					.ScaleManualMax = 16
 					.ScaleManualMin = 0
 				End With
@@ -81,7 +81,7 @@ Partial Friend Class frmMain
 			With .XAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 				End With
 				
 				With .Scale
@@ -94,7 +94,7 @@ Partial Friend Class frmMain
 			
 			.BackColor = System.Drawing.Color.Black
 			.Plot.BackColor = System.Drawing.Color.Black
-			.Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+			.Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 			
 			'Define the properties for each of the 5 traces
 			'1st trace --------
@@ -104,12 +104,12 @@ Partial Friend Class frmMain
 				' Changing it for the tree view also changes these traces.
 				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width3
+				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
 				.LineColor = System.Drawing.Color.Red
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Diamond
 				.MarkerBorderColor = System.Drawing.Color.DarkOrange
 				.MarkerSize = 4
@@ -122,12 +122,12 @@ Partial Friend Class frmMain
 				.YScale = 0
 				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dot
-				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width3
+				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
 				.LineColor = System.Drawing.Color.Lime
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Dot
 				.MarkerBorderColor = System.Drawing.Color.DarkOrange
 				.MarkerSize = 4
@@ -140,12 +140,12 @@ Partial Friend Class frmMain
 				.YScale = 0
 				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dash
-				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width3
+				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
 				.LineColor = System.Drawing.Color.Blue
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Dash
 				.MarkerBorderColor = System.Drawing.Color.DarkOrange
 				.MarkerSize = 4
@@ -158,12 +158,12 @@ Partial Friend Class frmMain
 				.YScale = 0
 				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.DashDot
-				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width3
+				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
 				.LineColor = System.Drawing.Color.DarkOrange
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.X_Symbol
 				.MarkerBorderColor = System.Drawing.Color.DarkOrange
 				.MarkerSize = 4
@@ -176,12 +176,12 @@ Partial Friend Class frmMain
 				.YScale = 0
 				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.DashDotDot
-				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width3
+				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
 				.LineColor = System.Drawing.Color.DeepPink
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Diamond
 				.MarkerBorderColor = System.Drawing.Color.DarkOrange
 				.MarkerSize = 4
@@ -242,7 +242,7 @@ ErrorHandler:
 			' nothing. The horizontal crosshair is shown instead.
 			.Crosshairs.YCoordInLegend = False
 			.Crosshairs.Color = System.Drawing.Color.DarkTurquoise
-			.Crosshairs.Width = XYChartNET.XYChartNETCtl.WidthOptions.Width3
+			.Crosshairs.Width = XYChartNET.XYChartNETCtl.WidthOptions.Thick
 			.Crosshairs.HorizontalVisible = True
 			.Crosshairs.VerticalVisible = True
 			.Crosshairs.CoordsBackcolor = System.Drawing.Color.Yellow
@@ -252,7 +252,7 @@ ErrorHandler:
 			With .YAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
 					.LineColor = System.Drawing.Color.DimGray
 				End With
@@ -262,7 +262,7 @@ ErrorHandler:
 					.TicksColor = System.Drawing.Color.Blue
 					.LabelColor = System.Drawing.Color.Blue
 					.Visible = True
-					.ScaleMode = XYChartNET.XYChartNETCtl.ScaleModes.ManuallyScaledMode
+					.ScaleMode = XYChartNET.XYChartNETCtl.ScaleModes.Manual
 					.ScaleManualMax = 14
 					.ScaleManualMin = 0
 				End With
@@ -273,7 +273,7 @@ ErrorHandler:
 			With .XAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
 					.LineColor = System.Drawing.Color.DimGray
 				End With
@@ -284,7 +284,7 @@ ErrorHandler:
 					.LabelColor = System.Drawing.Color.Black
 					' Matches the Y range of 0 to 14, so all four sets share fixed limits on both
 					' axes.
-					.ScaleMode = XYChartNET.XYChartNETCtl.ScaleModes.ManuallyScaledMode
+					.ScaleMode = XYChartNET.XYChartNETCtl.ScaleModes.Manual
 					.ScaleManualMax = 14
 					.ScaleManualMin = 0
 				End With
@@ -294,7 +294,7 @@ ErrorHandler:
 			.BackColor = System.Drawing.Color.Lavender
 			.Plot.BackColor = System.Drawing.Color.Lavender
 			
-			.Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+			.Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 			.Plot.Border.LineColor = System.Drawing.Color.Gray
 			
 			'Define the properties for each of the 4 scatter traces
@@ -303,9 +303,9 @@ ErrorHandler:
 				.YScale = 0
 				.NumSamples = 64
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Diamond
 				.MarkerSize = 6
 				.MarkerFillColor = System.Drawing.Color.Blue
@@ -318,9 +318,9 @@ ErrorHandler:
 				.YScale = 0
 				.NumSamples = 64
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Dash
 				.MarkerSize = 4
 				.MarkerFillColor = System.Drawing.Color.Red
@@ -333,9 +333,9 @@ ErrorHandler:
 				.YScale = 0
 				.NumSamples = 64
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Dot
 				.MarkerSize = 4
 				.MarkerFillColor = System.Drawing.Color.Lime
@@ -348,9 +348,9 @@ ErrorHandler:
 				.YScale = 0
 				.NumSamples = 64
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.X_Symbol
 				.MarkerSize = 7
 				.MarkerFillColor = System.Drawing.Color.Yellow
@@ -407,9 +407,9 @@ ErrorHandler:
 			.Toolbar.Visible = True
 			
 			.BackColor = System.Drawing.Color.Teal
-			.Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+			.Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 			.Plot.Border.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-			.Plot.Border.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width1
+			.Plot.Border.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
 			.Plot.Border.LineColor = System.Drawing.Color.DarkSlateGray
 			
 			.Legend.Visible = True
@@ -427,7 +427,7 @@ ErrorHandler:
 			With .YAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
 					.LineColor = System.Drawing.Color.DimGray
 				End With
@@ -445,7 +445,7 @@ ErrorHandler:
 			With .XAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
 					.LineColor = System.Drawing.Color.DimGray
 				End With
@@ -468,11 +468,11 @@ ErrorHandler:
 					' Produces "Profile0" to "Profile4", with no space.
 					.Label = "Profile" & CStr(idx)
 					
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
-					.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width3
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+					.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thick
 					.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
 					
-					.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					' 3 * Rnd() lies in [0, 3) and CInt rounds it, giving 1 to 4, with 1 and 4
 					' about half as likely as 2 and 3. Option Strict Off lets the Integer go
 					' straight into the enum property.
@@ -540,7 +540,7 @@ ErrorHandler:
 			
 			.BackColor = System.Drawing.Color.RoyalBlue
 			.Plot.BackColor = System.Drawing.Color.Lavender
-			.Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+			.Plot.Border.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 			
 			.Title.Label = cTV_CHILD5_NODE_LINES
 			.Title.Font = fArial12BoldFont
@@ -552,7 +552,7 @@ ErrorHandler:
 			
 			.Crosshairs.YCoordInLegend = False
 			.Crosshairs.Color = Color.Black
-			.Crosshairs.Width = XYChartNET.XYChartNETCtl.WidthOptions.Width2
+			.Crosshairs.Width = XYChartNET.XYChartNETCtl.WidthOptions.Medium
 			.Crosshairs.HorizontalVisible = False
 			.Crosshairs.CoordsBackcolor = Color.Green
 			' This overrides the False set a few lines above, so the legend does show Y values for
@@ -564,7 +564,7 @@ ErrorHandler:
 			With .YAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineColor = Color.Green
 				End With
 				
@@ -581,7 +581,7 @@ ErrorHandler:
 			With .XAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineColor = Color.Green
 				End With
 				
@@ -600,12 +600,12 @@ ErrorHandler:
 				.XScale = 0
 				.NumSamples = 30
 				
-				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
-				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width2
+				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Medium
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = Color.Maroon
 				
-				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+				.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Dot
 				.MarkerSize = 4
 				.MarkerFillColor = Color.Maroon
@@ -706,7 +706,7 @@ ErrorHandler:
 			With .XAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineColor = Color.Green
 				End With
 				
@@ -722,7 +722,7 @@ ErrorHandler:
 			With .YAxis(0)
 				
 				With .Grid
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineColor = System.Drawing.Color.Green
 				End With
 				
@@ -742,9 +742,9 @@ ErrorHandler:
 				
 				'Define the border properties
 				With .Border
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
-					.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Width1
+					.LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
 					.LineColor = Color.Green
 				End With
 				
@@ -762,9 +762,9 @@ ErrorHandler:
 					' give 8000 points.
 					.NumSamples = 1
 					
-					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.LineNotVisible
+					.LineOption = XYChartNET.XYChartNETCtl.LineOptions.Off
 					
-					.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.LineVisible
+					.MarkerOption = XYChartNET.XYChartNETCtl.LineOptions.On
 					.MarkerStyle = XYChartNET.XYChartNETCtl.MarkerStyleOptions.Diamond
 					.MarkerSize = 1
 					
@@ -778,7 +778,7 @@ ErrorHandler:
 			With .Crosshairs
 				.YCoordInLegend = False
 				.Color = Color.White
-				.Width = XYChartNET.XYChartNETCtl.WidthOptions.Width2
+				.Width = XYChartNET.XYChartNETCtl.WidthOptions.Medium
 				.HorizontalVisible = True
 				.CoordsBackcolor = Color.Green
 			End With

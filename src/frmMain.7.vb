@@ -39,7 +39,7 @@ Partial Friend Class frmMain
             'Chart
             .BackColor = System.Drawing.Color.Lavender
             .Plot.BackColor = System.Drawing.Color.Transparent
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 
 
             With .Gradient
@@ -65,7 +65,7 @@ Partial Friend Class frmMain
             'Y Scales
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -79,7 +79,7 @@ Partial Friend Class frmMain
             'X Scales
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -100,11 +100,11 @@ Partial Friend Class frmMain
                 ' Profile(0).NumSamples sets both the row count of the data array and the loop
                 ' bound below.
                 .NumSamples = 15
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                 .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
                 .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Maroon
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.On
                 .MarkerStyle = XYChartNet.XYChartNETCtl.MarkerStyleOptions.NoteHead
                 .MarkerSize = 4
                 .MarkerFillColor = System.Drawing.Color.Maroon
@@ -183,7 +183,7 @@ ErrorHandler:
             'Chart
             .BackColor = System.Drawing.Color.Lavender
             .Plot.BackColor = System.Drawing.Color.Transparent
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
             .Scrollbars.HorizontalVisible = False
             .Scrollbars.VerticalVisible = False
 
@@ -211,7 +211,7 @@ ErrorHandler:
             'Y Scales
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -225,7 +225,7 @@ ErrorHandler:
             'X Scales
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -242,8 +242,8 @@ ErrorHandler:
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 15
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .Label = "Profile 0"
                 .ChartFeatureType = XYChartNet.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarWidth = 0.5
@@ -260,8 +260,8 @@ ErrorHandler:
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 15
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .Label = "Profile 1"
                 .ChartFeatureType = XYChartNet.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarWidth = 0.5
@@ -330,7 +330,7 @@ ErrorHandler:
             'Chart
             .BackColor = System.Drawing.Color.Lavender
             .Plot.BackColor = System.Drawing.Color.Transparent
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
             .Scrollbars.HorizontalVisible = False
             .Scrollbars.VerticalVisible = False
             With .Gradient
@@ -361,7 +361,7 @@ ErrorHandler:
             'Y Scales
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -376,7 +376,7 @@ ErrorHandler:
             'X Scales
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -395,11 +395,11 @@ ErrorHandler:
 
                 .XScale = 0
                 .NumSamples = 15
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                 .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
                 .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Maroon
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.On
                 .MarkerStyle = XYChartNet.XYChartNETCtl.MarkerStyleOptions.NoteHead
                 .MarkerSize = 4
                 .MarkerFillColor = System.Drawing.Color.Maroon
@@ -456,7 +456,7 @@ ErrorHandler:
             'Chart
             .BackColor = System.Drawing.Color.Lavender
             .Plot.BackColor = System.Drawing.Color.Transparent
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
             .Scrollbars.HorizontalVisible = False
             .Scrollbars.VerticalVisible = False
             With .Gradient
@@ -485,7 +485,7 @@ ErrorHandler:
             'Y Scales
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -500,7 +500,7 @@ ErrorHandler:
             'X Scales
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -517,8 +517,8 @@ ErrorHandler:
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 15
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .Label = "Profile 0"
                 .ChartFeatureType = XYChartNet.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarWidth = 0.75
@@ -533,8 +533,8 @@ ErrorHandler:
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 15
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .Label = "Profile 1"
                 .ChartFeatureType = XYChartNet.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarWidth = 0.75
@@ -549,8 +549,8 @@ ErrorHandler:
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 15
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .Label = "Profile 2"
                 .ChartFeatureType = XYChartNet.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarWidth = 0.75
@@ -563,8 +563,8 @@ ErrorHandler:
                 .YScale = 0
                 .XScale = 0
                 .NumSamples = 15
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .Label = "Profile 3"
                 .ChartFeatureType = XYChartNet.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarWidth = 0.75
@@ -639,7 +639,7 @@ ErrorHandler:
             'Chart
             .BackColor = System.Drawing.Color.Lavender
             .Plot.BackColor = System.Drawing.Color.Transparent
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
             .Scrollbars.HorizontalVisible = False
             .Scrollbars.VerticalVisible = False
 
@@ -667,7 +667,7 @@ ErrorHandler:
             'Y Scales
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -685,7 +685,7 @@ ErrorHandler:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -705,7 +705,7 @@ ErrorHandler:
             'X Scales
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Line
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.Green
                 End With
                 With .Scale
@@ -724,8 +724,8 @@ ErrorHandler:
                 ' Nine samples fit the 0 to 10 manual scale. More than 10 would put positions
                 ' beyond the manual maximum.
                 .NumSamples = 9
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .Label = "Profile 0"
                 .ChartFeatureType = XYChartNet.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarWidth = 1.0
@@ -741,8 +741,8 @@ ErrorHandler:
                 .YScale = 1
                 .XScale = 0
                 .NumSamples = 9
-                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.None
-                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.None
+                .LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .Label = "Profile 1"
                 .ChartFeatureType = XYChartNet.XYChartNETCtl.ChartFeatureOptions.Bar
                 .BarWidth = 1.0

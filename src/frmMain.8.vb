@@ -53,7 +53,7 @@ Partial Friend Class frmMain
 			.BackColor = System.Drawing.Color.SlateBlue
 			' A transparent plot lets the gradient behind it show through instead of a solid fill.
 			.Plot.BackColor = System.Drawing.Color.Transparent
-			.Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cEMPTY
+			.Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 			
 			With .Gradient
 				.GradientOption = XYChartNet.XYChartNETCtl.GradientOptions.cFULL_GRADIENT
@@ -87,20 +87,20 @@ Partial Friend Class frmMain
 				.VerticalVisible = True
 				.HorizontalVisible = False
 				.CoordsBackcolor = System.Drawing.Color.Yellow
-				.Width = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_MEDIUM
+				.Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
 			End With
 			
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = System.Drawing.Color.Maroon
                 End With
                 With .Scale
                     .LabelColor = System.Drawing.Color.Maroon
                     .TicksColor = System.Drawing.Color.Maroon
                     .TicksFont = fArial14BoldFont
-                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.cMANUAL_SCALE
+                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     ' The manual range 0 to 200 holds the first profile's random values, which
                     ' fall between 25 and 175.
@@ -110,15 +110,15 @@ Partial Friend Class frmMain
             End With
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = System.Drawing.Color.DarkBlue
                 End With
                 With .Scale
                     .LabelColor = System.Drawing.Color.DarkBlue
                     .TicksColor = System.Drawing.Color.DarkBlue
                     .TicksFont = fArial10BoldFont
-                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.cMANUAL_SCALE
+                    .ScaleMode = XYChartNet.XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     ' The manual range 0 to 1000 holds the second profile's random values, which
                     ' fall between 75 and 975.
@@ -130,8 +130,8 @@ Partial Friend Class frmMain
 			
 			With .XAxis(0)
 				With .Grid
-					.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-					.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+					.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+					.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 					.LineColor = System.Drawing.Color.Maroon
 				End With
 				With .Scale
@@ -144,8 +144,8 @@ Partial Friend Class frmMain
 			End With
 			With .XAxis(1)
 				With .Grid
-					.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-					.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+					.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+					.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 					.LineColor = System.Drawing.Color.DarkBlue
 				End With
 				With .Scale
@@ -164,11 +164,11 @@ Partial Friend Class frmMain
 				.XScale = 0
 				.NumSamples = 30
 				.Label = "Profile 1"
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_THICK
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thick
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = System.Drawing.Color.Maroon
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 			End With
 			
 			' Profile 2 uses scale 1 on both axes, matching their dark blue colour.
@@ -177,11 +177,11 @@ Partial Friend Class frmMain
 				.XScale = 1
 				.NumSamples = 30
 				.Label = "Profile 2"
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_THICK
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thick
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = System.Drawing.Color.DarkBlue
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 			End With
 			
 			
@@ -244,7 +244,7 @@ ErrorHandler:
 			' This copies the Lavender just set on the control, so it must stay after the
 			' BackColor assignment.
 			.Plot.BackColor = .BackColor
-			.Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cEMPTY
+			.Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 			
 			With .Legend
 				.Visible = True
@@ -254,7 +254,7 @@ ErrorHandler:
 			
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.White
                 End With
                 With .Scale
@@ -267,7 +267,7 @@ ErrorHandler:
 			
 			With .YAxis(0)
 				With .Grid
-					.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
+					.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
 					.LineColor = System.Drawing.Color.White
 				End With
 				With .Scale
@@ -286,11 +286,11 @@ ErrorHandler:
 			With .Profile(0)
 				.YScale = 0
 				.NumSamples = 6
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_THIN
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thin
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = System.Drawing.Color.MediumVioletRed
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.FillEnabled = True
 				' An alpha of 90 out of 255 is about 35% opacity. Where the Rated Peak and Rated
 				' Cont fills overlap, both stay visible together with the grid.
@@ -300,21 +300,21 @@ ErrorHandler:
 			With .Profile(1)
 				.YScale = 0
 				.NumSamples = 112
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_MEDIUM
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = System.Drawing.Color.Teal
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.Label = "Req'd Peak"
 			End With
 			With .Profile(2)
 				.YScale = 0
 				.NumSamples = 6
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_THIN
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thin
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = System.Drawing.Color.MediumBlue
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.FillEnabled = True
 				' An alpha of 80 out of 255 is about 31% opacity.
 				.FillColor = System.Drawing.Color.FromArgb(80, 0, 128, 255)
@@ -324,8 +324,8 @@ ErrorHandler:
 				.YScale = 0
 				' With one sample, no line and a marker, Req'd Cont is drawn as a single point.
 				.NumSamples = 1
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.On
 				.MarkerSize = 4
 				.MarkerFillColor = System.Drawing.Color.Blue
 				.MarkerBorderColor = System.Drawing.Color.Blue
@@ -334,7 +334,7 @@ ErrorHandler:
 			
 			With .Crosshairs
 				.Color = System.Drawing.Color.MediumSlateBlue
-				.Width = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_MEDIUM
+				.Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
 				.HorizontalVisible = True
 				.VerticalVisible = True
 				.CoordsBackcolor = System.Drawing.Color.Yellow
@@ -385,7 +385,7 @@ ErrorHandler:
             End With
             .BackColor = System.Drawing.Color.Lavender
             .Plot.BackColor = .BackColor
-            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cEMPTY
+            .Plot.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 
             .Toolbar.Visible = True
 
@@ -397,7 +397,7 @@ ErrorHandler:
 
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
                     .LineColor = System.Drawing.Color.White
                 End With
                 With .Scale
@@ -410,8 +410,8 @@ ErrorHandler:
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
                     .LineColor = System.Drawing.Color.White
                 End With
                 With .Scale
@@ -427,8 +427,8 @@ ErrorHandler:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cDASHDOT
+                    .LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.DashDot
                     .LineColor = System.Drawing.Color.White
                 End With
                 With .Scale
@@ -450,11 +450,11 @@ ErrorHandler:
 			With .Profile(0)
 				.YScale = 0
 				.NumSamples = 6
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_THIN
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thin
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = System.Drawing.Color.MediumVioletRed
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.FillEnabled = True
 				.FillColor = System.Drawing.Color.FromArgb(90, 255, 90, 90)
 				.Label = "Rated Peak Torque"
@@ -463,22 +463,22 @@ ErrorHandler:
 			With .Profile(1)
 				.YScale = 0
 				.NumSamples = 112
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_THIN
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thin
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = System.Drawing.Color.Teal
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.Label = "Req'd Peak Torque"
 			End With
 			
 			With .Profile(2)
 				.YScale = 0
 				.NumSamples = 6
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_THIN
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cSOLID
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Thin
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Solid
 				.LineColor = System.Drawing.Color.MediumBlue
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.FillEnabled = True
 				.FillColor = System.Drawing.Color.FromArgb(80, 0, 128, 255)
 				.Label = "Rated Cont Torque"
@@ -488,8 +488,8 @@ ErrorHandler:
 			With .Profile(3)
 				.YScale = 0
 				.NumSamples = 112
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.On
 				.MarkerSize = 4
 				.MarkerFillColor = System.Drawing.Color.Blue
 				.MarkerBorderColor = System.Drawing.Color.Blue
@@ -499,41 +499,41 @@ ErrorHandler:
 			With .Profile(4)
 				.YScale = 1
 				.NumSamples = 6
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_MEDIUM
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cDASH
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
 				.LineColor = System.Drawing.Color.MediumVioletRed
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.Label = "Rated Peak Power"
 			End With
 			
 			With .Profile(5)
 				.YScale = 1
 				.NumSamples = 112
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_MEDIUM
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cDASH
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
 				.LineColor = System.Drawing.Color.Teal
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.Label = "Req'd Peak Power"
 			End With
 			
 			With .Profile(6)
 				.YScale = 1
 				.NumSamples = 6
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
-				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_MEDIUM
-				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.cDASH
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.On
+				.LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
+				.LineStyle = XYChartNet.XYChartNETCtl.StyleOptions.Dash
 				.LineColor = System.Drawing.Color.MediumBlue
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
 				.Label = "Rated Cont Power"
 			End With
 			
 			With .Profile(7)
 				.YScale = 1
 				.NumSamples = 112
-				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.cNONE
-				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.cMAJOR
+				.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Off
+				.MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.On
 				.MarkerSize = 4
 				.MarkerFillColor = System.Drawing.Color.Aqua
 				.MarkerBorderColor = System.Drawing.Color.MediumBlue
@@ -543,7 +543,7 @@ ErrorHandler:
 			With .Crosshairs
 				.YCoordInLegend = False
 				.Color = System.Drawing.Color.MediumSlateBlue
-				.Width = XYChartNet.XYChartNETCtl.WidthOptions.cWIDTH_MEDIUM
+				.Width = XYChartNet.XYChartNETCtl.WidthOptions.Medium
 				.HorizontalVisible = True
 				.VerticalVisible = True
 				.CoordsBackcolor = System.Drawing.Color.Yellow

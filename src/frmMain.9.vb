@@ -38,13 +38,13 @@ Partial Friend Class frmMain
             .BackColor = System.Drawing.Color.Yellow
             ' A transparent plot area leaves the chart's gradient visible behind the profiles.
             .Plot.BackColor = System.Drawing.Color.Transparent
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lnNoline
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
             With .Gradient
                 .GradientOption = XYChartNETCtl.GradientOptions.grVerticalCenterStart 'symmetrical gradient effect
                 .StartColor = Color.FromArgb(255, 255, 187)
                 .EndColor = Color.FromArgb(255, 255, 115)
-                .Orientation = XYChartNETCtl.OrientationOptions.ogVertical
+                .Orientation = XYChartNETCtl.OrientationOptions.Vertical
             End With
 
             With .Legend
@@ -62,15 +62,15 @@ Partial Friend Class frmMain
                 ' YCoordInLegend puts the Y values into the legend.
                 .HorizontalVisible = False
                 .CoordsBackcolor = System.Drawing.Color.Lime
-                .Width = XYChartNETCtl.WidthOptions.wdTwo
+                .Width = XYChartNETCtl.WidthOptions.Medium
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnSolid
+                    .LineOption = XYChartNETCtl.LineOptions.On
                     ' Both Y grids are silver, so the line style tells them apart: dots for scale
                     ' 0, dash-dot for scale 1.
-                    .LineStyle = XYChartNETCtl.StyleOptions.stDot
+                    .LineStyle = XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Silver
                 End With
                 With .Scale
@@ -83,8 +83,8 @@ Partial Friend Class frmMain
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                    .LineStyle = XYChartNETCtl.StyleOptions.stDashdot
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.DashDot
                     .LineColor = Color.Silver
                 End With
                 With .Scale
@@ -98,8 +98,8 @@ Partial Friend Class frmMain
             'Set the x-axis scale and grid
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                    .LineStyle = XYChartNETCtl.StyleOptions.stDot
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Silver
                 End With
                 With .Scale
@@ -116,8 +116,8 @@ Partial Friend Class frmMain
                 .NumSamples = cSamples
                 ' With no line and solid markers, this profile is drawn as separate filled points.
                 ' MarkerOption takes the same LineOptions values as LineOption.
-                .LineOption = XYChartNETCtl.LineOptions.lnNoline
-                .MarkerOption = XYChartNETCtl.LineOptions.lnSolid
+                .LineOption = XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNETCtl.LineOptions.On
                 .MarkerSize = 3
                 .MarkerStyle = XYChartNETCtl.MarkerStyleOptions.msFilled
                 .MarkerFillColor = System.Drawing.Color.MediumBlue
@@ -127,22 +127,22 @@ Partial Friend Class frmMain
             With .Profile(1)
                 .YScale = 0
                 .NumSamples = cSamples
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdTwo
-                .LineStyle = XYChartNETCtl.StyleOptions.stDashdot
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.DashDot
                 .LineColor = System.Drawing.Color.MediumVioletRed
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .Label = "7 - x^n"
             End With
 
             With .Profile(2)
                 .YScale = 1
                 .NumSamples = cSamples
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdTwo
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Teal
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .FillEnabled = True
                 ' An alpha of 128 out of 255 makes the fill about half opaque, so both the SIN and
                 ' COS fills stay visible where they overlap.
@@ -153,11 +153,11 @@ Partial Friend Class frmMain
             With .Profile(3)
                 .YScale = 1
                 .NumSamples = cSamples
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdThree
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thick
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.PowderBlue
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .FillEnabled = True
                 .FillColor = Color.FromArgb(128, 0, 128, 255)
                 .Label = "COS"
@@ -209,13 +209,13 @@ ErrorHandler:
             'Set chart and plot background attributes
             .BackColor = Color.LightYellow
             .Plot.BackColor = Color.Transparent
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lnNoline
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
             With .Gradient
                 .GradientOption = XYChartNETCtl.GradientOptions.grVerticalCenterStart 'symmetrical gradient effect
                 .StartColor = Color.FromArgb(255, 255, 187)
                 .EndColor = Color.FromArgb(255, 255, 115)
-                .Orientation = XYChartNETCtl.OrientationOptions.ogVertical
+                .Orientation = XYChartNETCtl.OrientationOptions.Vertical
             End With
 
             With .Legend
@@ -231,13 +231,13 @@ ErrorHandler:
                 .Color = Color.Lime
                 .HorizontalVisible = False
                 .CoordsBackcolor = System.Drawing.Color.Lime
-                .Width = XYChartNETCtl.WidthOptions.wdTwo
+                .Width = XYChartNETCtl.WidthOptions.Medium
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                    .LineStyle = XYChartNETCtl.StyleOptions.stDot
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Silver
                 End With
                 With .Scale
@@ -246,7 +246,7 @@ ErrorHandler:
                     .LabelColor = Color.MediumBlue
                     ' Manual mode uses the ScaleManualMin and ScaleManualMax set just below for
                     ' this scale. Here that is -1000 to 10000, a span of 11000.
-                    .ScaleMode = XYChartNETCtl.ScaleModes.smManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = -1000
                     .ScaleManualMax = 10000
                     .Visible = True
@@ -255,15 +255,15 @@ ErrorHandler:
 
             With .YAxis(1)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                    .LineStyle = XYChartNETCtl.StyleOptions.stDashdot
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.DashDot
                     .LineColor = Color.Silver
                 End With
                 With .Scale
                     .Label = "SinCos"
                     .TicksColor = Color.MediumVioletRed
                     .LabelColor = Color.MediumVioletRed
-                    .ScaleMode = XYChartNETCtl.ScaleModes.smManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     ' -5 to 5 is a span of 10 with zero at the centre. Both profiles mapped to
                     ' scale 1 share this range.
                     .ScaleManualMin = -5
@@ -275,8 +275,8 @@ ErrorHandler:
             'Set the x-axis scale and grid
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                    .LineStyle = XYChartNETCtl.StyleOptions.stDot
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Silver
                 End With
                 With .Scale
@@ -284,7 +284,7 @@ ErrorHandler:
                     .TicksColor = Color.Black
                     ' The X scale is fixed to 0 to 10 as well, so all three scales in this chart
                     ' are manual.
-                    .ScaleMode = XYChartNETCtl.ScaleModes.smManual
+                    .ScaleMode = XYChartNETCtl.ScaleModes.Manual
                     .ScaleManualMin = 0
                     .ScaleManualMax = 10
                     .Visible = True
@@ -295,8 +295,8 @@ ErrorHandler:
             With .Profile(0)
                 .YScale = 0
                 .NumSamples = cSamples
-                .LineOption = XYChartNETCtl.LineOptions.lnNoline
-                .MarkerOption = XYChartNETCtl.LineOptions.lnSolid
+                .LineOption = XYChartNETCtl.LineOptions.Off
+                .MarkerOption = XYChartNETCtl.LineOptions.On
                 .MarkerSize = 3
                 .MarkerStyle = XYChartNETCtl.MarkerStyleOptions.msFilled
                 .MarkerFillColor = System.Drawing.Color.MediumBlue
@@ -306,22 +306,22 @@ ErrorHandler:
             With .Profile(1)
                 .YScale = 0
                 .NumSamples = cSamples
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdTwo
-                .LineStyle = XYChartNETCtl.StyleOptions.stDashdot
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.DashDot
                 .LineColor = System.Drawing.Color.MediumVioletRed
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .Label = "7 - x^n"
             End With
 
             With .Profile(2)
                 .YScale = 1
                 .NumSamples = cSamples
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdTwo
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Teal
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .FillEnabled = True
                 .FillColor = Color.FromArgb(128, 0, 128, 192)
                 .Label = "SIN"
@@ -330,11 +330,11 @@ ErrorHandler:
             With .Profile(3)
                 .YScale = 1
                 .NumSamples = cSamples
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdThree
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Thick
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.PowderBlue
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
                 .FillEnabled = True
                 .FillColor = Color.FromArgb(128, 0, 128, 255)
                 .Label = "COS"
@@ -396,7 +396,7 @@ ErrorHandler:
             'Set chart and plot background attributes
             .BackColor = System.Drawing.Color.LightGray
             .Plot.BackColor = System.Drawing.Color.White
-            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.lnSolid
+            .Plot.Border.LineOption = XYChartNETCtl.LineOptions.On
             ' Unlike the two charts above, this plot is opaque white with a visible border. No
             ' gradient is configured in this routine.
             .Plot.Border.LineColor = Color.DarkSlateGray
@@ -414,13 +414,13 @@ ErrorHandler:
                 .VerticalVisible = True
                 .HorizontalVisible = False
                 .CoordsBackcolor = System.Drawing.Color.Yellow
-                .Width = XYChartNETCtl.WidthOptions.wdTwo
+                .Width = XYChartNETCtl.WidthOptions.Medium
             End With
 
             With .YAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                    .LineStyle = XYChartNETCtl.StyleOptions.stDot
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Gray
                 End With
                 With .Scale
@@ -439,7 +439,7 @@ ErrorHandler:
                 With .Grid
                     ' Grid lines come only from YAxis(0) and the X axis. Scales 1 and 2 show ticks
                     ' and labels without grids.
-                    .LineOption = XYChartNETCtl.LineOptions.lnNoline
+                    .LineOption = XYChartNETCtl.LineOptions.Off
                 End With
                 With .Scale
                     .Label = UnitsUnits(1).Display(0)
@@ -451,13 +451,13 @@ ErrorHandler:
 
             With .YAxis(2)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnNoline
+                    .LineOption = XYChartNETCtl.LineOptions.Off
                 End With
                 With .Scale
                     .Label = UnitsUnits(2).Display(0)
                     ' The third scale sits on the right. Scales 0 and 1 do not set Position, and
                     ' the description text below places them on the left.
-                    .Position = XYChartNETCtl.ScalePositionOptions.spRight
+                    .Position = XYChartNETCtl.ScalePositionOptions.Right
                     .TicksColor = System.Drawing.Color.Teal
                     .LabelColor = System.Drawing.Color.Teal
                     .Visible = True
@@ -467,8 +467,8 @@ ErrorHandler:
             'Set the x-axis scale and grid configuration
             With .XAxis(0)
                 With .Grid
-                    .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                    .LineStyle = XYChartNETCtl.StyleOptions.stDot
+                    .LineOption = XYChartNETCtl.LineOptions.On
+                    .LineStyle = XYChartNETCtl.StyleOptions.Dot
                     .LineColor = Color.Gray
                 End With
                 With .Scale
@@ -485,33 +485,33 @@ ErrorHandler:
                 .YScale = 0
                 .NumSamples = cSamples
                 .Label = "Position"
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdTwo
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Red
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             With .Profile(1)
                 .YScale = 1
                 .NumSamples = cSamples
                 .Label = "Velocity"
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdTwo
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Blue
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             With .Profile(2)
                 .YScale = 2
                 .NumSamples = cSamples
                 .Label = "Accel"
-                .LineOption = XYChartNETCtl.LineOptions.lnSolid
-                .LineWidth = XYChartNETCtl.WidthOptions.wdTwo
-                .LineStyle = XYChartNETCtl.StyleOptions.stSolid
+                .LineOption = XYChartNETCtl.LineOptions.On
+                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                .LineStyle = XYChartNETCtl.StyleOptions.Solid
                 .LineColor = System.Drawing.Color.Teal
-                .MarkerOption = XYChartNETCtl.LineOptions.lnNoline
+                .MarkerOption = XYChartNETCtl.LineOptions.Off
             End With
 
             'Display the profiles

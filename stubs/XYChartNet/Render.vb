@@ -283,7 +283,7 @@ Namespace XYChartNet
                 If Not mGradient.StartColor.IsEmpty AndAlso Not mGradient.EndColor.IsEmpty Then
                     FillGradient(g, New Rectangle(Point.Empty, bmp.Size), mGradient.StartColor, mGradient.EndColor, mGradient.Orientation, mGradient.GradientOption = GradientOptions.grVerticalCenterStart OrElse mGradient.GradientOption = GradientOptions.DoubleGradient)
                 End If
-                If mBorder.LineOption <> LineOptions.NoLine Then g.DrawRectangle(MakePen(mBorder.LineColor, mBorder.LineWidth, mBorder.LineStyle), 0, 0, bmp.Width - 1, bmp.Height - 1)
+                If mBorder.LineOption <> LineOptions.Off Then g.DrawRectangle(MakePen(mBorder.LineColor, mBorder.LineWidth, mBorder.LineStyle), 0, 0, bmp.Width - 1, bmp.Height - 1)
                 DrawTitle(g)
                 For s = 0 To StackCount - 1
                     Dim b = mStacks(s).Bounds
@@ -296,7 +296,7 @@ Namespace XYChartNet
                 Next
                 RaiseEvent DrawGridLines(g)
                 For s = 0 To StackCount - 1
-                    If mPlot.Border.LineOption <> LineOptions.NoLine Then g.DrawRectangle(MakePen(mPlot.Border.LineColor, mPlot.Border.LineWidth, mPlot.Border.LineStyle), mStacks(s).Bounds)
+                    If mPlot.Border.LineOption <> LineOptions.Off Then g.DrawRectangle(MakePen(mPlot.Border.LineColor, mPlot.Border.LineWidth, mPlot.Border.LineStyle), mStacks(s).Bounds)
                 Next
                 For Each kv In mYScaleRects
                     DrawScale(g, False, kv.Key, kv.Value)
@@ -403,8 +403,8 @@ Namespace XYChartNet
         Private Sub DrawGrid(g As Graphics, s As Integer)
             Dim b = mStacks(s).Bounds
             Dim gx = XAxis(0).Grid
-            If gx.LineOption <> LineOptions.NoLine Then
-                Using p = MakePen(gx.LineColor, WidthOptions.One, gx.LineStyle)
+            If gx.LineOption <> LineOptions.Off Then
+                Using p = MakePen(gx.LineColor, WidthOptions.Thin, gx.LineStyle)
                     For Each t In Ticks(True, 0)
                         Dim x = PixelX(0, t)
                         g.DrawLine(p, x, b.Top, x, b.Bottom)
@@ -413,8 +413,8 @@ Namespace XYChartNet
             End If
             For Each i In YScalesOfStack(s)
                 Dim gy = YAxis(i).Grid
-                If gy.LineOption = LineOptions.NoLine Then Continue For
-                Using p = MakePen(gy.LineColor, WidthOptions.One, gy.LineStyle)
+                If gy.LineOption = LineOptions.Off Then Continue For
+                Using p = MakePen(gy.LineColor, WidthOptions.Thin, gy.LineStyle)
                     For Each t In Ticks(False, i)
                         Dim y = PixelY(i, t)
                         g.DrawLine(p, b.Left, y, b.Right, y)
@@ -537,7 +537,7 @@ Namespace XYChartNet
                     DrawBars(g, p)
             End Select
             Dim segs = Segments(p)
-            If p.LineOption <> LineOptions.NoLine Then
+            If p.LineOption <> LineOptions.Off Then
                 Using pen = MakePen(p.LineColor, p.LineWidth, p.LineStyle)
                     For Each seg In segs.ConvertAll(AddressOf Thin)
                         Dim pts = seg
@@ -567,7 +567,7 @@ Namespace XYChartNet
                     Next
                 End Using
             End If
-            If p.MarkerOption <> LineOptions.NoLine Then
+            If p.MarkerOption <> LineOptions.Off Then
                 For Each seg In segs
                     For Each pt In seg
                         DrawMarker(g, p, pt)
@@ -709,7 +709,7 @@ Namespace XYChartNet
                 Dim rc = lr.Item1
                 If lr.Item2 >= 0 Then
                     Dim p = mProfiles(lr.Item2)
-                    Dim c = If(p.ChartFeatureType = ChartFeatureOptions.Bar, If(p.BarFillGradientStartColor.IsEmpty, p.BarFillColor, p.BarFillGradientStartColor), If(p.LineOption = LineOptions.NoLine, p.MarkerFillColor, p.LineColor))
+                    Dim c = If(p.ChartFeatureType = ChartFeatureOptions.Bar, If(p.BarFillGradientStartColor.IsEmpty, p.BarFillColor, p.BarFillGradientStartColor), If(p.LineOption = LineOptions.Off, p.MarkerFillColor, p.LineColor))
                     If p.ChartFeatureType = ChartFeatureOptions.Recession Then c = p.FillColor
                     g.DrawLine(New Pen(c, Math.Max(1, CInt(p.LineWidth))), rc.Left, rc.Top + rc.Height \ 2, rc.Left + 14, rc.Top + rc.Height \ 2)
                     g.DrawString(p.Label, Font, New SolidBrush(c), rc.Left + 18, rc.Top)

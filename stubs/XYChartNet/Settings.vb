@@ -19,16 +19,16 @@ Namespace XYChartNet
             Public Property YScale As Integer
             Public Property Visible As Boolean = True
             Public Property DisplayInLegend As Boolean = True
-            Public Property LineOption As LineOptions = LineOptions.SolidLine
+            Public Property LineOption As LineOptions = LineOptions.On
             Public Property LineColor As Color = Color.Blue
-            Public Property LineWidth As WidthOptions = WidthOptions.One
+            Public Property LineWidth As WidthOptions = WidthOptions.Thin
             Public Property LineStyle As StyleOptions = StyleOptions.Solid
             Public Property SplineTension As Single
             Public Property StairMode As Boolean
             Public Property FillEnabled As Boolean
             Public Property FillColor As Color = Color.LightGray
             Public Property FillReference As Double
-            Public Property MarkerOption As LineOptions = LineOptions.NoLine
+            Public Property MarkerOption As LineOptions = LineOptions.Off
             Public Property MarkerStyle As MarkerStyleOptions = MarkerStyleOptions.Circle
             Public Property MarkerSize As Integer = 4
             Public Property MarkerBorderColor As Color = Color.Black
@@ -41,7 +41,7 @@ Namespace XYChartNet
             Public Property BarHorizontal As Boolean
             Public Property BarFillColor As Color = Color.Gray
             Public Property BarBorderColor As Color = Color.Black
-            Public Property BarBorderWidth As WidthOptions = WidthOptions.One
+            Public Property BarBorderWidth As WidthOptions = WidthOptions.Thin
             Public Property BarFillGradientOption As GradientOptions
             Public Property BarFillGradientOrientation As OrientationOptions
             Public Property BarFillGradientStartColor As Color = Color.Empty
@@ -180,10 +180,10 @@ Namespace XYChartNet
         End Class
 
         Public Class C_Border
-            Public Property LineOption As LineOptions = LineOptions.SolidLine
+            Public Property LineOption As LineOptions = LineOptions.On
             Public Property LineColor As Color = Color.Black
             Public Property LineStyle As StyleOptions = StyleOptions.Solid
-            Public Property LineWidth As WidthOptions = WidthOptions.One
+            Public Property LineWidth As WidthOptions = WidthOptions.Thin
         End Class
 
         Public Class C_Plot
@@ -201,7 +201,7 @@ Namespace XYChartNet
 
         Public Class C_Crosshairs
             Public Property Color As Color = Color.Red
-            Public Property Width As WidthOptions = WidthOptions.One
+            Public Property Width As WidthOptions = WidthOptions.Thin
             Public Property CoordsBackcolor As Color = Color.LightYellow
             Public Property HorizontalVisible As Boolean = True
             Public Property VerticalVisible As Boolean = True
@@ -397,7 +397,7 @@ Namespace XYChartNet
             Public Property Height As Double
             Public Property LineColor As Color = Color.Black
             Public Property LineStyle As StyleOptions = StyleOptions.Solid
-            Public Property LineWidth As WidthOptions = WidthOptions.One
+            Public Property LineWidth As WidthOptions = WidthOptions.Thin
             Public ReadOnly Property Fill As New C_anFill
         End Class
 
