@@ -390,13 +390,11 @@ ErrorHandler:
 
             With .XAxis(0).Grid
                 .LineOption = XYChartNETCtl.LineOptions.On
-                ' The constant serves here as each RGB component, giving the gray (45, 45, 45); it
-                ' must stay within 0 to 255 or FromArgb throws.
-                .LineColor = Color.FromArgb(cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX)
+                .LineColor = Color.FromArgb(45, 45, 45)
             End With
             With .YAxis(0).Grid
                 .LineOption = XYChartNETCtl.LineOptions.On
-                .LineColor = Color.FromArgb(cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX)
+                .LineColor = Color.FromArgb(45, 45, 45)
             End With
 
             With .XAxis(0).Scale

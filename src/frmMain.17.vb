@@ -161,7 +161,7 @@ Partial Friend Class frmMain
                 ' Each x value is 100 apart, starting from 50 + 36999 = 37049, so the ten samples
                 ' run from 37049 to 37949 and stay inside the manual 37000 to 38000 x range. The y
                 ' values fall from 45 up to just below 95, inside the manual 0 to 100 y range.
-                dChartData(r, 0) = (r * 100) + cTV_CHILD10_NODE_SCALES_IDX + 36999
+                dChartData(r, 0) = (r * 100) + 50 + 36999
 
                 'y range
                 dChartData(r, 1) = (Rnd() * (95 - 45)) + 45
@@ -775,9 +775,8 @@ ErrorHandler:
             '-------------------------------------------------------------
             With .Profile(0)
                 .YScale = 0
-                ' The constant is used here as a sample count, so all three profiles take 146
-                ' samples from Data002.
-                .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
+                ' All three profiles take 146 samples from Data002.
+                .NumSamples = 146
                 .Label = "Profile 0"
                 .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
@@ -788,7 +787,7 @@ ErrorHandler:
 
             With .Profile(1)
                 .YScale = 0
-                .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
+                .NumSamples = 146
                 .Label = "Profile 1"
                 .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin
@@ -799,7 +798,7 @@ ErrorHandler:
 
             With .Profile(2)
                 .YScale = 0
-                .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
+                .NumSamples = 146
                 .Label = "Profile 2"
                 .LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
                 .LineWidth = XYChartNET.XYChartNETCtl.WidthOptions.Thin

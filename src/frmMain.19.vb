@@ -100,9 +100,8 @@ Partial Friend Class frmMain
                 .LineColor = System.Drawing.Color.Red
                 .MarkerOption = XYChartNet.XYChartNETCtl.LineOptions.Off
                 .FillEnabled = True
-                ' The green channel is the constant equal to 128, so changing that constant also
-                ' changes this fill color. Alpha 190 leaves the fill partly see-through.
-                .FillColor = Color.FromArgb(190, 250, cTV_CHILD8_NODE_USER_INTERACTION_IDX, 114)
+                ' Alpha 190 leaves the fill partly see-through.
+                .FillColor = Color.FromArgb(190, 250, 128, 114)
             End With
 
             With .Annotations
@@ -132,10 +131,9 @@ Partial Friend Class frmMain
                     .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
                     With .Fill
                         .Visible = True
-                        ' The blue channel is the constant equal to 92, so changing that constant
-                        ' recolors both ellipse fills. Alpha 64 keeps the fill faint enough for
-                        ' the demand line to show through.
-                        .SolidColor = Color.FromArgb(64, 254, 255, cTV_CHILD2_NODE_INTERPOLATION_IDX)
+                        ' Alpha 64 keeps the fill faint enough for the demand line to show
+                        ' through.
+                        .SolidColor = Color.FromArgb(64, 254, 255, 92)
                     End With
                     .XScale = 0
                     .YScale = 0
@@ -166,7 +164,7 @@ Partial Friend Class frmMain
                     .LineWidth = XYChartNet.XYChartNETCtl.WidthOptions.Medium
                     With .Fill
                         .Visible = True
-                        .SolidColor = Color.FromArgb(64, 254, 255, cTV_CHILD2_NODE_INTERPOLATION_IDX)
+                        .SolidColor = Color.FromArgb(64, 254, 255, 92)
                     End With
                     .XScale = 0
                     .YScale = 0

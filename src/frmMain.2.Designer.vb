@@ -107,7 +107,7 @@ Partial Class frmMain
         Me.chkProfileValuesInLegend.Location = New System.Drawing.Point(6, 64)
         Me.chkProfileValuesInLegend.Name = "chkProfileValuesInLegend"
         Me.chkProfileValuesInLegend.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkProfileValuesInLegend.Size = New System.Drawing.Size(cTV_CHILD2_NODE_HATCHING_IDX, cTV_CHILD4_NODE_BARS_IDX)
+        Me.chkProfileValuesInLegend.Size = New System.Drawing.Size(96, 24)
         Me.chkProfileValuesInLegend.TabIndex = 30
         Me.chkProfileValuesInLegend.Text = "Profile Values"
         Me.ToolTip1.SetToolTip(Me.chkProfileValuesInLegend, "Display profile values in legend based on X axis crosshair value")
@@ -119,10 +119,10 @@ Partial Class frmMain
         Me.chkVertVisible.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkVertVisible.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkVertVisible.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkVertVisible.Location = New System.Drawing.Point(6, cTV_CHILD2_NODE_HATCHING_IDX)
+        Me.chkVertVisible.Location = New System.Drawing.Point(6, 96)
         Me.chkVertVisible.Name = "chkVertVisible"
         Me.chkVertVisible.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkVertVisible.Size = New System.Drawing.Size(98, cTV_CHILD4_NODE_BARS_IDX)
+        Me.chkVertVisible.Size = New System.Drawing.Size(98, 24)
         Me.chkVertVisible.TabIndex = 29
         Me.chkVertVisible.Text = "Vert. Crosshair"
         Me.ToolTip1.SetToolTip(Me.chkVertVisible, "Enable vertical crosshair")
@@ -134,10 +134,10 @@ Partial Class frmMain
         Me.chkHorzVisible.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkHorzVisible.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkHorzVisible.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkHorzVisible.Location = New System.Drawing.Point(6, cTV_CHILD8_NODE_USER_INTERACTION_IDX)
+        Me.chkHorzVisible.Location = New System.Drawing.Point(6, 128)
         Me.chkHorzVisible.Name = "chkHorzVisible"
         Me.chkHorzVisible.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkHorzVisible.Size = New System.Drawing.Size(cTV_CHILD2_NODE_HATCHING_IDX, cTV_CHILD4_NODE_BARS_IDX)
+        Me.chkHorzVisible.Size = New System.Drawing.Size(96, 24)
         Me.chkHorzVisible.TabIndex = 28
         Me.chkHorzVisible.Text = "Hor. Crosshair"
         Me.ToolTip1.SetToolTip(Me.chkHorzVisible, "Enable horizontal crosshair")
@@ -149,10 +149,10 @@ Partial Class frmMain
         Me.chkLegendVisible.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkLegendVisible.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkLegendVisible.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkLegendVisible.Location = New System.Drawing.Point(6, cTV_CHILD2_NODE_GRADIENTS_IDX)
+        Me.chkLegendVisible.Location = New System.Drawing.Point(6, 32)
         Me.chkLegendVisible.Name = "chkLegendVisible"
         Me.chkLegendVisible.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkLegendVisible.Size = New System.Drawing.Size(cTV_CHILD2_NODE_HATCHING_IDX, cTV_CHILD4_NODE_BARS_IDX)
+        Me.chkLegendVisible.Size = New System.Drawing.Size(96, 24)
         Me.chkLegendVisible.TabIndex = 27
         Me.chkLegendVisible.Text = "Legend"
         Me.ToolTip1.SetToolTip(Me.chkLegendVisible, "Display legend")
@@ -169,8 +169,8 @@ Partial Class frmMain
         Me.chkScrollbarsVisible.Margin = New System.Windows.Forms.Padding(1)
         Me.chkScrollbarsVisible.Name = "chkScrollbarsVisible"
         Me.chkScrollbarsVisible.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkScrollbarsVisible.Size = New System.Drawing.Size(cTV_CHILD2_NODE_HATCHING_IDX, 16)
-        Me.chkScrollbarsVisible.TabIndex = cTV_CHILD1_NODE_GRADIENTS_IDX
+        Me.chkScrollbarsVisible.Size = New System.Drawing.Size(96, 16)
+        Me.chkScrollbarsVisible.TabIndex = 31
         Me.chkScrollbarsVisible.Text = "Scroll Bars"
         Me.ToolTip1.SetToolTip(Me.chkScrollbarsVisible, "Display profile values in legend based on X axis crosshair value")
         Me.chkScrollbarsVisible.UseVisualStyleBackColor = False
@@ -184,7 +184,7 @@ Partial Class frmMain
         Me.btnStartTrend.Location = New System.Drawing.Point(64, 1)
         Me.btnStartTrend.Name = "btnStartTrend"
         Me.btnStartTrend.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.btnStartTrend.Size = New System.Drawing.Size(40, cTV_CHILD1_NODE_BARS_IDX)
+        Me.btnStartTrend.Size = New System.Drawing.Size(40, 21)
         Me.btnStartTrend.TabIndex = 19
         Me.btnStartTrend.Text = "Start"
         Me.ToolTip1.SetToolTip(Me.btnStartTrend, "Start trend")
@@ -196,10 +196,10 @@ Partial Class frmMain
         Me.btnStopTrend.Cursor = System.Windows.Forms.Cursors.Default
         Me.btnStopTrend.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnStopTrend.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.btnStopTrend.Location = New System.Drawing.Point(MIN_HEIGHT_PNLPOSITIONS, 1)
+        Me.btnStopTrend.Location = New System.Drawing.Point(104, 1)
         Me.btnStopTrend.Name = "btnStopTrend"
         Me.btnStopTrend.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.btnStopTrend.Size = New System.Drawing.Size(40, cTV_CHILD1_NODE_BARS_IDX)
+        Me.btnStopTrend.Size = New System.Drawing.Size(40, 21)
         Me.btnStopTrend.TabIndex = 18
         Me.btnStopTrend.Text = "Stop"
         Me.ToolTip1.SetToolTip(Me.btnStopTrend, "Stop trend")
@@ -215,8 +215,8 @@ Partial Class frmMain
         Me.cbTrendUpdateTime.Location = New System.Drawing.Point(229, 1)
         Me.cbTrendUpdateTime.Name = "cbTrendUpdateTime"
         Me.cbTrendUpdateTime.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.cbTrendUpdateTime.Size = New System.Drawing.Size(cTV_CHILD13_NODE_SCALES_IDX, cTV_CHILD2_NODE_BARS_IDX)
-        Me.cbTrendUpdateTime.TabIndex = cTV_CHILD7_NODE_LINES_IDX
+        Me.cbTrendUpdateTime.Size = New System.Drawing.Size(53, 22)
+        Me.cbTrendUpdateTime.TabIndex = 17
         Me.ToolTip1.SetToolTip(Me.cbTrendUpdateTime, "Trend sample time")
         '
         'chkSaveImageToClipboard
@@ -228,8 +228,8 @@ Partial Class frmMain
         Me.chkSaveImageToClipboard.Location = New System.Drawing.Point(6, 216)
         Me.chkSaveImageToClipboard.Name = "chkSaveImageToClipboard"
         Me.chkSaveImageToClipboard.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkSaveImageToClipboard.Size = New System.Drawing.Size(117, cTV_CHILD2_NODE_GRADIENTS_IDX)
-        Me.chkSaveImageToClipboard.TabIndex = cTV_CHILD6_NODE_GRADIENTS_IDX
+        Me.chkSaveImageToClipboard.Size = New System.Drawing.Size(117, 32)
+        Me.chkSaveImageToClipboard.TabIndex = 36
         Me.chkSaveImageToClipboard.Text = "Image to clipboard"
         Me.ToolTip1.SetToolTip(Me.chkSaveImageToClipboard, "Save image to clipboard instead of saving image to file")
         Me.chkSaveImageToClipboard.UseVisualStyleBackColor = False
@@ -243,7 +243,7 @@ Partial Class frmMain
         Me.chkCopyDataToClipboard.Location = New System.Drawing.Point(6, 246)
         Me.chkCopyDataToClipboard.Name = "chkCopyDataToClipboard"
         Me.chkCopyDataToClipboard.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.chkCopyDataToClipboard.Size = New System.Drawing.Size(137, cTV_CHILD2_NODE_GRADIENTS_IDX)
+        Me.chkCopyDataToClipboard.Size = New System.Drawing.Size(137, 32)
         Me.chkCopyDataToClipboard.TabIndex = 37
         Me.chkCopyDataToClipboard.Text = "Chart data to clipboard"
         Me.ToolTip1.SetToolTip(Me.chkCopyDataToClipboard, "Copy chart data to clipboard instead of saving data to file")
@@ -255,13 +255,13 @@ Partial Class frmMain
         Me.chkVertScrollbarVisible.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkVertScrollbarVisible.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkVertScrollbarVisible.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkVertScrollbarVisible.Location = New System.Drawing.Point(cTV_CHILD3_NODE_BARS_IDX, 19)
+        Me.chkVertScrollbarVisible.Location = New System.Drawing.Point(23, 19)
         Me.chkVertScrollbarVisible.Margin = New System.Windows.Forms.Padding(1)
         Me.chkVertScrollbarVisible.Name = "chkVertScrollbarVisible"
         Me.chkVertScrollbarVisible.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkVertScrollbarVisible.Size = New System.Drawing.Size(74, 16)
         Me.chkVertScrollbarVisible.TabIndex = 38
-        Me.chkVertScrollbarVisible.Text = cTV_CHILD1_NODE_GRADIENTS
+        Me.chkVertScrollbarVisible.Text = "Vertical"
         Me.ToolTip1.SetToolTip(Me.chkVertScrollbarVisible, "Vertical Scroll Bars")
         Me.chkVertScrollbarVisible.UseVisualStyleBackColor = False
         '
@@ -271,13 +271,13 @@ Partial Class frmMain
         Me.chkHorizScrollbarVisible.Cursor = System.Windows.Forms.Cursors.Default
         Me.chkHorizScrollbarVisible.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkHorizScrollbarVisible.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.chkHorizScrollbarVisible.Location = New System.Drawing.Point(cTV_CHILD3_NODE_BARS_IDX, 37)
+        Me.chkHorizScrollbarVisible.Location = New System.Drawing.Point(23, 37)
         Me.chkHorizScrollbarVisible.Margin = New System.Windows.Forms.Padding(1)
         Me.chkHorizScrollbarVisible.Name = "chkHorizScrollbarVisible"
         Me.chkHorizScrollbarVisible.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.chkHorizScrollbarVisible.Size = New System.Drawing.Size(74, 16)
         Me.chkHorizScrollbarVisible.TabIndex = 39
-        Me.chkHorizScrollbarVisible.Text = cTV_CHILD2_NODE_GRADIENTS
+        Me.chkHorizScrollbarVisible.Text = "Horizontal"
         Me.ToolTip1.SetToolTip(Me.chkHorizScrollbarVisible, "Horizontal Scroll Bars")
         Me.chkHorizScrollbarVisible.UseVisualStyleBackColor = False
         '
@@ -389,8 +389,8 @@ Partial Class frmMain
         Me.pnlChartOptions.Dock = System.Windows.Forms.DockStyle.Right
         Me.pnlChartOptions.Location = New System.Drawing.Point(894, 0)
         Me.pnlChartOptions.Name = "pnlChartOptions"
-        Me.pnlChartOptions.Size = New System.Drawing.Size(cTV_CHILD5_NODE_LANGUAGESANDUNICODE_IDX, 471)
-        Me.pnlChartOptions.TabIndex = cTV_CHILD6_NODE_GRADIENTS_IDX
+        Me.pnlChartOptions.Size = New System.Drawing.Size(145, 471)
+        Me.pnlChartOptions.TabIndex = 36
         '
         'tlpScrollbars
         '
@@ -408,8 +408,8 @@ Partial Class frmMain
         Me.tlpScrollbars.RowStyles.Add(New System.Windows.Forms.RowStyle)
         Me.tlpScrollbars.RowStyles.Add(New System.Windows.Forms.RowStyle)
         Me.tlpScrollbars.RowStyles.Add(New System.Windows.Forms.RowStyle)
-        Me.tlpScrollbars.Size = New System.Drawing.Size(98, cTV_CHILD14_NODE_SCALES_IDX)
-        Me.tlpScrollbars.TabIndex = cTV_CHILD3_NODE_SCALES_IDX
+        Me.tlpScrollbars.Size = New System.Drawing.Size(98, 54)
+        Me.tlpScrollbars.TabIndex = 43
         '
         'tlpSampleStep
         '
@@ -424,8 +424,8 @@ Partial Class frmMain
         Me.tlpSampleStep.Name = "tlpSampleStep"
         Me.tlpSampleStep.RowCount = 1
         Me.tlpSampleStep.RowStyles.Add(New System.Windows.Forms.RowStyle)
-        Me.tlpSampleStep.Size = New System.Drawing.Size(cTV_CHILD5_NODE_USER_INTERACTION_IDX, 28)
-        Me.tlpSampleStep.TabIndex = cTV_CHILD2_NODE_SCALES_IDX
+        Me.tlpSampleStep.Size = New System.Drawing.Size(125, 28)
+        Me.tlpSampleStep.TabIndex = 42
         '
         'lblSampleStep
         '
@@ -433,8 +433,8 @@ Partial Class frmMain
         Me.lblSampleStep.AutoSize = True
         Me.lblSampleStep.Location = New System.Drawing.Point(3, 7)
         Me.lblSampleStep.Name = "lblSampleStep"
-        Me.lblSampleStep.Size = New System.Drawing.Size(67, cTV_CHILD4_NODE_LINES_IDX)
-        Me.lblSampleStep.TabIndex = cTV_CHILD1_NODE_SCALES_IDX
+        Me.lblSampleStep.Size = New System.Drawing.Size(67, 14)
+        Me.lblSampleStep.TabIndex = 41
         Me.lblSampleStep.Text = "Sample Step"
         '
         'cbSampleStep
@@ -444,7 +444,7 @@ Partial Class frmMain
         Me.cbSampleStep.Location = New System.Drawing.Point(76, 3)
         Me.cbSampleStep.MaxDropDownItems = 20
         Me.cbSampleStep.Name = "cbSampleStep"
-        Me.cbSampleStep.Size = New System.Drawing.Size(cTV_CHILD6_NODE_SCALES_IDX, cTV_CHILD2_NODE_BARS_IDX)
+        Me.cbSampleStep.Size = New System.Drawing.Size(46, 22)
         Me.cbSampleStep.TabIndex = 40
         '
         'lblView
@@ -453,8 +453,8 @@ Partial Class frmMain
         Me.lblView.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblView.Location = New System.Drawing.Point(30, 0)
         Me.lblView.Name = "lblView"
-        Me.lblView.Size = New System.Drawing.Size(cTV_CHILD16_NODE_SCALES_IDX, cTV_CHILD4_NODE_BARS_IDX)
-        Me.lblView.TabIndex = cTV_CHILD5_NODE_GRADIENTS_IDX
+        Me.lblView.Size = New System.Drawing.Size(56, 24)
+        Me.lblView.TabIndex = 35
         Me.lblView.Text = "OPTIONS"
         Me.lblView.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -486,12 +486,12 @@ Partial Class frmMain
         '
         Me.txtTooltip.AutoSize = True
         Me.txtTooltip.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtTooltip.Location = New System.Drawing.Point(584, cTV_CHILD2_NODE_HATCHING_IDX)
+        Me.txtTooltip.Location = New System.Drawing.Point(584, 96)
         Me.txtTooltip.Margin = New System.Windows.Forms.Padding(3)
         Me.txtTooltip.Name = "txtTooltip"
         Me.txtTooltip.Padding = New System.Windows.Forms.Padding(2, 2, 3, 1)
         Me.txtTooltip.Size = New System.Drawing.Size(7, 19)
-        Me.txtTooltip.TabIndex = cTV_CHILD6_NODE_SCALES_IDX
+        Me.txtTooltip.TabIndex = 46
         '
         'CrosshairsListView
         '
@@ -500,12 +500,12 @@ Partial Class frmMain
         Me.CrosshairsListView.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.CrosshairsListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.LVLabelColumn, Me.LVCoordColumn, Me.LVUnitColumn})
         Me.CrosshairsListView.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.None
-        Me.CrosshairsListView.Location = New System.Drawing.Point(637, cTV_CHILD2_NODE_HATCHING_IDX)
+        Me.CrosshairsListView.Location = New System.Drawing.Point(637, 96)
         Me.CrosshairsListView.MultiSelect = False
         Me.CrosshairsListView.Name = "CrosshairsListView"
         Me.CrosshairsListView.Scrollable = False
         Me.CrosshairsListView.Size = New System.Drawing.Size(136, 88)
-        Me.CrosshairsListView.TabIndex = cTV_CHILD5_NODE_SCALES_IDX
+        Me.CrosshairsListView.TabIndex = 45
         Me.CrosshairsListView.UseCompatibleStateImageBehavior = False
         Me.CrosshairsListView.View = System.Windows.Forms.View.Details
         Me.CrosshairsListView.Visible = False
@@ -519,7 +519,7 @@ Partial Class frmMain
         '
         Me.LVCoordColumn.Text = ""
         Me.LVCoordColumn.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.LVCoordColumn.Width = cTV_CHILD7_NODE_SCALES_IDX
+        Me.LVCoordColumn.Width = 47
         '
         'LVUnitColumn
         '
@@ -532,8 +532,8 @@ Partial Class frmMain
         Me.txtStatusBarLabel.AutoSize = True
         Me.txtStatusBarLabel.Location = New System.Drawing.Point(5, 674)
         Me.txtStatusBarLabel.Name = "txtStatusBarLabel"
-        Me.txtStatusBarLabel.Size = New System.Drawing.Size(cTV_CHILD3_NODE_TRENDING_IDX, cTV_CHILD4_NODE_LINES_IDX)
-        Me.txtStatusBarLabel.TabIndex = cTV_CHILD7_NODE_SCALES_IDX
+        Me.txtStatusBarLabel.Size = New System.Drawing.Size(83, 14)
+        Me.txtStatusBarLabel.TabIndex = 47
         Me.txtStatusBarLabel.Text = "Statusbar Label"
         '
         'pnlTrend
@@ -547,10 +547,10 @@ Partial Class frmMain
         Me.pnlTrend.Controls.Add(Me.lblUpdateTime)
         Me.pnlTrend.Controls.Add(Me.lblUpdateTimeUnits)
         Me.pnlTrend.Controls.Add(Me.Label3)
-        Me.pnlTrend.Location = New System.Drawing.Point(420, cTV_CHILD14_NODE_SCALES_IDX)
+        Me.pnlTrend.Location = New System.Drawing.Point(420, 54)
         Me.pnlTrend.Name = "pnlTrend"
         Me.pnlTrend.Size = New System.Drawing.Size(359, 25)
-        Me.pnlTrend.TabIndex = cTV_CHILD9_NODE_SCALES_IDX
+        Me.pnlTrend.TabIndex = 49
         '
         'lblUpdateTime
         '
@@ -562,8 +562,8 @@ Partial Class frmMain
         Me.lblUpdateTime.Location = New System.Drawing.Point(160, 4)
         Me.lblUpdateTime.Name = "lblUpdateTime"
         Me.lblUpdateTime.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblUpdateTime.Size = New System.Drawing.Size(69, cTV_CHILD4_NODE_LINES_IDX)
-        Me.lblUpdateTime.TabIndex = cTV_CHILD2_NODE_BARS_IDX
+        Me.lblUpdateTime.Size = New System.Drawing.Size(69, 14)
+        Me.lblUpdateTime.TabIndex = 22
         Me.lblUpdateTime.Text = "Update Time:"
         '
         'lblUpdateTimeUnits
@@ -576,8 +576,8 @@ Partial Class frmMain
         Me.lblUpdateTimeUnits.Location = New System.Drawing.Point(285, 4)
         Me.lblUpdateTimeUnits.Name = "lblUpdateTimeUnits"
         Me.lblUpdateTimeUnits.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblUpdateTimeUnits.Size = New System.Drawing.Size(cTV_CHILD1_NODE_BARS_IDX, cTV_CHILD4_NODE_LINES_IDX)
-        Me.lblUpdateTimeUnits.TabIndex = cTV_CHILD1_NODE_BARS_IDX
+        Me.lblUpdateTimeUnits.Size = New System.Drawing.Size(21, 14)
+        Me.lblUpdateTimeUnits.TabIndex = 21
         Me.lblUpdateTimeUnits.Text = "ms"
         '
         'Label3
@@ -590,7 +590,7 @@ Partial Class frmMain
         Me.Label3.Location = New System.Drawing.Point(8, 4)
         Me.Label3.Name = "Label3"
         Me.Label3.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Label3.Size = New System.Drawing.Size(cTV_CHILD5_NODE_SCALES_IDX, 15)
+        Me.Label3.Size = New System.Drawing.Size(45, 15)
         Me.Label3.TabIndex = 20
         Me.Label3.Text = "TREND"
         '
@@ -605,7 +605,7 @@ Partial Class frmMain
         Me.PnlPositions.Controls.Add(Me.RBLeft)
         Me.PnlPositions.Controls.Add(Me.RBTop)
         Me.PnlPositions.Controls.Add(Me.chkYStacking)
-        Me.PnlPositions.Location = New System.Drawing.Point(cTV_CHILD4_NODE_LINES_IDX, 12)
+        Me.PnlPositions.Location = New System.Drawing.Point(14, 12)
         Me.PnlPositions.Name = "PnlPositions"
         Me.PnlPositions.Size = New System.Drawing.Size(512, 109)
         Me.PnlPositions.TabIndex = 73
@@ -628,9 +628,9 @@ Partial Class frmMain
         Me.LBObjects.ForeColor = System.Drawing.Color.Blue
         Me.LBObjects.ItemHeight = 15
         Me.LBObjects.Items.AddRange(New Object() {"Title", "Toolbar", "Legend", "X0 Scale", "X1 Scale", "Y0 Scale", "Y1 Scale", "Y2 Scale", "Y3 Scale", "Y4 Scale"})
-        Me.LBObjects.Location = New System.Drawing.Point(8, cTV_CHILD6_NODE_SCALES_IDX)
+        Me.LBObjects.Location = New System.Drawing.Point(8, 46)
         Me.LBObjects.Name = "LBObjects"
-        Me.LBObjects.Size = New System.Drawing.Size(cTV_CHILD2_NODE_HATCHING_IDX, cTV_CHILD9_NODE_SCALES_IDX)
+        Me.LBObjects.Size = New System.Drawing.Size(96, 49)
         Me.LBObjects.TabIndex = 79
         '
         'Label1
@@ -648,9 +648,9 @@ Partial Class frmMain
         '
         Me.RBBottom.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.RBBottom.CausesValidation = False
-        Me.RBBottom.Location = New System.Drawing.Point(cTV_CHILD4_NODE_LANGUAGESANDUNICODE_IDX, cTV_CHILD6_NODE_TRENDING_IDX)
+        Me.RBBottom.Location = New System.Drawing.Point(144, 86)
         Me.RBBottom.Name = "RBBottom"
-        Me.RBBottom.Size = New System.Drawing.Size(16, cTV_CHILD4_NODE_BARS_IDX)
+        Me.RBBottom.Size = New System.Drawing.Size(16, 24)
         Me.RBBottom.TabIndex = 77
         Me.RBBottom.Text = "RadioButton4"
         Me.RBBottom.UseVisualStyleBackColor = False
@@ -662,7 +662,7 @@ Partial Class frmMain
         Me.RBRight.CausesValidation = False
         Me.RBRight.Location = New System.Drawing.Point(160, 70)
         Me.RBRight.Name = "RBRight"
-        Me.RBRight.Size = New System.Drawing.Size(16, cTV_CHILD4_NODE_BARS_IDX)
+        Me.RBRight.Size = New System.Drawing.Size(16, 24)
         Me.RBRight.TabIndex = 76
         Me.RBRight.Text = "RadioButton3"
         Me.RBRight.UseVisualStyleBackColor = False
@@ -672,9 +672,9 @@ Partial Class frmMain
         '
         Me.RBLeft.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.RBLeft.CausesValidation = False
-        Me.RBLeft.Location = New System.Drawing.Point(cTV_CHILD8_NODE_USER_INTERACTION_IDX, 70)
+        Me.RBLeft.Location = New System.Drawing.Point(128, 70)
         Me.RBLeft.Name = "RBLeft"
-        Me.RBLeft.Size = New System.Drawing.Size(16, cTV_CHILD4_NODE_BARS_IDX)
+        Me.RBLeft.Size = New System.Drawing.Size(16, 24)
         Me.RBLeft.TabIndex = 75
         Me.RBLeft.Text = "RadioButton2"
         Me.RBLeft.UseVisualStyleBackColor = False
@@ -684,9 +684,9 @@ Partial Class frmMain
         '
         Me.RBTop.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
         Me.RBTop.CausesValidation = False
-        Me.RBTop.Location = New System.Drawing.Point(cTV_CHILD4_NODE_LANGUAGESANDUNICODE_IDX, cTV_CHILD14_NODE_SCALES_IDX)
+        Me.RBTop.Location = New System.Drawing.Point(144, 54)
         Me.RBTop.Name = "RBTop"
-        Me.RBTop.Size = New System.Drawing.Size(16, cTV_CHILD4_NODE_BARS_IDX)
+        Me.RBTop.Size = New System.Drawing.Size(16, 24)
         Me.RBTop.TabIndex = 74
         Me.RBTop.Text = "RadioButton1"
         Me.RBTop.UseVisualStyleBackColor = False
@@ -711,7 +711,7 @@ Partial Class frmMain
         Me.ToolBar1.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
         Me.ToolBar1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.CrosshairsButton, Me.ZoomInOutButton, Me.ZoomLevel, Me.ZoomOutAllButton, Me.PanButton, Me.SaveButton, Me.ExportButton, Me.PageSetupButton, Me.PrintPreviewButton, Me.PrintButton, Me.HelpButton})
-        Me.ToolBar1.ButtonSize = New System.Drawing.Size(cTV_CHILD4_NODE_BARS_IDX, cTV_CHILD4_NODE_BARS_IDX)
+        Me.ToolBar1.ButtonSize = New System.Drawing.Size(24, 24)
         Me.ToolBar1.Divider = False
         Me.ToolBar1.Dock = System.Windows.Forms.DockStyle.None
         Me.ToolBar1.DropDownArrows = True
@@ -719,7 +719,7 @@ Partial Class frmMain
         Me.ToolBar1.Location = New System.Drawing.Point(26, 298)
         Me.ToolBar1.Name = "ToolBar1"
         Me.ToolBar1.ShowToolTips = True
-        Me.ToolBar1.Size = New System.Drawing.Size(768, cTV_CHILD5_NODE_GRADIENTS_IDX)
+        Me.ToolBar1.Size = New System.Drawing.Size(768, 35)
         Me.ToolBar1.TabIndex = 76
         Me.ToolBar1.Wrappable = False
         '
@@ -727,7 +727,7 @@ Partial Class frmMain
         '
         Me.CrosshairsButton.ImageIndex = 0
         Me.CrosshairsButton.Name = "CrosshairsButton"
-        Me.CrosshairsButton.ToolTipText = cTV_NODE_CROSSHAIRS
+        Me.CrosshairsButton.ToolTipText = "Crosshairs"
         '
         'ZoomInOutButton
         '
@@ -797,7 +797,7 @@ Partial Class frmMain
         Me.XyChartNETCtl1.Border.LineOption = XYChartNet.XYChartNETCtl.LineOptions.Left
         Me.XyChartNETCtl1.CausesValidation = False
         Me.XyChartNETCtl1.CustomToolbar.BackColor = System.Drawing.SystemColors.Control
-        Me.XyChartNETCtl1.Location = New System.Drawing.Point(3, cTV_CHILD5_NODE_SCALES_IDX)
+        Me.XyChartNETCtl1.Location = New System.Drawing.Point(3, 45)
         Me.XyChartNETCtl1.LogEvent.CTRLInstName = "XYChartNETCtl1"
         Me.XyChartNETCtl1.LogEvent.FormName = "Form1"
         Me.XyChartNETCtl1.Name = "XyChartNETCtl1"
@@ -817,11 +817,11 @@ Partial Class frmMain
         '
         'btnSwapScales
         '
-        Me.btnSwapScales.Location = New System.Drawing.Point(368, cTV_CHILD2_NODE_HATCHING_IDX)
+        Me.btnSwapScales.Location = New System.Drawing.Point(368, 96)
         Me.btnSwapScales.Name = "btnSwapScales"
-        Me.btnSwapScales.Size = New System.Drawing.Size(88, cTV_CHILD2_NODE_BARS_IDX)
+        Me.btnSwapScales.Size = New System.Drawing.Size(88, 22)
         Me.btnSwapScales.TabIndex = 79
-        Me.btnSwapScales.Text = cTV_CHILD19_NODE_SCALES
+        Me.btnSwapScales.Text = "Swap Scales"
         Me.btnSwapScales.Visible = False
         '
         'spcTreeviewAndText
@@ -868,7 +868,7 @@ Partial Class frmMain
         Me.SplitContainer1.Panel2.Controls.Add(Me.lblDataPoints)
         Me.SplitContainer1.Size = New System.Drawing.Size(1039, 675)
         Me.SplitContainer1.SplitterDistance = 200
-        Me.SplitContainer1.TabIndex = cTV_CHILD1_NODE_TRENDING_IDX
+        Me.SplitContainer1.TabIndex = 81
         '
         'imlCustomToolbar
         '

@@ -48,10 +48,8 @@ Partial Friend Class frmMain
         Rec1(0, 0) = dateStart.ToOADate()
         Rec1(1, 0) = dateStart.AddMonths(6).ToOADate()
         Rec1(2, 0) = dateStart.AddMonths(18).ToOADate()
-        ' AddMonths here and below takes the named constants only for their numeric value, 34
-        ' months here.
-        Rec1(3, 0) = dateStart.AddMonths(cTV_CHILD4_NODE_GRADIENTS_IDX).ToOADate()
-        Rec1(4, 0) = dateStart.AddMonths(cTV_CHILD6_NODE_USER_INTERACTION_IDX).ToOADate()
+        Rec1(3, 0) = dateStart.AddMonths(34).ToOADate()
+        Rec1(4, 0) = dateStart.AddMonths(126).ToOADate()
         Rec1(5, 0) = dateStart.AddMonths(134).ToOADate()
         ' Only column 0 is filled for the recession rows, so their Y column stays 0; the dates
         ' rise in order (offsets 0, 6, 18, 34, 126, 134, 262, 274 months).
@@ -60,24 +58,23 @@ Partial Friend Class frmMain
 
         'Setup canton1 values
         Rec2(0, 0) = dateStart.ToOADate()
-        ' Row i sits 12 * i months after the start, e.g. row 25 at 300 months; the constants used
-        ' as row indexes below equal those row numbers.
+        ' Row i sits 12 * i months after the start, e.g. row 25 at 300 months.
         Rec2(0, 1) = 62748
         Rec2(1, 0) = dateStart.AddMonths(12).ToOADate()
         Rec2(1, 1) = 64896
-        Rec2(2, 0) = dateStart.AddMonths(cTV_CHILD4_NODE_BARS_IDX).ToOADate()
+        Rec2(2, 0) = dateStart.AddMonths(24).ToOADate()
         Rec2(2, 1) = 71080
-        Rec2(3, 0) = dateStart.AddMonths(cTV_CHILD6_NODE_GRADIENTS_IDX).ToOADate()
+        Rec2(3, 0) = dateStart.AddMonths(36).ToOADate()
         Rec2(3, 1) = 86245
-        Rec2(4, 0) = dateStart.AddMonths(cTV_CHILD8_NODE_SCALES_IDX).ToOADate()
+        Rec2(4, 0) = dateStart.AddMonths(48).ToOADate()
         Rec2(4, 1) = 102084
         Rec2(5, 0) = dateStart.AddMonths(60).ToOADate()
         Rec2(5, 1) = 107306
-        Rec2(6, 0) = dateStart.AddMonths(cTV_CHILD2_NODE_CROSSHAIRS_IDX).ToOADate()
+        Rec2(6, 0) = dateStart.AddMonths(72).ToOADate()
         Rec2(6, 1) = 111643
-        Rec2(7, 0) = dateStart.AddMonths(cTV_CHILD4_NODE_TRENDING_IDX).ToOADate()
+        Rec2(7, 0) = dateStart.AddMonths(84).ToOADate()
         Rec2(7, 1) = 119612
-        Rec2(8, 0) = dateStart.AddMonths(cTV_CHILD2_NODE_HATCHING_IDX).ToOADate()
+        Rec2(8, 0) = dateStart.AddMonths(96).ToOADate()
         Rec2(8, 1) = 128434
         Rec2(9, 0) = dateStart.AddMonths(108).ToOADate()
         Rec2(9, 1) = 137455
@@ -85,33 +82,33 @@ Partial Friend Class frmMain
         Rec2(10, 1) = 141438
         Rec2(11, 0) = dateStart.AddMonths(132).ToOADate()
         Rec2(11, 1) = 143361
-        Rec2(12, 0) = dateStart.AddMonths(cTV_CHILD4_NODE_LANGUAGESANDUNICODE_IDX).ToOADate()
+        Rec2(12, 0) = dateStart.AddMonths(144).ToOADate()
         Rec2(12, 1) = 143868
         Rec2(13, 0) = dateStart.AddMonths(156).ToOADate()
         Rec2(13, 1) = 148129
-        Rec2(cTV_CHILD4_NODE_LINES_IDX, 0) = dateStart.AddMonths(168).ToOADate()
-        Rec2(cTV_CHILD4_NODE_LINES_IDX, 1) = 147543
+        Rec2(14, 0) = dateStart.AddMonths(168).ToOADate()
+        Rec2(14, 1) = 147543
         Rec2(15, 0) = dateStart.AddMonths(180).ToOADate()
         Rec2(15, 1) = 143193
         Rec2(16, 0) = dateStart.AddMonths(192).ToOADate()
         Rec2(16, 1) = 140534
-        Rec2(cTV_CHILD7_NODE_LINES_IDX, 0) = dateStart.AddMonths(204).ToOADate()
-        Rec2(cTV_CHILD7_NODE_LINES_IDX, 1) = 143873
+        Rec2(17, 0) = dateStart.AddMonths(204).ToOADate()
+        Rec2(17, 1) = 143873
         Rec2(18, 0) = dateStart.AddMonths(216).ToOADate()
         Rec2(18, 1) = 143953
         Rec2(19, 0) = dateStart.AddMonths(228).ToOADate()
         Rec2(19, 1) = 149650
         Rec2(20, 0) = dateStart.AddMonths(240).ToOADate()
         Rec2(20, 1) = 159511
-        Rec2(cTV_CHILD1_NODE_BARS_IDX, 0) = dateStart.AddMonths(252).ToOADate()
-        Rec2(cTV_CHILD1_NODE_BARS_IDX, 1) = 175971
-        Rec2(cTV_CHILD2_NODE_BARS_IDX, 0) = dateStart.AddMonths(264).ToOADate()
-        Rec2(cTV_CHILD2_NODE_BARS_IDX, 1) = 200711
-        Rec2(cTV_CHILD3_NODE_BARS_IDX, 0) = dateStart.AddMonths(276).ToOADate()
-        Rec2(cTV_CHILD3_NODE_BARS_IDX, 1) = 218692
-        Rec2(cTV_CHILD4_NODE_BARS_IDX, 0) = dateStart.AddMonths(288).ToOADate()
-        Rec2(cTV_CHILD4_NODE_BARS_IDX, 1) = 235678
-        Rec2(25, 0) = dateStart.AddMonths(TREND_TOOLBAR_LEFT).ToOADate()
+        Rec2(21, 0) = dateStart.AddMonths(252).ToOADate()
+        Rec2(21, 1) = 175971
+        Rec2(22, 0) = dateStart.AddMonths(264).ToOADate()
+        Rec2(22, 1) = 200711
+        Rec2(23, 0) = dateStart.AddMonths(276).ToOADate()
+        Rec2(23, 1) = 218692
+        Rec2(24, 0) = dateStart.AddMonths(288).ToOADate()
+        Rec2(24, 1) = 235678
+        Rec2(25, 0) = dateStart.AddMonths(300).ToOADate()
         Rec2(25, 1) = 244531
         Rec2(26, 0) = dateStart.AddMonths(312).ToOADate()
         Rec2(26, 1) = 255889
@@ -147,9 +144,9 @@ Partial Friend Class frmMain
         Rec3(12, 1) = 275371
         Rec3(13, 0) = dateStart.AddMonths(276).ToOADate()
         Rec3(13, 1) = 293067
-        Rec3(cTV_CHILD4_NODE_LINES_IDX, 0) = dateStart.AddMonths(288).ToOADate()
-        Rec3(cTV_CHILD4_NODE_LINES_IDX, 1) = 315231
-        Rec3(15, 0) = dateStart.AddMonths(TREND_TOOLBAR_LEFT).ToOADate()
+        Rec3(14, 0) = dateStart.AddMonths(288).ToOADate()
+        Rec3(14, 1) = 315231
+        Rec3(15, 0) = dateStart.AddMonths(300).ToOADate()
         Rec3(15, 1) = 335907
         Rec3(16, 0) = dateStart.AddMonths(312).ToOADate()
         Rec3(16, 1) = 351941
@@ -221,8 +218,8 @@ Partial Friend Class frmMain
             With .Profile(2)
                 .Label = "Toronto"
                 .YScale = 0
-                ' The constant is 17, which equals the 17 rows of Rec3.
-                .NumSamples = cTV_CHILD7_NODE_LINES_IDX
+                ' Must equal the 17 rows of Rec3.
+                .NumSamples = 17
                 .LineColor = Color.Green
                 .MarkerOption = LineOptions.Off
                 .DisplayInLegend = True
@@ -400,13 +397,13 @@ Display161_Error:
             .Profile(0).CandleShadowWidth = 1
             .Profile(0).SellSignalData = SellData ' Should be array
             .Profile(0).SellSignal = SignalOptions.Enabled
-            .Profile(0).SellSignalSize = cTV_CHILD4_NODE_LINES_IDX
+            .Profile(0).SellSignalSize = 14
             .Profile(0).SellSignalDisplayOffset = 5
             .Profile(0).SellSignalBorderColor = Color.Black
             .Profile(0).SellSignalFillColor = Color.Black
             .Profile(0).BuySignalData = BuyData ' Should be array
             .Profile(0).BuySignal = SignalOptions.Enabled
-            .Profile(0).BuySignalSize = cTV_CHILD4_NODE_LINES_IDX
+            .Profile(0).BuySignalSize = 14
             .Profile(0).BuySignalDisplayOffset = 6
             .Profile(0).BuySignalBorderColor = Color.Blue
             .Profile(0).BuySignalFillColor = Color.Blue

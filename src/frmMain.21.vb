@@ -41,9 +41,9 @@ Partial Friend Class frmMain
         tlpScrollbars.Visible = True
 
         With XyChartNETCtl1
-            ' The constant is 50, so profiles 0 to 49 exist. The counts are set before the indexed
+            ' 50 profiles, so profiles 0 to 49 exist. The counts are set before the indexed
             ' axes and profiles below, which use XAxis(1), YAxis(4) and Profile(49).
-            .NumProfiles = cTV_CHILD10_NODE_SCALES_IDX
+            .NumProfiles = 50
             .NumYScales = 5
             ' XAxis(0) and XAxis(1) below need both X scales to exist.
             .NumXScales = 2
@@ -285,7 +285,7 @@ Partial Friend Class frmMain
                     .LineColor = ColorTranslator.FromOle(RGB(255 * Rnd(), 255 * Rnd(), 255 * Rnd()))
 
                     ' Ten profiles per scale: 0-9 go to Y0, 10-19 to Y1, 20-29 to Y2, 30-39 to Y3,
-                    ' and 40-49 (the limit constant is 49) to Y4.
+                    ' and 40-49 to Y4.
                     If sProfile <= 9 Then
                         .YScale = 0
                     ElseIf sProfile <= 19 Then
@@ -294,7 +294,7 @@ Partial Friend Class frmMain
                         .YScale = 2
                     ElseIf sProfile <= 39 Then
                         .YScale = 3
-                    ElseIf sProfile <= cTV_CHILD9_NODE_SCALES_IDX Then
+                    ElseIf sProfile <= 49 Then
                         .YScale = 4
                     End If
                 End With
@@ -435,7 +435,7 @@ ErrHandler:
 
         With XyChartNETCtl1
             ' 50 profiles (indices 0-49), with counts set before any indexed access below.
-            .NumProfiles = cTV_CHILD10_NODE_SCALES_IDX
+            .NumProfiles = 50
 
             .NumYScales = 5
             .NumXScales = 2
@@ -694,7 +694,7 @@ ErrHandler:
                         .YScale = 2
                     ElseIf sProfile <= 39 Then
                         .YScale = 3
-                    ElseIf sProfile <= cTV_CHILD9_NODE_SCALES_IDX Then
+                    ElseIf sProfile <= 49 Then
                         .YScale = 4
                     End If
                 End With

@@ -625,7 +625,7 @@ ErrHndlr:
                     Next X
 
                     'adjust height of listview to fit items:
-                    .Height = .Items.Count * CTV_CHILD7_NODE_LINES_IDX
+                    .Height = .Items.Count * 17
 
                     'display listview:
                     .Visible = True

@@ -25,9 +25,8 @@ Partial Friend Class frmMain
         '--Set ToolBar Buttons Text
         With ToolBar1
             ' Indices 0 to 10 must match the toolbar's button order; a missing button raises an
-            ' error that goes through ErrHandler. Button 0 takes its text from the Crosshairs
-            ' folder title constant, so changing that constant renames both.
-            .Buttons(0).Text = cTV_NODE_CROSSHAIRS ' "Crosshairs"
+            ' error that goes through ErrHandler.
+            .Buttons(BTN_CROSSHAIRS).Text = "Crosshairs"
             .Buttons(1).Text = "Zoom"
             .Buttons(2).Text = "Zoom Level"
             .Buttons(3).Text = "Zoom Out All"

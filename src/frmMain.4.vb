@@ -93,13 +93,10 @@ Partial Friend Class frmMain
                         ' sample reuses the array already in memory instead of reading the file
                         ' again.
                         If (bData002 = False) Then
-                            ' Tree index constants are passed here as plain numbers:
-                            ' cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX is 146, so renumbering that
-                            ' tree node also changes what GetDataFromFile receives for 002.txt.
                             ' The same file is loaded at USER_INTERACTION+3 with the same
                             ' arguments, and whichever sample opens first fills Data002 for both.
                             Call GetDataFromFile(Data002, "002.txt", _
-                                                 cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX, 6)
+                                                 146, 6)
                             bData002 = True
                         End If
                         Call Display2()
@@ -129,18 +126,15 @@ Partial Friend Class frmMain
                 Select Case SampleIdx
                     Case 11
                         If (bData011 = False) Then
-                            ' cTV_CHILD1_NODE_GRADIENTS_IDX (31) is both the base of the Gradients
-                            ' cases and the numeric argument for this load and for 012.txt, so
-                            ' changing it for the tree alters all three.
                             Call GetDataFromFile(Data011, "011.txt", _
-                                                   cTV_CHILD1_NODE_GRADIENTS_IDX, 10)
+                                                   31, 10)
                             bData011 = True
                         End If
                         Call Display11()
                     Case 12
                         If (bData012 = False) Then
                             Call GetDataFromFile(Data012, "012.txt", _
-                                                   cTV_CHILD1_NODE_GRADIENTS_IDX, 10)
+                                                   31, 10)
                             bData012 = True
                         End If
                         Call Display12()
@@ -220,10 +214,8 @@ Partial Friend Class frmMain
                         Call Display62()
                     Case cTV_CHILD1_NODE_SCALES_IDX + 2
                         If (bData063 = False) Then
-                            ' cTV_CHILD2_NODE_GRADIENTS_IDX (32) is passed as a number here, so
-                            ' renumbering it for the tree also changes this load.
                             Call GetDataFromFile(Data063, "063.txt", _
-                                                   cTV_CHILD2_NODE_GRADIENTS_IDX, 6)
+                                                   32, 6)
                             bData063 = True
                         End If
                         Call Display63()
@@ -361,7 +353,7 @@ Partial Friend Class frmMain
                     Case cTV_CHILD1_NODE_USER_INTERACTION_IDX + 3
                         If (bData002 = False) Then
                             Call GetDataFromFile(Data002, "002.txt", _
-                                                   cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX, 6)
+                                                   146, 6)
                             bData002 = True
                         End If
                         Call Display124()

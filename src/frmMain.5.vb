@@ -17,14 +17,7 @@ Partial Friend Class frmMain
     '*****************************************************************************************
     Private Const cTV_CHILD2_NODE_INTRODUCTION As String = "Scale Interval, Toolbar & Legend"
     Private Const cTV_CHILD3_NODE_INTRODUCTION As String = "50 Profiles in Legend"
-    ''' <summary>
-    ''' Display3 uses this value, 50, as its profile count. Its description text hard-codes "50", so
-    ''' changing the constant changes the chart but not the text.
-    ''' </summary>
     Private Const cTV_CHILD10_NODE_SCALES_IDX As Integer = 50
-    ''' <summary>
-    ''' Display3 uses this value, 72, as the sample count of every profile.
-    ''' </summary>
     Private Const cTV_CHILD2_NODE_CROSSHAIRS_IDX As Integer = 72
 
 
@@ -131,7 +124,7 @@ Partial Friend Class frmMain
             '----------------------------------------------------------------------PROFILE # 0 Chart 02
             With .Profile(0)
                 .YScale = 0
-                .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
+                .NumSamples = 146
                 .LineOption = LineOptions.On
                 .LineWidth = WidthOptions.Thin
                 .LineStyle = StyleOptions.Solid
@@ -143,7 +136,7 @@ Partial Friend Class frmMain
             '----------------------------------------------------------------------PROFILE # 1
             With .Profile(1)
                 .YScale = 0
-                .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
+                .NumSamples = 146
                 .LineOption = LineOptions.On
                 .LineWidth = WidthOptions.Thin
                 .LineStyle = StyleOptions.Solid
@@ -155,7 +148,7 @@ Partial Friend Class frmMain
             '----------------------------------------------------------------------PROFILE # 2
             With .Profile(2)
                 .YScale = 0
-                .NumSamples = cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
+                .NumSamples = 146
                 .LineOption = LineOptions.On
                 .LineWidth = WidthOptions.Thin
                 .LineStyle = StyleOptions.Solid
@@ -224,7 +217,7 @@ ERROR_HANDLER:
 
         With XyChartNETCtl1
             '--------------------------NUMBER OF PROFILES & Y SCALES CH01------------------------------------
-            .NumProfiles = CInt(cTV_CHILD10_NODE_SCALES_IDX)
+            .NumProfiles = 50
             .NumYScales = 1
             .Toolbar.Visible = True
 
@@ -287,7 +280,7 @@ ERROR_HANDLER:
             For count = CShort(0) To CShort(.NumProfiles - 1)
                 With .Profile(count)
                     .YScale = 0
-                    .NumSamples = cTV_CHILD2_NODE_CROSSHAIRS_IDX
+                    .NumSamples = 72
                     ' The label is "Profile" followed by the index with no space, for example
                     ' "Profile7".
                     .Label = "Profile" & count

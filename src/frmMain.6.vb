@@ -100,9 +100,7 @@ Partial Friend Class frmMain
 			'1st trace --------
 			With .Profile(0)
 				.YScale = 0
-				' The constant's value, 31, sets the sample count of every profile in this chart.
-				' Changing it for the tree view also changes these traces.
-				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
+				.NumSamples = 31
 				
 				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Solid
@@ -120,7 +118,7 @@ Partial Friend Class frmMain
 			'2nd trace --------
 			With .Profile(1)
 				.YScale = 0
-				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
+				.NumSamples = 31
 				
 				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dot
@@ -138,7 +136,7 @@ Partial Friend Class frmMain
 			'3rd trace --------
 			With .Profile(2)
 				.YScale = 0
-				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
+				.NumSamples = 31
 				
 				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.Dash
@@ -156,7 +154,7 @@ Partial Friend Class frmMain
 			'4th trace --------
 			With .Profile(3)
 				.YScale = 0
-				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
+				.NumSamples = 31
 				
 				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.DashDot
@@ -174,7 +172,7 @@ Partial Friend Class frmMain
 			'5th trace --------
 			With .Profile(4)
 				.YScale = 0
-				.NumSamples = cTV_CHILD1_NODE_GRADIENTS_IDX
+				.NumSamples = 31
 				
 				.LineOption = XYChartNET.XYChartNETCtl.LineOptions.On
 				.LineStyle = XYChartNET.XYChartNETCtl.StyleOptions.DashDotDot

@@ -258,7 +258,7 @@ ErrorHandler:
                     .LineColor = System.Drawing.Color.White
                 End With
                 With .Scale
-                    .Label = modUnits.UnitsUnits(cTV_CHILD5_NODE_GRADIENTS_IDX).Display(5)
+                    .Label = modUnits.UnitsUnits(Unit_ShaftSpeed).Display(5)
                     .TicksColor = System.Drawing.Color.Black
                     .LabelColor = System.Drawing.Color.Black
                     .Visible = True
@@ -401,7 +401,7 @@ ErrorHandler:
                     .LineColor = System.Drawing.Color.White
                 End With
                 With .Scale
-                    .Label = modUnits.UnitsUnits(cTV_CHILD5_NODE_GRADIENTS_IDX).Display(5)
+                    .Label = modUnits.UnitsUnits(Unit_ShaftSpeed).Display(5)
                     .TicksColor = System.Drawing.Color.Black
                     .LabelColor = System.Drawing.Color.Black
                     .Visible = True
