@@ -68,7 +68,7 @@ Partial Friend Class frmMain
             With .Scale
                ' Scale labels come from the UnitsUnits list, so the initial label matches the unit
                ' the user can later switch from by right-clicking the scale.
-               .Label = UnitsUnits(0).Display(0)
+               .Label = UnitsUnits(Unit_Distance).Display(0)
                .TicksColor = Color.Red
                .LabelColor = Color.Red
                .Visible = True
@@ -82,7 +82,7 @@ Partial Friend Class frmMain
                .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
-               .Label = UnitsUnits(1).Display(0)
+               .Label = UnitsUnits(Unit_Velocity).Display(0)
                .TicksColor = Color.Blue
                .LabelColor = Color.Blue
                .Visible = True
@@ -94,7 +94,7 @@ Partial Friend Class frmMain
                .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
-               .Label = UnitsUnits(2).Display(0)
+               .Label = UnitsUnits(Unit_Accel).Display(0)
                .TicksColor = Color.Teal
                .LabelColor = Color.Teal
                .Visible = True
@@ -245,7 +245,7 @@ ERROR_HANDLER:
                .LineColor = Color.Gray
             End With
             With .Scale
-               .Label = UnitsUnits(0).Display(0)
+               .Label = UnitsUnits(Unit_Distance).Display(0)
                .TicksColor = Color.Red
                .LabelColor = Color.Red
                .Visible = True
@@ -259,7 +259,7 @@ ERROR_HANDLER:
                .LineColor = Color.Gray
             End With
             With .Scale
-               .Label = UnitsUnits(1).Display(0)
+               .Label = UnitsUnits(Unit_Velocity).Display(0)
                .TicksColor = Color.Blue
                .LabelColor = Color.Blue
                .Visible = True
@@ -273,7 +273,7 @@ ERROR_HANDLER:
                .LineColor = Color.Gray
             End With
             With .Scale
-               .Label = UnitsUnits(2).Display(0)
+               .Label = UnitsUnits(Unit_Accel).Display(0)
                .TicksColor = Color.Teal
                .LabelColor = Color.Teal
                .Visible = True
@@ -427,7 +427,7 @@ ERROR_HANDLER:
             End With
             'Primary y-scale mapped to y-scale 0
             With .Scale
-               .Label = UnitsUnits(0).Display(0)
+               .Label = UnitsUnits(Unit_Distance).Display(0)
                .TicksColor = Color.Red
                .LabelColor = Color.Red
                .Visible = True
@@ -439,7 +439,7 @@ ERROR_HANDLER:
                .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
-               .Label = UnitsUnits(1).Display(0)
+               .Label = UnitsUnits(Unit_Velocity).Display(0)
                .TicksColor = Color.Blue
                .LabelColor = Color.Blue
                .Visible = True
@@ -451,7 +451,7 @@ ERROR_HANDLER:
                .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
-               .Label = UnitsUnits(2).Display(0)
+               .Label = UnitsUnits(Unit_Accel).Display(0)
                .TicksColor = Color.Teal
                .LabelColor = Color.Teal
                .Visible = True
@@ -467,9 +467,7 @@ ERROR_HANDLER:
                .LineColor = Color.Silver
             End With
             With .Scale
-               ' Scales 3 and 4 take their labels from UnitsUnits entries 20 and 25, not from the
-               ' next entries in sequence.
-               .Label = UnitsUnits(20).Display(0)
+               .Label = UnitsUnits(Unit_Torque).Display(0)
                .TicksColor = Color.Navy
                .LabelColor = Color.Navy
                .Visible = True
@@ -481,7 +479,7 @@ ERROR_HANDLER:
                .LineOption = XYChartNetCtl.LineOptions.Off
             End With
             With .Scale
-               .Label = UnitsUnits(25).Display(0)
+               .Label = UnitsUnits(Unit_Power).Display(0)
                .TicksColor = Color.Maroon
                .LabelColor = Color.Maroon
                .Visible = True

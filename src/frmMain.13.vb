@@ -636,7 +636,7 @@ ErrorHandler:
                     .LineColor = Color.White
                 End With
                 With .Scale
-                    .Label = modUnits.UnitsUnits(35).Display(5)
+                    .Label = modUnits.UnitsUnits(Unit_ShaftSpeed).Display(5)
                     .TicksColor = Color.Black
                     .LabelColor = Color.Black
                     .Visible = True
@@ -650,7 +650,7 @@ ErrorHandler:
                     .LineColor = Color.White
                 End With
                 With .Scale
-                    .Label = modUnits.UnitsUnits(20).Display(0)
+                    .Label = modUnits.UnitsUnits(Unit_Torque).Display(0)
                     .TicksColor = Color.MediumBlue
                     .LabelColor = Color.MediumBlue
                     .Visible = True

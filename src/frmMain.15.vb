@@ -678,7 +678,7 @@ ErrHandler:
                        End If
                    Else
                        If iProfile = 1 Or iProfile = 3 Or iProfile = 5 Or iProfile = 7 Then
-                           Data087(iSample, iProfile) = 1.79E+308
+                           Data087(iSample, iProfile) = NULL_DATA_VALUE
                        End If
                    End If
 

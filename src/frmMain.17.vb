@@ -466,7 +466,7 @@ ErrorHandler:
 
                 'configure y-scale of this y-scale
                 With .Scale
-                    .Label = UnitsUnits(0).Display(0)
+                    .Label = UnitsUnits(Unit_Distance).Display(0)
                     .TicksColor = Color.Red
                     .LabelColor = Color.Red
                     .Visible = True
@@ -483,7 +483,7 @@ ErrorHandler:
 
                 'configure y-scale of this y-scale
                 With .Scale
-                    .Label = UnitsUnits(1).Display(0)
+                    .Label = UnitsUnits(Unit_Velocity).Display(0)
                     .TicksColor = Color.Blue
                     .LabelColor = Color.Blue
                     .Visible = True
@@ -500,7 +500,7 @@ ErrorHandler:
 
                 'configure y-scale of this y-scale
                 With .Scale
-                    .Label = UnitsUnits(2).Display(0)
+                    .Label = UnitsUnits(Unit_Accel).Display(0)
                     .TicksColor = Color.Teal
                     .LabelColor = Color.Teal
                     .Visible = True
@@ -518,7 +518,7 @@ ErrorHandler:
 
                 'configure y-scale of this y-scale
                 With .Scale
-                    .Label = UnitsUnits(20).Display(0)
+                    .Label = UnitsUnits(Unit_Torque).Display(0)
                     .TicksColor = Color.Navy
                     .LabelColor = Color.Navy
                     .Visible = True
@@ -535,7 +535,7 @@ ErrorHandler:
 
                 'configure y-scale of this y-scale
                 With .Scale
-                    .Label = UnitsUnits(25).Display(0)
+                    .Label = UnitsUnits(Unit_Power).Display(0)
                     .TicksColor = Color.Maroon
                     .LabelColor = Color.Maroon
                     .Visible = True

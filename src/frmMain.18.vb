@@ -135,7 +135,7 @@ Partial Friend Class frmMain
                 Else
                     'Generate random data
                     If VB.Rnd() <= 0.2 Then
-                        dData(iSample, 1) = 1.79E+308
+                        dData(iSample, 1) = NULL_DATA_VALUE
                     Else
                         dData(iSample, 1) = 100 * VB.Rnd()
                     End If

@@ -253,7 +253,7 @@ ErrHandler:
                 sToolbarButtonText_PrintPreview = "Druckvorschau"
                 sToolbarButtonText_Print = "Diagramm drucken"
 
-            Case 143
+            Case cTV_CHILD3_NODE_LANGUAGESANDUNICODE_IDX
                 sTitle = "Français"
                 sYScale0Label = "Y0 Label"
                 sYScale1Label = "Y1 Label"
@@ -275,7 +275,7 @@ ErrHandler:
                 sToolbarButtonText_PrintPreview = "Prévisualisation Impression"
                 sToolbarButtonText_Print = "Imprimer tableau"
 
-            Case 144
+            Case cTV_CHILD4_NODE_LANGUAGESANDUNICODE_IDX
                 sTitle = "Italiano"
                 sYScale0Label = "Y0 Etichetta"
                 sYScale1Label = "Y1 Etichetta"
@@ -297,7 +297,7 @@ ErrHandler:
                 sToolbarButtonText_PrintPreview = "Anteprima di stampa"
                 sToolbarButtonText_Print = "Stampare diagramma"
 
-            Case 145
+            Case cTV_CHILD5_NODE_LANGUAGESANDUNICODE_IDX
                 sTitle = "Español"
                 sYScale0Label = "Y0 Etiqueta"
                 sYScale1Label = "Y1 Etiqueta"
@@ -319,7 +319,7 @@ ErrHandler:
                 sToolbarButtonText_PrintPreview = "Vista previa de impresión"
                 sToolbarButtonText_Print = "Imprimir gráfico"
 
-            Case 146
+            Case cTV_CHILD6_NODE_LANGUAGESANDUNICODE_IDX
                 sTitle = "Türkçe"
                 sYScale0Label = "Y0 Etiket"
                 sYScale1Label = "Y1 Etiket"
@@ -341,7 +341,7 @@ ErrHandler:
                 sToolbarButtonText_PrintPreview = "Ön izlemeyi yazdır"
                 sToolbarButtonText_Print = "Çizelge yazdır"
 
-            Case 147
+            Case cTV_CHILD7_NODE_LANGUAGESANDUNICODE_IDX
                 sTitle = "中国"
                 sYScale0Label = "Y0 标签"
                 sYScale1Label = "Y1 标签"

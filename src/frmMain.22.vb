@@ -166,9 +166,9 @@ Partial Friend Class frmMain
                     .ScaleManualMin = -2
                     .ScaleManualMax = 2
                     .Visible = True
-                    ' Position 1 places this axis opposite X0; the description text puts X1 on
+                    ' Top places this axis opposite X0; the description text puts X1 on
                     ' top.
-                    .Position = 1
+                    .Position = ScalePositionOptions.Top
                 End With
             End With
 
@@ -280,9 +280,9 @@ Partial Friend Class frmMain
                     .ScaleManualMin = -3
                     .ScaleManualMax = 3
                     .Visible = True
-                    ' Position 1 moves Y2 and Y3 to the right side; Y0 and Y1 keep the default
+                    ' Right moves Y2 and Y3 to the right side; Y0 and Y1 keep the default
                     ' left side.
-                    .Position = 1
+                    .Position = ScalePositionOptions.Right
                 End With
             End With
 
@@ -319,7 +319,7 @@ Partial Friend Class frmMain
                     .ScaleManualMin = -4
                     .ScaleManualMax = 4
                     .Visible = True
-                    .Position = 1
+                    .Position = ScalePositionOptions.Right
                 End With
             End With
 

@@ -187,7 +187,7 @@ ErrHndlr:
 
                 'move crosshairs window if it is visible
                 If CrosshairsListView.Visible Then _
-                CrosshairsListView.Left = XyChartNETCtl1.YStack(0).Left + XyChartNETCtl1.YStack(0).Width - CrosshairsListView.Width - 15
+                CrosshairsListView.Left = XyChartNETCtl1.YStack(0).Left + XyChartNETCtl1.YStack(0).Width - CrosshairsListView.Width - FLX_GRID_OFFSET
 
                 ' -----------------------------------------------------
                 '   move chart options panel
@@ -283,7 +283,7 @@ ErrHndlr:
 
                 'move crosshairs window if it is visible
                 If CrosshairsListView.Visible Then _
-                CrosshairsListView.Left = XyChartNETCtl1.YStack(0).Left + XyChartNETCtl1.YStack(0).Width - CrosshairsListView.Width - 15
+                CrosshairsListView.Left = XyChartNETCtl1.YStack(0).Left + XyChartNETCtl1.YStack(0).Width - CrosshairsListView.Width - FLX_GRID_OFFSET
 
                 ' -----------------------------------------------------
                 '   move chart options panel
@@ -447,7 +447,7 @@ ErrHndlr:
         On Error GoTo ErrHndlr
         XyChartNETCtl1.SetZoomOutAll()
         ' The form toolbar is adjusted only when it is shown.
-        If ToolBar1.Visible Then ToolbarDeselectButtons(3)
+        If ToolBar1.Visible Then ToolbarDeselectButtons(BTN_ZOOM_OUT_ALL)
         Exit Sub
 ErrHndlr:
         Call ErrorHandler("", MsgBoxStyle.OkOnly, True)
@@ -584,8 +584,8 @@ ErrHndlr:
                     ' - make visible
                     ' - resposition
                     .BackColor = XyChartNETCtl1.Plot.BackColor
-                    .Left = XyChartNETCtl1.YStack(0).Left + XyChartNETCtl1.YStack(0).Width - .Width - 15
-                    .Top = XyChartNETCtl1.Top + XyChartNETCtl1.YStack(0).Top + 15
+                    .Left = XyChartNETCtl1.YStack(0).Left + XyChartNETCtl1.YStack(0).Width - .Width - FLX_GRID_OFFSET
+                    .Top = XyChartNETCtl1.Top + XyChartNETCtl1.YStack(0).Top + FLX_GRID_OFFSET
 
                     'set up listview if necessary:
                     If .Items.Count <> XyChartNETCtl1.NumProfiles Then
@@ -666,32 +666,32 @@ ErrHndlr:
             '   process right click
             ' -----------------------------------------------
 
-            UnitType = -1
-            ' UnitType stays -1 unless this sample and Y scale index appear below, and then no
+            UnitType = Unit_None
+            ' UnitType stays Unit_None unless this sample and Y scale index appear below, and then no
             ' menu opens. A middle click matches neither branch and also exits.
             Select Case SampleChart
                 Case cTV_CHILD1_NODE_CROSSHAIRS_IDX
                     Select Case Index
-                        Case 0 : UnitType = 20
+                        Case 0 : UnitType = Unit_Torque
                     End Select
                 Case cTV_CHILD2_NODE_CROSSHAIRS_IDX
                     Select Case Index
-                        Case 0 : UnitType = 20
-                        Case 1 : UnitType = 25
+                        Case 0 : UnitType = Unit_Torque
+                        Case 1 : UnitType = Unit_Power
                     End Select
                 Case cTV_CHILD3_NODE_SCALES_IDX, cTV_CHILD4_NODE_SCALES_IDX, cTV_CHILD5_NODE_SCALES_IDX
                     Select Case Index
-                        Case 0 : UnitType = 0
-                        Case 1 : UnitType = 1
-                        Case 2 : UnitType = 2
+                        Case 0 : UnitType = Unit_Distance
+                        Case 1 : UnitType = Unit_Velocity
+                        Case 2 : UnitType = Unit_Accel
                     End Select
-                Case 46, 123
+                Case cTV_CHILD6_NODE_SCALES_IDX, cTV_CHILD3_NODE_USER_INTERACTION_IDX
                     Select Case Index
-                        Case 0 : UnitType = 0
-                        Case 1 : UnitType = 1
-                        Case 2 : UnitType = 2
-                        Case 3 : UnitType = 20
-                        Case 4 : UnitType = 25
+                        Case 0 : UnitType = Unit_Distance
+                        Case 1 : UnitType = Unit_Velocity
+                        Case 2 : UnitType = Unit_Accel
+                        Case 3 : UnitType = Unit_Torque
+                        Case 4 : UnitType = Unit_Power
                     End Select
             End Select
 
@@ -751,19 +751,19 @@ L:
             '   process right click
             ' -----------------------------------------------
 
-            UnitType = -1
-            ' As for the Y scale, UnitType stays -1 and no menu opens unless this sample and X
+            UnitType = Unit_None
+            ' As for the Y scale, UnitType stays Unit_None and no menu opens unless this sample and X
             ' scale index appear below.
             Select Case SampleChart
-                Case 71, 72
+                Case cTV_CHILD1_NODE_CROSSHAIRS_IDX, cTV_CHILD2_NODE_CROSSHAIRS_IDX
                     Select Case Index
-                        Case 0 : UnitType = cTV_CHILD5_NODE_GRADIENTS_IDX
+                        Case 0 : UnitType = Unit_ShaftSpeed
                     End Select
                 Case cTV_CHILD3_NODE_SCALES_IDX, cTV_CHILD4_NODE_SCALES_IDX, _
                      cTV_CHILD5_NODE_SCALES_IDX, cTV_CHILD6_NODE_SCALES_IDX, _
                      cTV_CHILD3_NODE_USER_INTERACTION_IDX
                     Select Case Index
-                        Case 0 : UnitType = 11
+                        Case 0 : UnitType = Unit_Time
                     End Select
             End Select
 

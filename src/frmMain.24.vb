@@ -295,10 +295,10 @@ ErrorHandler:
                             With .Profile(lProfile)
                                 .YScale = 0
                                 .NumSamples = 2
-                                .LineOption = 1
-                                .LineWidth = 2
-                                .LineStyle = 1
-                                .MarkerOption = 0
+                                .LineOption = XYChartNETCtl.LineOptions.On
+                                .LineWidth = XYChartNETCtl.WidthOptions.Medium
+                                .LineStyle = XYChartNETCtl.StyleOptions.Solid
+                                .MarkerOption = XYChartNETCtl.LineOptions.Off
                                 .LineColor = ColorTranslator.FromOle(RGB(CInt(255 * Rnd()), CInt(255 * Rnd()), CInt(255 * Rnd())))
                                 .Label = "Line " & CStr(lProfile)
                             End With
@@ -311,7 +311,7 @@ ErrorHandler:
                                 ' Both rows start with X far beyond any visible range and Y at 0;
                                 ' row 0 is then overwritten with the click point. Row 1 stays
                                 ' off-plot until the first mouse move sets it.
-                                .Data = 1.79E+308
+                                .Data = NULL_DATA_VALUE
                                 .Column = (lProfile * 2) + 1
                                 .Data = 0
                             Next
@@ -530,7 +530,7 @@ ErrorHandler:
     Private Sub XyChartNETCtl1_LegendClick(ByVal Button As System.Windows.Forms.MouseButtons, ByVal Profile As Integer, ByVal YScaleLabel As Integer, ByVal xPos As Integer, ByVal yPos As Integer) Handles XyChartNETCtl1.LegendClick
         On Error GoTo ErrorHandler
 
-        If SampleChart = 11 Or SampleChart = 12 Then Exit Sub
+        If SampleChart = cTV_CHILD1_NODE_LINES_IDX Or SampleChart = cTV_CHILD2_NODE_LINES_IDX Then Exit Sub
 
         If Button = Windows.Forms.MouseButtons.Left And Profile >= 0 Then
             With XyChartNETCtl1
@@ -627,36 +627,36 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Select Case LBObjects.SelectedIndex
-            Case 0
+            Case cLB_TITLE
                 ' Only the first True flag takes effect, checked in the order title, toolbar,
                 ' legend, X scale, Y scale. iScaleIndex is read only for the X and Y scale cases.
                 SetListBoxRadioButtons(True, False, False, False, False, 0)
                 lblLBDescription.Text = "Title can be repositioned by setting the Title Position property."
-            Case 1
+            Case cLB_TOOLBAR
                 SetListBoxRadioButtons(False, True, False, False, False, 0)
                 lblLBDescription.Text = "Toolbar can be repositioned by setting the Toolbar Dock property."
-            Case 2
+            Case cLB_LEGEND
                 SetListBoxRadioButtons(False, False, True, False, False, 0)
                 lblLBDescription.Text = "Legend can be repositioned by setting the Legend Position property."
-            Case 3
+            Case cLB_X0SCALE
                 SetListBoxRadioButtons(False, False, False, True, False, 0)
                 lblLBDescription.Text = "X-Axis scale can be repositioned by setting the XAxis(0).Scale Position property."
-            Case 4
+            Case cLB_X1SCALE
                 SetListBoxRadioButtons(False, False, False, True, False, 1)
                 lblLBDescription.Text = "X-Axis scale can be repositioned by setting the XAxis(1).Scale Position property."
-            Case 5
+            Case cLB_Y0SCALE
                 SetListBoxRadioButtons(False, False, False, False, True, 0)
                 lblLBDescription.Text = "Y-Axis scale can be repositioned by setting the YAxis(0).Scale Position property."
-            Case 6
+            Case cLB_Y1SCALE
                 SetListBoxRadioButtons(False, False, False, False, True, 1)
                 lblLBDescription.Text = "Y-Axis scale can be repositioned by setting the YAxis(1).Scale Position property."
-            Case 7
+            Case cLB_Y2SCALE
                 SetListBoxRadioButtons(False, False, False, False, True, 2)
                 lblLBDescription.Text = "Y-Axis scale can be repositioned by setting the YAxis(2).Scale Position property."
-            Case 8
+            Case cLB_Y3SCALE
                 SetListBoxRadioButtons(False, False, False, False, True, 3)
                 lblLBDescription.Text = "Y-Axis scale can be repositioned by setting the YAxis(3).Scale Position property."
-            Case 9
+            Case cLB_Y4SCALE
                 SetListBoxRadioButtons(False, False, False, False, True, 4)
                 lblLBDescription.Text = "Y-Axis scale can be repositioned by setting the YAxis(4).Scale Position property."
         End Select
@@ -788,25 +788,25 @@ ErrorHandler:
                 ' These indexes must match the list order in LBObjects_SelectedIndexChanged: 0
                 ' title, 1 toolbar, 2 legend, 3-4 X axes 0-1, 5-9 Y axes 0-4.
                 Select Case LBObjects.SelectedIndex
-                    Case 0
+                    Case cLB_TITLE
                         .Title.Position = XyChartNETCtl.PositionOptions.Top
-                    Case 1
+                    Case cLB_TOOLBAR
                         .Toolbar.Dock = XyChartNETCtl.PositionOptions.Top
-                    Case 2
+                    Case cLB_LEGEND
 
-                    Case 3
+                    Case cLB_X0SCALE
                         .XAxis(0).Scale.Position = XyChartNETCtl.ScalePositionOptions.Top
-                    Case 4
+                    Case cLB_X1SCALE
                         .XAxis(1).Scale.Position = XyChartNETCtl.ScalePositionOptions.Top
-                    Case 5
+                    Case cLB_Y0SCALE
 
-                    Case 6
+                    Case cLB_Y1SCALE
 
-                    Case 7
+                    Case cLB_Y2SCALE
 
-                    Case 8
+                    Case cLB_Y3SCALE
 
-                    Case 9
+                    Case cLB_Y4SCALE
 
                 End Select
                 ' The refresh runs even when the selected object has no top position.
@@ -826,25 +826,25 @@ ErrorHandler:
         If RBLeft.Checked Then
             With XyChartNETCtl1
                 Select Case LBObjects.SelectedIndex
-                    Case 0
+                    Case cLB_TITLE
                         .Title.Position = XyChartNETCtl.PositionOptions.Left
-                    Case 1
+                    Case cLB_TOOLBAR
                         .Toolbar.Dock = XyChartNETCtl.PositionOptions.Left
-                    Case 2
+                    Case cLB_LEGEND
                         .Legend.Position = XyChartNETCtl.RLPositionOptions.Left
-                    Case 5
+                    Case cLB_Y0SCALE
                         CType(.YAxis(0).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
-                    Case 6
+                    Case cLB_Y1SCALE
                         CType(.YAxis(1).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
-                    Case 7
+                    Case cLB_Y2SCALE
                         CType(.YAxis(2).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
-                    Case 8
+                    Case cLB_Y3SCALE
                         CType(.YAxis(3).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
-                    Case 9
+                    Case cLB_Y4SCALE
                         CType(.YAxis(4).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
-                    Case 3
+                    Case cLB_X0SCALE
 
-                    Case 4
+                    Case cLB_X1SCALE
 
                 End Select
                 .Refresh()

@@ -16,16 +16,16 @@ Partial Friend Class frmMain
         If RBRight.Checked Then 'if radio button pushed down
             With XyChartNETCtl1
                 Select Case LBObjects.SelectedIndex
-                    Case 0 'Title
+                    Case cLB_TITLE 'Title
                         .Title.Position = XYChartNETCtl.PositionOptions.Right
-                    Case 1 'Toolbar
+                    Case cLB_TOOLBAR 'Toolbar
                         .Toolbar.Dock = XYChartNETCtl.PositionOptions.Right
-                    Case 2 'Legend
+                    Case cLB_LEGEND 'Legend
                         .Legend.Position = XYChartNETCtl.RLPositionOptions.Right
-                    Case 5 To 9 'yscale
+                    Case cLB_Y0SCALE To cLB_Y4SCALE 'yscale
                         ' List index 7 selects YAxis(2).
-                        .YAxis(LBObjects.SelectedIndex - 5).Scale.Position = XYChartNETCtl.ScalePositionOptions.Right
-                    Case 3, 4 'x scales   have no y (12 o clock) scales
+                        .YAxis(LBObjects.SelectedIndex - cLB_Y0SCALE).Scale.Position = XYChartNETCtl.ScalePositionOptions.Right
+                    Case cLB_X0SCALE, cLB_X1SCALE 'x scales   have no y (12 o clock) scales
                         'this can never happen
                 End Select
                 .Refresh()
@@ -48,14 +48,14 @@ ErrorHandler:
         If RBBottom.Checked Then 'if radio button pushed down
             With XyChartNETCtl1
                 Select Case LBObjects.SelectedIndex
-                    Case 0 'Title
+                    Case cLB_TITLE 'Title
                         .Title.Position = XYChartNETCtl.PositionOptions.Bottom
-                    Case 1 'Toolbar
+                    Case cLB_TOOLBAR 'Toolbar
                         .Toolbar.Dock = XYChartNETCtl.PositionOptions.Bottom
-                    Case 3 To 4 'x scales
+                    Case cLB_X0SCALE To cLB_X1SCALE 'x scales
                         ' List index 4 selects XAxis(1).
-                        .XAxis(LBObjects.SelectedIndex - 3).Scale.Position = XYChartNETCtl.ScalePositionOptions.Bottom
-                    Case 2, 5 To 9 'both x and y  have no y(9 o clock) scales
+                        .XAxis(LBObjects.SelectedIndex - cLB_X0SCALE).Scale.Position = XYChartNETCtl.ScalePositionOptions.Bottom
+                    Case cLB_LEGEND, cLB_Y0SCALE To cLB_Y4SCALE 'both x and y  have no y(9 o clock) scales
                         'this can never happen
                 End Select
 
@@ -74,103 +74,103 @@ ErrorHandler:
         ' Buttons 0, 1 and 4 are exclusive modes. Their positions in ToolBar1 must match these
         ' indexes and the ones used in ToolbarDeselectButtons.
         Select Case ToolBar1.Buttons.IndexOf(e.Button)
-            Case 0 'crosshairs
+            Case BTN_CROSSHAIRS 'crosshairs
                 With ToolBar1
                     ' Pushed on entry means the mode was on, so every button is released and
                     ' the mode ends. Otherwise only this button is pushed. The mode call reads
                     ' Pushed after ToolbarDeselectButtons has set it, so it must stay after
                     ' that call.
-                    If .Buttons(0).Pushed Then
+                    If .Buttons(BTN_CROSSHAIRS).Pushed Then
                         ToolbarDeselectButtons()
                     Else
-                        ToolbarDeselectButtons(0)
+                        ToolbarDeselectButtons(BTN_CROSSHAIRS)
                     End If
-                    XyChartNETCtl1.SetCrosshairsMode(.Buttons(0).Pushed)
+                    XyChartNETCtl1.SetCrosshairsMode(.Buttons(BTN_CROSSHAIRS).Pushed)
                 End With 'with toolbar1
-            Case 1 'zoom in/out
+            Case BTN_ZOOM_IN_OUT 'zoom in/out
                 With ToolBar1
-                    If .Buttons(1).Pushed Then
+                    If .Buttons(BTN_ZOOM_IN_OUT).Pushed Then
                         ToolbarDeselectButtons()
                     Else
-                        ToolbarDeselectButtons(1)
+                        ToolbarDeselectButtons(BTN_ZOOM_IN_OUT)
                     End If
-                    XyChartNETCtl1.SetZoomMode(.Buttons(1).Pushed)
+                    XyChartNETCtl1.SetZoomMode(.Buttons(BTN_ZOOM_IN_OUT).Pushed)
                 End With 'with toolbar1
-            Case 3 'zoom out
+            Case BTN_ZOOM_OUT_ALL 'zoom out
                 With ToolBar1
                     'zoom out to base window
-                    ToolbarDeselectButtons(3)
+                    ToolbarDeselectButtons(BTN_ZOOM_OUT_ALL)
                     XyChartNETCtl1.SetZoomOutAll()
                 End With 'with toolbar1
             ' A click on the main part of the zoom level button acts as zoom out. The level
             ' list opens from ButtonDropDown instead.
-            Case 2 'zoom level
+            Case BTN_ZOOM_LEVEL 'zoom level
                 With ToolBar1
-                    ToolbarDeselectButtons(3)
+                    ToolbarDeselectButtons(BTN_ZOOM_OUT_ALL)
                     XyChartNETCtl1.SetZoomOutAll()
                 End With 'with toolbar1
-            Case 4 'pan
+            Case BTN_PAN 'pan
                 With ToolBar1
-                    If .Buttons(4).Pushed Then
+                    If .Buttons(BTN_PAN).Pushed Then
                         'all buttons up
                         ToolbarDeselectButtons()
                     Else
-                        ToolbarDeselectButtons(4) 'deselect all else
+                        ToolbarDeselectButtons(BTN_PAN) 'deselect all else
                     End If
-                    XyChartNETCtl1.SetPanMode(.Buttons(4).Pushed)
+                    XyChartNETCtl1.SetPanMode(.Buttons(BTN_PAN).Pushed)
                 End With 'with toolbar1
-            Case 5 'copy image to clipboard
+            Case BTN_SAVE 'copy image to clipboard
                 With ToolBar1
                     ' Only the Pushed states are cleared here. The chart's crosshairs, zoom
                     ' and pan modes are not switched off the way ToolbarDeselectButtons does
                     ' it.
-                    .Buttons(0).Pushed = False
-                    .Buttons(1).Pushed = False
-                    .Buttons(3).Pushed = False
-                    .Buttons(4).Pushed = False
+                    .Buttons(BTN_CROSSHAIRS).Pushed = False
+                    .Buttons(BTN_ZOOM_IN_OUT).Pushed = False
+                    .Buttons(BTN_ZOOM_OUT_ALL).Pushed = False
+                    .Buttons(BTN_PAN).Pushed = False
 
                     'copy the background.
                     System.Windows.Forms.Clipboard.SetImage(XyChartNETCtl1.BackgroundImage)
                     MsgBox("Chart image copied to the Clipboard", MsgBoxStyle.Information)
                 End With
-            Case 6 'export data to excel
+            Case BTN_EXPORT 'export data to excel
                 With ToolBar1
-                    .Buttons(0).Pushed = False
-                    .Buttons(1).Pushed = False
-                    .Buttons(3).Pushed = False
-                    .Buttons(4).Pushed = False
+                    .Buttons(BTN_CROSSHAIRS).Pushed = False
+                    .Buttons(BTN_ZOOM_IN_OUT).Pushed = False
+                    .Buttons(BTN_ZOOM_OUT_ALL).Pushed = False
+                    .Buttons(BTN_PAN).Pushed = False
 
                     XyChartNETCtl1.SaveChartDataToFile("C:\ExportData.xls", vbTab, False)
                     MsgBox("ChartData saved to C:\ExportData.xls", MsgBoxStyle.Information)
                 End With
-            Case 7 'PageSetup
+            Case BTN_PAGE_SETUP 'PageSetup
                 With ToolBar1
-                    .Buttons(0).Pushed = False
-                    .Buttons(1).Pushed = False
-                    .Buttons(3).Pushed = False
-                    .Buttons(4).Pushed = False
+                    .Buttons(BTN_CROSSHAIRS).Pushed = False
+                    .Buttons(BTN_ZOOM_IN_OUT).Pushed = False
+                    .Buttons(BTN_ZOOM_OUT_ALL).Pushed = False
+                    .Buttons(BTN_PAN).Pushed = False
 
                     XyChartNETCtl1.PageSetup()
                 End With
-            Case 8 'PrtPrvw
+            Case BTN_PRINT_PREVIEW 'PrtPrvw
                 With ToolBar1
-                    .Buttons(0).Pushed = False
-                    .Buttons(1).Pushed = False
-                    .Buttons(3).Pushed = False
-                    .Buttons(4).Pushed = False
+                    .Buttons(BTN_CROSSHAIRS).Pushed = False
+                    .Buttons(BTN_ZOOM_IN_OUT).Pushed = False
+                    .Buttons(BTN_ZOOM_OUT_ALL).Pushed = False
+                    .Buttons(BTN_PAN).Pushed = False
 
                     XyChartNETCtl1.PrintPreview()
                 End With
-            Case 9 'Print
+            Case BTN_PRINT 'Print
                 With ToolBar1
-                    .Buttons(0).Pushed = False
-                    .Buttons(1).Pushed = False
-                    .Buttons(3).Pushed = False
-                    .Buttons(4).Pushed = False
+                    .Buttons(BTN_CROSSHAIRS).Pushed = False
+                    .Buttons(BTN_ZOOM_IN_OUT).Pushed = False
+                    .Buttons(BTN_ZOOM_OUT_ALL).Pushed = False
+                    .Buttons(BTN_PAN).Pushed = False
 
                     XyChartNETCtl1.PrintChart()
                 End With
-            Case 10 'Help
+            Case BTN_HELP 'Help
                 MsgBox("Display your own help file")
         End Select
 
@@ -192,32 +192,32 @@ ErrorHandler:
 
         XYChart = XyChartNETCtl1
 
-        If AllButButton = 0 Then
-            ToolBar1.Buttons(0).Pushed = True
+        If AllButButton = BTN_CROSSHAIRS Then
+            ToolBar1.Buttons(BTN_CROSSHAIRS).Pushed = True
         Else
-            ToolBar1.Buttons(0).Pushed = False
+            ToolBar1.Buttons(BTN_CROSSHAIRS).Pushed = False
             If XYChart.Toolbar.Buttons.CrosshairsPressed Then
                 XYChart.SetCrosshairsMode(False)
             End If
         End If
-        If AllButButton = 1 Then
-            ToolBar1.Buttons(1).Pushed = True
+        If AllButButton = BTN_ZOOM_IN_OUT Then
+            ToolBar1.Buttons(BTN_ZOOM_IN_OUT).Pushed = True
         Else
-            ToolBar1.Buttons(1).Pushed = False
+            ToolBar1.Buttons(BTN_ZOOM_IN_OUT).Pushed = False
             If XYChart.Toolbar.Buttons.ZoomInOutPressed Then
                 XYChart.SetZoomMode(False)
             End If
         End If
 
-        If AllButButton = 3 Then
-            ToolBar1.Buttons(3).Pushed = True
+        If AllButButton = BTN_ZOOM_OUT_ALL Then
+            ToolBar1.Buttons(BTN_ZOOM_OUT_ALL).Pushed = True
         Else
-            ToolBar1.Buttons(3).Pushed = False
+            ToolBar1.Buttons(BTN_ZOOM_OUT_ALL).Pushed = False
         End If
-        If AllButButton = 4 Then
-            ToolBar1.Buttons(4).Pushed = True
+        If AllButButton = BTN_PAN Then
+            ToolBar1.Buttons(BTN_PAN).Pushed = True
         Else
-            ToolBar1.Buttons(4).Pushed = False
+            ToolBar1.Buttons(BTN_PAN).Pushed = False
             If XYChart.Toolbar.Buttons.PanPressed Then
                 XYChart.SetPanMode(False)
             End If
@@ -284,7 +284,7 @@ ErrorHandler:
         With ZoomLevelContextMenu
             ' The menu opens at the left edge of button 2, one button height below the
             ' toolbar's top, in the toolbar's coordinates.
-            .Show(ToolBar1, New Point(ToolBar1.Buttons(2).Rectangle.Left, ToolBar1.Buttons(2).Rectangle.Height))
+            .Show(ToolBar1, New Point(ToolBar1.Buttons(BTN_ZOOM_LEVEL).Rectangle.Left, ToolBar1.Buttons(BTN_ZOOM_LEVEL).Rectangle.Height))
         End With 'with zoomlevelcontextmenu
 
         Exit Sub
@@ -329,7 +329,7 @@ ErrorHandler:
             If sX = 1 Then ' zoom to window level
                 .SetZoomOutAll()
                 ' Button 3 is left pushed to show the unzoomed view.
-                ToolbarDeselectButtons(3)
+                ToolbarDeselectButtons(BTN_ZOOM_OUT_ALL)
             Else 'not back to window level zoom
                 ' Zoom is relative to the full data range of axis 0, not to the current view.
                 ' With x from 0 to 100 at 200%, xNew is 50 and the window runs from 25 to 75,
@@ -479,7 +479,7 @@ ErrorHandler:
                     Y = CharData(SampleIndex, ProfileIndex * 2 + 1)
 
                     'If NOT a NULL point then
-                    If Y <> 1.79E+308 Then
+                    If Y <> NULL_DATA_VALUE Then
 
                         'is point inside the chart window
                         If X >= .MinXValue(0) And X <= .MaxXValue(0) And _
@@ -536,8 +536,8 @@ ErrorHandler:
                 Exit Sub
             End If
             ' Tag is compared by late binding, and a node without a Tag compares as unequal.
-            ' Redraw repeats the tag 1 user drawing after scrolling.
-            If TreeView.SelectedNode.Tag = 1 Then
+            ' Redraw repeats the Profile Types user drawing after scrolling.
+            If TreeView.SelectedNode.Tag = cTV_CHILD1_NODE_INTRODUCTION_IDX Then
                 XyChartNETCtl1.Redraw()
                 Exit Sub
             End If
@@ -560,7 +560,7 @@ ErrorHandler:
             If .SelectedNode Is Nothing Then
                 Exit Sub
             End If
-            If TreeView.SelectedNode.Tag = 1 Then
+            If TreeView.SelectedNode.Tag = cTV_CHILD1_NODE_INTRODUCTION_IDX Then
                 XyChartNETCtl1.Redraw()
                 Exit Sub
             End If
@@ -585,7 +585,7 @@ ErrorHandler:
             ' DrawProfile runs once per profile, so the Index 0 test draws the shapes once per
             ' redraw. rectHash is in canvas pixels, so it does not move when the chart zooms
             ' or scrolls.
-            If TreeView.SelectedNode.Tag = 1 And Index = 0 Then
+            If TreeView.SelectedNode.Tag = cTV_CHILD1_NODE_INTRODUCTION_IDX And Index = 0 Then
                 ''user code
                 rectHash.X = 200
                 rectHash.Y = 40

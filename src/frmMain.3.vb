@@ -27,16 +27,16 @@ Partial Friend Class frmMain
             ' Indices 0 to 10 must match the toolbar's button order; a missing button raises an
             ' error that goes through ErrHandler.
             .Buttons(BTN_CROSSHAIRS).Text = "Crosshairs"
-            .Buttons(1).Text = "Zoom"
-            .Buttons(2).Text = "Zoom Level"
-            .Buttons(3).Text = "Zoom Out All"
-            .Buttons(4).Text = "Pan"
-            .Buttons(5).Text = "Save"
-            .Buttons(6).Text = "Export"
-            .Buttons(7).Text = "Page Setup"
-            .Buttons(8).Text = "Preview"
-            .Buttons(9).Text = "Print"
-            .Buttons(10).Text = "Help"
+            .Buttons(BTN_ZOOM_IN_OUT).Text = "Zoom"
+            .Buttons(BTN_ZOOM_LEVEL).Text = "Zoom Level"
+            .Buttons(BTN_ZOOM_OUT_ALL).Text = "Zoom Out All"
+            .Buttons(BTN_PAN).Text = "Pan"
+            .Buttons(BTN_SAVE).Text = "Save"
+            .Buttons(BTN_EXPORT).Text = "Export"
+            .Buttons(BTN_PAGE_SETUP).Text = "Page Setup"
+            .Buttons(BTN_PRINT_PREVIEW).Text = "Preview"
+            .Buttons(BTN_PRINT).Text = "Print"
+            .Buttons(BTN_HELP).Text = "Help"
         End With
 
         '--Load Zoom Level menu on toolbar
@@ -102,27 +102,27 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_INTRODUCTION))                                   '--Level 1 Node
 
-            ' Item(n) depends on the order folders are added: each folder must be added just
+            ' The cTV_NODE_*_IDX items depend on the order folders are added: each folder must be added just
             ' before its With block, and inserting a folder shifts the index of every folder after
             ' it.
-            With .Nodes.Item(0).Nodes
+            With .Nodes.Item(cTV_NODE_INTRODUCTION_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_INTRODUCTION)
                 ' Each Tag should be unique across the tree, since two nodes with the same Tag
                 ' would share one description.
-                oNode.Tag = 1                      '--Tag is the Tree Node Index used to be displayed in the Description Tab
+                oNode.Tag = cTV_CHILD1_NODE_INTRODUCTION_IDX                      '--Tag is the Tree Node Index used to be displayed in the Description Tab
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD2_NODE_INTRODUCTION)
-                oNode.Tag = 2
+                oNode.Tag = cTV_CHILD2_NODE_INTRODUCTION_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD3_NODE_INTRODUCTION)
-                oNode.Tag = 3
+                oNode.Tag = cTV_CHILD3_NODE_INTRODUCTION_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD4_NODE_INTRODUCTION)
-                oNode.Tag = 4
+                oNode.Tag = cTV_CHILD4_NODE_INTRODUCTION_IDX
                 .Add(oNode)
                 ' The same title appears again under User Interaction with a different Tag.
-                oNode = New System.Windows.Forms.TreeNode("Use Your Own Toolbar")
-                oNode.Tag = 5
+                oNode = New System.Windows.Forms.TreeNode(cTV_CHILD5_NODE_INTRODUCTION)
+                oNode.Tag = cTV_CHILD5_NODE_INTRODUCTION_IDX
                 .Add(oNode)
             End With
 
@@ -131,26 +131,24 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_LINES))                                    '--Level 1 Node
 
-            With .Nodes.Item(1).Nodes
+            With .Nodes.Item(cTV_NODE_LINES_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_LINES)
-                oNode.Tag = 11
+                oNode.Tag = cTV_CHILD1_NODE_LINES_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD2_NODE_LINES)
-                oNode.Tag = 12
+                oNode.Tag = cTV_CHILD2_NODE_LINES_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD3_NODE_LINES)
-                oNode.Tag = 13
+                oNode.Tag = cTV_CHILD3_NODE_LINES_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD4_NODE_LINES)
-                ' Literal tags and _IDX constants are mixed in this folder, and the constant must
-                ' not equal any literal Tag next to it.
                 oNode.Tag = cTV_CHILD4_NODE_LINES_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD5_NODE_LINES)
-                oNode.Tag = 15
+                oNode.Tag = cTV_CHILD5_NODE_LINES_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD6_NODE_LINES)
-                oNode.Tag = 16
+                oNode.Tag = cTV_CHILD6_NODE_LINES_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD7_NODE_LINES)
                 oNode.Tag = cTV_CHILD7_NODE_LINES_IDX
@@ -159,12 +157,12 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             '--Bars Folder
             '------------------------------------------------------------------------------------------------
-            .Nodes.Add(New System.Windows.Forms.TreeNode("Bars"))                                       '--Level 1 Node
+            .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_BARS))                                       '--Level 1 Node
 
-            With .Nodes.Item(2).Nodes
+            With .Nodes.Item(cTV_NODE_BARS_IDX).Nodes
                 ' The child node has the same title as its folder, so only the Tag tells the
                 ' sample apart from the folder.
-                oNode = New System.Windows.Forms.TreeNode("Bars")
+                oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_BARS)
                 oNode.Tag = cTV_CHILD1_NODE_BARS_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD2_NODE_BARS)
@@ -182,7 +180,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_GRADIENTS))                                      '--Level 1 Node
 
-            With .Nodes.Item(3).Nodes
+            With .Nodes.Item(cTV_NODE_GRADIENTS_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_GRADIENTS)
                 oNode.Tag = cTV_CHILD1_NODE_GRADIENTS_IDX
                 .Add(oNode)
@@ -207,7 +205,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_SCALES))                                        '--Level 1 Node
 
-            With .Nodes.Item(4).Nodes
+            With .Nodes.Item(cTV_NODE_SCALES_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_SCALES)
                 oNode.Tag = cTV_CHILD1_NODE_SCALES_IDX
                 .Add(oNode)
@@ -271,7 +269,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_INTERPOLATION))                         '--Level 1 Node
 
-            With .Nodes.Item(5).Nodes
+            With .Nodes.Item(cTV_NODE_INTERPOLATION_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_INTERPOLATION)
                 oNode.Tag = cTV_CHILD1_NODE_INTERPOLATION_IDX
                 .Add(oNode)
@@ -284,7 +282,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_CROSSHAIRS))                    '--Level 1 Node
 
-            With .Nodes.Item(6).Nodes
+            With .Nodes.Item(cTV_NODE_CROSSHAIRS_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_CROSSHAIRS)
                 oNode.Tag = cTV_CHILD1_NODE_CROSSHAIRS_IDX
                 .Add(oNode)
@@ -297,7 +295,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_TRENDING))                                '--Level 1 Node
 
-            With .Nodes.Item(7).Nodes
+            With .Nodes.Item(cTV_NODE_TRENDING_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_TRENDING)
                 oNode.Tag = cTV_CHILD1_NODE_TRENDING_IDX
                 .Add(oNode)
@@ -326,7 +324,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_FINANCIAL))                            '--Level 1 Node
 
-            With .Nodes.Item(8).Nodes
+            With .Nodes.Item(cTV_NODE_FINANCIAL_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_FINANCIAL)
                 oNode.Tag = cTV_CHILD1_NODE_FINANCIAL_IDX
                 .Add(oNode)
@@ -339,7 +337,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_HATCHING))                                '--Level 1 Node
 
-            With .Nodes.Item(9).Nodes
+            With .Nodes.Item(cTV_NODE_HATCHING_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_HATCHING)
                 oNode.Tag = cTV_CHILD1_NODE_HATCHING_IDX
                 .Add(oNode)
@@ -352,7 +350,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_LANGUAGESANDUNICODE))                     '--Level 1 Node
 
-            With .Nodes.Item(10).Nodes
+            With .Nodes.Item(cTV_NODE_LANGUAGESANDUNICODE_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_LANGUAGESANDUNICODE)
                 oNode.Tag = cTV_CHILD1_NODE_LANGUAGESANDUNICODE_IDX
                 .Add(oNode)
@@ -380,7 +378,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_LARGEDATA))                               '--Level 1 Node
 
-            With .Nodes.Item(11).Nodes
+            With .Nodes.Item(cTV_NODE_LARGEDATA_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_LARGEDATA)
                 oNode.Tag = cTV_CHILD1_NODE_LARGEDATA_IDX
                 .Add(oNode)
@@ -390,7 +388,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_USER_INTERACTION))                        '--Level 1 Node
 
-            With .Nodes.Item(12).Nodes
+            With .Nodes.Item(cTV_NODE_USER_INTERACTION_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_USER_INTERACTION)
                 oNode.Tag = cTV_CHILD1_NODE_USER_INTERACTION_IDX
                 .Add(oNode)
@@ -411,7 +409,7 @@ ErrHandler:
                 .Add(oNode)
                 ' The same title also appears under Introduction with Tag 5, so code that tells
                 ' samples apart must use Tag, not the node text.
-                oNode = New System.Windows.Forms.TreeNode("Use Your Own Toolbar")
+                oNode = New System.Windows.Forms.TreeNode(cTV_CHILD7_NODE_USER_INTERACTION)
                 oNode.Tag = cTV_CHILD7_NODE_USER_INTERACTION_IDX
                 .Add(oNode)
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD8_NODE_USER_INTERACTION)
@@ -424,7 +422,7 @@ ErrHandler:
             '------------------------------------------------------------------------------------------------
             .Nodes.Add(New System.Windows.Forms.TreeNode(cTV_NODE_MISCELLANEOUS))                               '--Level 1 Node
 
-            With .Nodes.Item(13).Nodes
+            With .Nodes.Item(cTV_NODE_MISCELLANEOUS_IDX).Nodes
                 oNode = New System.Windows.Forms.TreeNode(cTV_CHILD1_NODE_MISCELLANEOUS)
                 oNode.Tag = cTV_CHILD1_NODE_MISCELLANEOUS_IDX
                 .Add(oNode)
@@ -437,11 +435,11 @@ ErrHandler:
             End With
 
             ' Only the Introduction folder starts expanded; every other folder starts collapsed.
-            .Nodes.Item(0).Expand()
+            .Nodes.Item(cTV_NODE_INTRODUCTION_IDX).Expand()
             ' Setting SelectedNode raises the TreeView's selection events, so the first
             ' Introduction sample is acted on here, while the tree is still between BeginUpdate
             ' and EndUpdate.
-            .SelectedNode = .Nodes.Item(0).Nodes.Item(0)
+            .SelectedNode = .Nodes.Item(cTV_NODE_INTRODUCTION_IDX).Nodes.Item(0)
 
         End With '--TreeView
 

@@ -30,7 +30,7 @@ Partial Friend Class frmMain
 
     ''' <summary>
     ''' Dispatches on the tree position. RootNodeIdx selects the group and SampleIdx is matched
-    ''' within it: as literals in groups 0 and 1, and as a group base constant plus an offset
+    ''' within it against the Tag constants, in most groups as a group base constant plus an offset
     ''' elsewhere. A combination with no matching case leaves the chart in the reset state set up
     ''' below.
     ''' </summary>
@@ -85,10 +85,10 @@ Partial Friend Class frmMain
         End With
 
         Select Case RootNodeIdx
-            Case 0
+            Case cTV_NODE_INTRODUCTION_IDX
                 Select Case SampleIdx
-                    Case 1 : Call Display1()
-                    Case 2
+                    Case cTV_CHILD1_NODE_INTRODUCTION_IDX : Call Display1()
+                    Case cTV_CHILD2_NODE_INTRODUCTION_IDX
                         ' The flag makes each file load at most once per form. Returning to a
                         ' sample reuses the array already in memory instead of reading the file
                         ' again.
@@ -100,14 +100,14 @@ Partial Friend Class frmMain
                             bData002 = True
                         End If
                         Call Display2()
-                    Case 3
+                    Case cTV_CHILD3_NODE_INTRODUCTION_IDX
                         If (bData003 = False) Then
                             Call GetDataFromFile(Data003, "003.txt", _
                                                    73, 100)
                             bData003 = True
                         End If
                         Call Display3()
-                    Case 4
+                    Case cTV_CHILD4_NODE_INTRODUCTION_IDX
                         ' Data066 is shared by three samples: this one, SCALES+5 and
                         ' USER_INTERACTION+2. All pass 600 and 10. The first one opened reads the
                         ' file and the flag makes the others reuse the array, so the arguments
@@ -120,55 +120,55 @@ Partial Friend Class frmMain
                         Call Display4()
                     ' Calls the same routine as USER_INTERACTION+6, so both nodes show the Use
                     ' Your Own Toolbar sample.
-                    Case 5 : Call Display127()
+                    Case cTV_CHILD5_NODE_INTRODUCTION_IDX : Call Display127()
                 End Select
-            Case 1
+            Case cTV_NODE_LINES_IDX
                 Select Case SampleIdx
-                    Case 11
+                    Case cTV_CHILD1_NODE_LINES_IDX
                         If (bData011 = False) Then
                             Call GetDataFromFile(Data011, "011.txt", _
                                                    31, 10)
                             bData011 = True
                         End If
                         Call Display11()
-                    Case 12
+                    Case cTV_CHILD2_NODE_LINES_IDX
                         If (bData012 = False) Then
                             Call GetDataFromFile(Data012, "012.txt", _
                                                    31, 10)
                             bData012 = True
                         End If
                         Call Display12()
-                    Case 13
+                    Case cTV_CHILD3_NODE_LINES_IDX
                         If (bData013 = False) Then
                             Call GetDataFromFile(Data013, "013.txt", _
                                                   64, 8)
                             bData013 = True
                         End If
                         Call Display13()
-                    Case 14
+                    Case cTV_CHILD4_NODE_LINES_IDX
                         If (bData014 = False) Then
                             Call GetDataFromFile(Data014, "014.txt", 11, 10)
                             bData014 = True
                         End If
                         Call Display14()
-                    Case 15 : Call Display15()
-                    Case 16
+                    Case cTV_CHILD5_NODE_LINES_IDX : Call Display15()
+                    Case cTV_CHILD6_NODE_LINES_IDX
                         If (bData016 = False) Then
                             Call GetDataFromFile(Data016, "016.txt", _
                                                   1, 16000)
                             bData016 = True
                         End If
                         Call Display16()
-                    Case 17 : Call Display17()
+                    Case cTV_CHILD7_NODE_LINES_IDX : Call Display17()
                 End Select
-            Case 2
+            Case cTV_NODE_BARS_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_BARS_IDX + 0 : Call Display21()
                     Case cTV_CHILD1_NODE_BARS_IDX + 1 : Call Display22()
                     Case cTV_CHILD1_NODE_BARS_IDX + 2 : Call Display23()
                     Case cTV_CHILD1_NODE_BARS_IDX + 3 : Call Display24()
                 End Select
-            Case 3
+            Case cTV_NODE_GRADIENTS_IDX
                 Select Case SampleIdx
                     ' The argument passed to Display31 does not follow the offset: the first two
                     ' nodes pass 1 and 0.
@@ -179,7 +179,7 @@ Partial Friend Class frmMain
                     Case cTV_CHILD1_NODE_GRADIENTS_IDX + 4 : Call Display31(4)
                     Case cTV_CHILD1_NODE_GRADIENTS_IDX + 5 : Call Display31(5)
                 End Select
-            Case 6
+            Case cTV_NODE_CROSSHAIRS_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_CROSSHAIRS_IDX + 0
                         If (bData041 = False) Then
@@ -196,7 +196,7 @@ Partial Friend Class frmMain
                         End If
                         Call Display42()
                 End Select
-            Case 4
+            Case cTV_NODE_SCALES_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_SCALES_IDX + 0
                         If (bData061 = False) Then
@@ -290,12 +290,12 @@ Partial Friend Class frmMain
                         End If
                         Call Display79()
                 End Select
-            Case 5
+            Case cTV_NODE_INTERPOLATION_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_INTERPOLATION_IDX + 0 : Call Display91()
                     Case cTV_CHILD1_NODE_INTERPOLATION_IDX + 1 : Call Display92()
                 End Select
-            Case 7
+            Case cTV_NODE_TRENDING_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_TRENDING_IDX + 0
                         Call Display81()
@@ -322,24 +322,24 @@ Partial Friend Class frmMain
                     Case cTV_CHILD1_NODE_TRENDING_IDX + 6
                         Call Display87()
                 End Select
-            Case 8
+            Case cTV_NODE_FINANCIAL_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_FINANCIAL_IDX + 0 : Call Display161()
                     Case cTV_CHILD1_NODE_FINANCIAL_IDX + 1 : Call Display162()
                 End Select
-            Case 9
+            Case cTV_NODE_HATCHING_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_HATCHING_IDX + 0 : Call Display95()
                     Case cTV_CHILD1_NODE_HATCHING_IDX + 1 : Call Display96()
                 End Select
-            Case 10
+            Case cTV_NODE_LANGUAGESANDUNICODE_IDX
                 ' The whole group is handled by one routine, which receives SampleIdx unchanged.
                 Call Display141To147(SampleIdx)
-            Case 11
+            Case cTV_NODE_LARGEDATA_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_LARGEDATA_IDX : Call Display101(True)
                 End Select
-            Case 12
+            Case cTV_NODE_USER_INTERACTION_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_USER_INTERACTION_IDX + 0 : Call Display121()
                     Case cTV_CHILD1_NODE_USER_INTERACTION_IDX + 1 : Call Display122()
@@ -369,7 +369,7 @@ Partial Friend Class frmMain
                         End If
                         Call Display128()
                 End Select
-            Case 13
+            Case cTV_NODE_MISCELLANEOUS_IDX
                 Select Case SampleIdx
                     Case cTV_CHILD1_NODE_MISCELLANEOUS_IDX + 0 : Call Display201()
                     Case cTV_CHILD1_NODE_MISCELLANEOUS_IDX + 1 : Call Display202()
@@ -644,8 +644,8 @@ ErrorHandler:
                 ' "/" is floating-point division in VB, so i / NumSamples yields fractions rather
                 ' than 0. x runs from 0 to 72/73 of 2π (about 6.197), so the last point stops
                 ' short of 2π. For example, i = 18 gives x ≈ 1.549 and y = 95·sin(1.549) ≈ 94.98.
-                DataArr(i, 0) = (i / .get_Profile(0).NumSamples) * 2 * 3.14159265358979
-                DataArr(i, 1) = 95 * Sin(i / .get_Profile(0).NumSamples * 2 * 3.14159265358979)
+                DataArr(i, 0) = (i / .get_Profile(0).NumSamples) * 2 * PI
+                DataArr(i, 1) = 95 * Sin(i / .get_Profile(0).NumSamples * 2 * PI)
             Next
             ' Each ReDim below creates a new array, so reusing DataArr never writes into an array
             ' that has already been handed to the control.
@@ -653,8 +653,8 @@ ErrorHandler:
 
             ReDim DataArr(.get_Profile(1).NumSamples - 1, 1)
             For i = 0 To .get_Profile(1).NumSamples - 1
-                DataArr(i, 0) = i / .get_Profile(1).NumSamples * 2 * 3.14159265358979
-                DataArr(i, 1) = 95 * Cos(i / .get_Profile(1).NumSamples * 2 * 3.14159265358979)
+                DataArr(i, 0) = i / .get_Profile(1).NumSamples * 2 * PI
+                DataArr(i, 1) = 95 * Cos(i / .get_Profile(1).NumSamples * 2 * PI)
             Next
             .set_ProfileData(1, DataArr)
 

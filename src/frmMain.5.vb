@@ -366,7 +366,7 @@ ERROR_HANDLER:
         With LBObjects
             ' Setting SelectedIndex to 0 needs at least one item in the list. On an empty list it
             ' raises an error, which the handler reports before continuing.
-            .SelectedIndex = 0
+            .SelectedIndex = cLB_TITLE
             .Height = PnlPositions.Height - .Top
             ' Caps the height at Items.Count * (ItemHeight + 1). For example, 6 items of height 13
             ' give 84 pixels, so the list is never taller than its items.

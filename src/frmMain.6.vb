@@ -637,7 +637,7 @@ ErrorHandler:
 					If Rnd() <= 0.2 Then
 						' 1.79E+308 sits just under Double.MaxValue, so no real sample in the 0 to
 						' 100 range can be mistaken for it.
-						ChartData(rowidx, 1) = 1.79E+308
+						ChartData(rowidx, 1) = NULL_DATA_VALUE
 					Else
 						' Real values lie in [0, 100).
 						ChartData(rowidx, 1) = 100 * Rnd()

@@ -130,7 +130,7 @@ Partial Friend Class frmMain
                     If Rnd() <= 0.2 Then
                         ' 1.79E+308 lies just under Double.MaxValue (about 1.797E+308), far
                         ' outside the 0 to 100 range of the other samples.
-                        dblXY(ii, 1) = 1.79E+308
+                        dblXY(ii, 1) = NULL_DATA_VALUE
                     Else
                         ' 100! is a Single literal, so the product lies in [0, 100).
                         dblXY(ii, 1) = 100! * Rnd()

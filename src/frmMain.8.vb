@@ -271,7 +271,7 @@ ErrorHandler:
 					.LineColor = System.Drawing.Color.White
 				End With
 				With .Scale
-					.Label = modUnits.UnitsUnits(20).Display(0)
+					.Label = modUnits.UnitsUnits(Unit_Torque).Display(0)
 					.TicksColor = System.Drawing.Color.MediumBlue
 					.LabelColor = System.Drawing.Color.MediumBlue
 					.Visible = True
@@ -415,7 +415,7 @@ ErrorHandler:
                     .LineColor = System.Drawing.Color.White
                 End With
                 With .Scale
-                    .Label = modUnits.UnitsUnits(20).Display(0)
+                    .Label = modUnits.UnitsUnits(Unit_Torque).Display(0)
                     .TicksColor = System.Drawing.Color.MediumBlue
                     .LabelColor = System.Drawing.Color.MediumBlue
                     .LabelVertical = "Motor Output Torque"
@@ -432,7 +432,7 @@ ErrorHandler:
                     .LineColor = System.Drawing.Color.White
                 End With
                 With .Scale
-                    .Label = modUnits.UnitsUnits(25).Display(0)
+                    .Label = modUnits.UnitsUnits(Unit_Power).Display(0)
                     .TicksColor = System.Drawing.Color.DarkGreen
                     .LabelColor = System.Drawing.Color.DarkGreen
                     .LabelVertical = "Motor Output Power"

@@ -424,9 +424,9 @@ ErrorHandler:
                     .LineColor = Color.Gray
                 End With
                 With .Scale
-                    ' The scale caption comes from the first Display entry of UnitsUnits(0).
-                    ' Scales 1 and 2 use UnitsUnits(1) and UnitsUnits(2) in the same way.
-                    .Label = UnitsUnits(0).Display(0)
+                    ' The scale caption comes from the first Display entry of the distance units.
+                    ' Scales 1 and 2 use the velocity and acceleration units in the same way.
+                    .Label = UnitsUnits(Unit_Distance).Display(0)
                     ' Red matches the line of Profile(0), so each scale can be paired with its
                     ' profile by colour. Scales 1 and 2 follow the same rule with blue and teal.
                     .TicksColor = System.Drawing.Color.Red
@@ -442,7 +442,7 @@ ErrorHandler:
                     .LineOption = XYChartNETCtl.LineOptions.Off
                 End With
                 With .Scale
-                    .Label = UnitsUnits(1).Display(0)
+                    .Label = UnitsUnits(Unit_Velocity).Display(0)
                     .TicksColor = System.Drawing.Color.Blue
                     .LabelColor = System.Drawing.Color.Blue
                     .Visible = True
@@ -454,7 +454,7 @@ ErrorHandler:
                     .LineOption = XYChartNETCtl.LineOptions.Off
                 End With
                 With .Scale
-                    .Label = UnitsUnits(2).Display(0)
+                    .Label = UnitsUnits(Unit_Accel).Display(0)
                     ' The third scale sits on the right. Scales 0 and 1 do not set Position, and
                     ' the description text below places them on the left.
                     .Position = XYChartNETCtl.ScalePositionOptions.Right
