@@ -7,16 +7,6 @@ Partial Friend Class frmMain
 
 #Region "Global Declarations"
 
-#Region "Chart Modes"
-
-    'Current Chart Display Mode
-#End Region  'Chart Modes
-
-#Region "Fonts"
-
-    ' Minimum toolkit font
-#End Region
-
     Private Const cTV_CHILD16_NODE_SCALES As String = "Bode Plot"
 
 #End Region  'Global Declarations
@@ -25,7 +15,7 @@ Partial Friend Class frmMain
 
 #Region "Array Data"
 
-#Region "AutoScale"
+#Region "Y Log, X Log"
 
     ''' <summary>
     ''' Sets up the log/log sample: one profile of 100 points, both axes fixed from 1 to 1000 on log
@@ -185,7 +175,7 @@ EH:
         Resume Next
     End Sub
 
-#End Region 'AutoScale
+#End Region 'Y Log, X Log
 
 #Region "Multiple Scales"
 

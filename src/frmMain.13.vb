@@ -12,45 +12,10 @@ Imports System.IO
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "  Code Scope: MainForm "
-
-    '   Read this file with Tab settings = 3,6,9,12,15
-    '   Use Outlining (in VB Standard) for easier viewing
-
-#End Region
-
-#Region "  Code Scope: Data   "
-
-
-    ' ///////////////////////////////////////////////////////////////////////////////////////////////
-    '
-    '  This file contains the module sample data for the module frmMain.  The samples are separated
-    '  into files based on the first 3 digits of the menu id.
-    '
-    ' ///////////////////////////////////////////////////////////////////////////////////////////////
-
-
-
-#End Region
-
-
-#Region "  Code Scope: 041  "
-
-    '///////////////////////////////////////////////////////////////////////////////////////////////
-    '
-    '  This file contains the module sample code for menu IDs 041 to 041. 
-    '
-    '///////////////////////////////////////////////////////////////////////////////////////////////
-
     ' --------------------------------------------------------------------------------------------
-    '  041 .........................  Setting Boolean Format.
-    '
-    '  NOTE:    Must be in the Sample Code File .Code.vb
-    '
     '  Demonstrate setting scale boolean format.
     Private Sub Display77()
 
-        ' 5. Demonstrate how to set scale format as a boolean
         On Error GoTo ErrorHandler
 
         ' DO NOT REMOVE THIS LINE OF CODE ...............................  
@@ -322,21 +287,8 @@ ErrorHandler:
         Resume Next
     End Sub
 
-#End Region
-
-#Region "  Code Scope: 074  "
-
-    '///////////////////////////////////////////////////////////////////////////////////////////////
-    '
-    '  This file contains the module sample code for menu IDs 074 to 074. 
-    '
-    '///////////////////////////////////////////////////////////////////////////////////////////////
 
     ' --------------------------------------------------------------------------------------------
-    '  074 .........................  Script sub
-    '
-    '  NOTE:    Must be in the Sample Code File .Code.vb
-    '
 
     ' Demonstrate inverting the Y Scale
     Private Sub Display78()
@@ -557,21 +509,8 @@ ErrorHandler:
         Resume Next
     End Sub
 
-#End Region
-
-#Region "  Code Scope: 078  "
-
-    '///////////////////////////////////////////////////////////////////////////////////////////////
-    '
-    '  This file contains the module sample code for menu IDs 078 to 078. 
-    '
-    '///////////////////////////////////////////////////////////////////////////////////////////////
 
     ' --------------------------------------------------------------------------------------------
-    '  078 .........................  Script sub
-    '
-    '  NOTE:    Must be in the Sample Code File .Code.vb
-    '
 
     Private Sub Display79()
 
@@ -742,21 +681,7 @@ ErrorHandler:
     End Sub
 
 
-#End Region
-
-#Region "  Code Scope: 080  "
-
-    '///////////////////////////////////////////////////////////////////////////////////////////////
-    '
-    '  This file contains the module sample code for menu IDs 080 to 080. 
-    '
-    '///////////////////////////////////////////////////////////////////////////////////////////////
-
     ' --------------------------------------------------------------------------------------------
-    '  080 .........................  Continuous Trending with Random Data
-    '
-    '  NOTE:    Must be in the Sample Code File .Code.vb
-    '
 
     ' Demonstrate Continuous Trending
     Private Sub Display81()
@@ -948,9 +873,6 @@ ErrorHandler:
 
         Resume Next
     End Sub
-
-
-#End Region
 
 
 End Class

@@ -49,8 +49,6 @@ Partial Friend Class frmMain
             .Plot.BackColor = Color.LightGray
             .Plot.Border.LineOption = XYChartNETCtl.LineOptions.Off
 
-            ' Only this screen assigns YStacking and Trend.StartPosition, and it does not set
-            ' NumXScales; the other two screens leave the first two unassigned.
             .YStacking = True
 
             ' Three stacks to match the three Y scales; the count is set before YStack(0) to
@@ -231,8 +229,7 @@ Partial Friend Class frmMain
         & vbCrLf & "   .Refresh()" _
         & vbCrLf & "End With"
 
-        ' TrendSample is a form-level field shared by all three screens; each screen resets it to
-        ' 0 before starting.
+        ' TrendSample is a form-level field; each trend sample resets it to 0 before starting.
         TrendSample = 0
         ' Set before PerformClick. The Integer is implicitly converted to the string "100" in the
         ' combo box text.
@@ -417,7 +414,6 @@ ErrHand:
     Private Sub Display84()
         On Error GoTo ErrHand
 
-        ' This is the only one of the three screens that sets DisplayProfileValues to True.
         DisplayProfileValues = True
         tlpScrollbars.Visible = False
         EnableTrendPanel()
@@ -661,7 +657,6 @@ ErrHand:
         & vbCrLf & vbCrLf & "Use the Start and Stop buttons and Update Time interval (above right) to control the trending."
 
         TrendSample = 0
-        ' This screen uses an update interval of 1000, ten times that of the other two screens.
         cbTrendUpdateTime.Text = 1000
         btnStartTrend.PerformClick()
 

@@ -1,10 +1,6 @@
 Partial Class frmMain
    Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
 #Region "Trend"
 
    ''' <summary>

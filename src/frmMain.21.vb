@@ -15,8 +15,6 @@ Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 
 
-    'All Examples
-
     'Constants associated to treeview index for Scales
     '------------------------------------------------
     Private Const cTV_CHILD9_NODE_SCALES_IDX As Integer = 49

@@ -4,13 +4,6 @@ Imports XYChartNet.XYChartNETCtl
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 
-    '--- Trending
-
-    '--- chart 6 (212)
-
-    '--- Data
-
-
     '==========================================================================
     ' Description: load basic parameters for chart 203
     '==========================================================================

@@ -9,13 +9,6 @@ Imports System.Runtime.InteropServices
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    'tooltip variables
-
-    'User Interaction variables
-    'draw line
-
-    'move data point
-
     'Treeview Node Constants
     Private Const cTV_CHILD4_NODE_USER_INTERACTION_IDX As Integer = 124
 

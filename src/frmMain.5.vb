@@ -3,12 +3,6 @@ Imports XYChartNet.XYChartNETCtl
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Class Declarations"
-
-    'free run data
-
-#End Region
-
 #Region "Constants"
 
     '*****************************************************************************************

@@ -5,19 +5,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 	
-	' --------------------------------------
-	' ---------------- Fonts ---------------
-	' --------------------------------------
-	
-	
-	' ----------------------------------------------------------
-	' ----------------- Constants for the TreeView -------------
-	' ----------------------------------------------------------
-	
-	
-	' --------------- Chart1 Data ------------
-	
-	
 	''' <summary>
 	''' Shows five profiles sharing one Y scale fixed at 0 to 16, each with its own line style and
 	''' marker, over the data in Data012.
@@ -799,6 +786,4 @@ ErrorHandler:
 	End Sub
 	
 	
-	#Region "Auto Generated Code"
-	#End Region 
 End Class

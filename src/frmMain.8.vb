@@ -4,11 +4,6 @@ Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 	
 	
-	'----- FONTS USED BY THIS FORM
-	
-	
-	'----- DATA USED BY THIS FORM
-	
 	'----- CONSTANTS USED IN THIS FORM
 	Private Const cTV_NODE_GRADIENTS As String = "Gradients"
 	Private Const cTV_CHILD5_NODE_GRADIENTS_IDX As Integer = 35
