@@ -696,7 +696,7 @@ EH:
                 .FillEnabled = True
                 ' An alpha of 128 out of 255 makes the red fill about half transparent, so the
                 ' grid shows through.
-                .FillColor = Color.FromArgb(CInt(128), 255, 0, 0)
+                .FillColor = Color.FromArgb(128, 255, 0, 0)
             End With
 
             Dim ArrData(.Profile(0).NumSamples - 1, (2 * .NumProfiles) - 1) As Double

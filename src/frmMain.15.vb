@@ -703,7 +703,7 @@ ErrHandler:
        End With
 
        ' Description
-       txtDescription.Text = "This sample illustrates trending with boolean formatting for Y Scale 1.  Start and Stop the trending as desired.  Zoom in when stopped.  Notice that boolean type scales, such as YScale 1 below, do not zoom in." & vbCrLf & vbCrLf & "Code:" & vbCrLf & vbCrLf & "With XYChartNET" & vbCrLf & "   .YAxis(1).Scale.NumericFormat = """ & CType(XyChartNETCtl1.YAxis(1).Scale, XYChartNet.XYChartNETCtl.C_Scale).NumericFormat & """" & vbCrLf & "End With"
+       txtDescription.Text = "This sample illustrates trending with boolean formatting for Y Scale 1.  Start and Stop the trending as desired.  Zoom in when stopped.  Notice that boolean type scales, such as YScale 1 below, do not zoom in." & vbCrLf & vbCrLf & "Code:" & vbCrLf & vbCrLf & "With XYChartNET" & vbCrLf & "   .YAxis(1).Scale.NumericFormat = """ & XyChartNETCtl1.YAxis(1).Scale.NumericFormat & """" & vbCrLf & "End With"
 
        ' Start the trending
        TrendSample = 0.0

@@ -33,8 +33,7 @@ Partial Friend Class frmMain
         ' rejected property does not stop the rest of the chart from being set up.
         On Error GoTo ErrHandler
         DisableTrendPanel()
-        ' Under Option Strict Off the 0 converts to False.
-        DisplayProfileValues = 0
+        DisplayProfileValues = False
         ' The scrollbar panel is shown for both examples.
         tlpScrollbars.Visible = True
 
@@ -428,7 +427,7 @@ ErrHandler:
         ' As in Display201, errors are reported and execution resumes at the next statement.
         On Error GoTo ErrHandler
         DisableTrendPanel()
-        DisplayProfileValues = 0
+        DisplayProfileValues = False
         tlpScrollbars.Visible = True
 
         With XyChartNETCtl1

@@ -618,10 +618,10 @@ ErrHndlr:
                         iProfile = .Items.Item(X).Tag
                         ' Each row takes the ticks colour of its profile's Y scale, so a value can
                         ' be matched to its axis.
-                        .Items.Item(X).ForeColor = CType(XyChartNETCtl1.YAxis(XyChartNETCtl1.Profile(iProfile).YScale).Scale, XYChartNet.XYChartNETCtl.C_Scale).TicksColor
+                        .Items.Item(X).ForeColor = XyChartNETCtl1.YAxis(XyChartNETCtl1.Profile(iProfile).YScale).Scale.TicksColor
                         .Items.Item(X).SubItems(0).Text = XyChartNETCtl1.Profile(iProfile).Label
                         .Items.Item(X).SubItems(1).Text = FormatNumbers(XyChartNETCtl1.ProfileYCoordinate(iProfile, XyChartNETCtl1.XCoordinate(0, False)))
-                        .Items.Item(X).SubItems(2).Text = CType(XyChartNETCtl1.YAxis(XyChartNETCtl1.Profile(iProfile).YScale).Scale, XYChartNet.XYChartNETCtl.C_Scale).Label
+                        .Items.Item(X).SubItems(2).Text = XyChartNETCtl1.YAxis(XyChartNETCtl1.Profile(iProfile).YScale).Scale.Label
                     Next X
 
                     'adjust height of listview to fit items:
@@ -844,8 +844,8 @@ L:
         UnitType = myUnitPopup.UnitType
         With XyChartNETCtl1
             If myUnitPopup.YScale Then
-                CType(.YAxis(Index).Scale, XYChartNet.XYChartNETCtl.C_Scale).ScaleFactor = UnitsUnits(UnitType).Value(ListIndex)
-                CType(.YAxis(Index).Scale, XYChartNet.XYChartNETCtl.C_Scale).Label = UnitsUnits(UnitType).Display(ListIndex)
+                .YAxis(Index).Scale.ScaleFactor = UnitsUnits(UnitType).Value(ListIndex)
+                .YAxis(Index).Scale.Label = UnitsUnits(UnitType).Display(ListIndex)
             Else
                 .XAxis(Index).Scale.ScaleFactor = UnitsUnits(UnitType).Value(ListIndex)
                 ' Samples listed here get the unit wrapped in a time caption, so a Display entry
@@ -888,7 +888,7 @@ L:
             For X = 0 To ContextMenu1.MenuItems.Count - 1
                 ' The exact equality test matches because mnuScaleUnits_Click stores
                 ' Value(ListIndex) unchanged. A factor set any other way may match no entry.
-                Matched = (CType(XyChartNETCtl1.YAxis(YScale).Scale, XYChartNet.XYChartNETCtl.C_Scale).ScaleFactor = UnitsUnits(UnitType).Value(X))
+                Matched = (XyChartNETCtl1.YAxis(YScale).Scale.ScaleFactor = UnitsUnits(UnitType).Value(X))
                 If Matched Then
                     GetSelectedUnits = X
                     Exit For

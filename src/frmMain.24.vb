@@ -238,7 +238,7 @@ ErrorHandler:
                 dXValue = 10 ^ (((xPos - .YStack(0).Left) / .YStack(0).Width) * (Log10(.MaxXValue(iXAxis)) - Log10(.MinXValue(iXAxis))) + Log10(.MinXValue(iXAxis)))
             End If
 
-            If CType(.YAxis(iYAxis).Scale, XYChartNETCtl.C_Scale).ScaleType = XYChartNETCtl.ScaleTypes.Linear Then
+            If .YAxis(iYAxis).Scale.ScaleType = XYChartNETCtl.ScaleTypes.Linear Then
                 ' Y is measured from the top edge, so it is inverted. Example: Top=50, Height=200,
                 ' yPos=100, Min=0, Max=100 gives 100 - 0.25*100 = 75.
                 dYValue = .MaxYValue(iYAxis) - ((yPos - .YStack(iYStack).Top) / .YStack(iYStack).Height) * (.MaxYValue(iYAxis) - .MinYValue(iYAxis))
@@ -758,7 +758,7 @@ ErrorHandler:
                 RBLeft.Checked = False
                 RBRight.Checked = False
                 RBBottom.Checked = False
-                Select Case CType(.YAxis(iScaleIndex).Scale, XyChartNETCtl.C_Scale).Position
+                Select Case .YAxis(iScaleIndex).Scale.Position
                     Case XyChartNETCtl.ScalePositionOptions.Right
                         RBRight.Checked = True
                     Case XyChartNETCtl.ScalePositionOptions.Left
@@ -826,15 +826,15 @@ ErrorHandler:
                     Case cLB_LEGEND
                         .Legend.Position = XyChartNETCtl.RLPositionOptions.Left
                     Case cLB_Y0SCALE
-                        CType(.YAxis(0).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
+                        .YAxis(0).Scale.Position = XyChartNETCtl.ScalePositionOptions.Left
                     Case cLB_Y1SCALE
-                        CType(.YAxis(1).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
+                        .YAxis(1).Scale.Position = XyChartNETCtl.ScalePositionOptions.Left
                     Case cLB_Y2SCALE
-                        CType(.YAxis(2).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
+                        .YAxis(2).Scale.Position = XyChartNETCtl.ScalePositionOptions.Left
                     Case cLB_Y3SCALE
-                        CType(.YAxis(3).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
+                        .YAxis(3).Scale.Position = XyChartNETCtl.ScalePositionOptions.Left
                     Case cLB_Y4SCALE
-                        CType(.YAxis(4).Scale, XyChartNETCtl.C_Scale).Position = XyChartNETCtl.ScalePositionOptions.Left
+                        .YAxis(4).Scale.Position = XyChartNETCtl.ScalePositionOptions.Left
                     Case cLB_X0SCALE
 
                     Case cLB_X1SCALE

@@ -296,7 +296,6 @@ ErrorHandler:
 
     Private Sub ZoomLevelMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         On Error GoTo ErrorHandler
-        Dim i As Integer
         Dim oMnu As MenuItem
         Dim sText As String
 
@@ -313,11 +312,10 @@ ErrorHandler:
 
 
         oMnu = sender
-        i = oMnu.Index
 
         ' Index is the item's position in its parent menu, so the sender must be an item of
         ' ZoomLevelContextMenu.
-        sText = ZoomLevelContextMenu.MenuItems(i).Text
+        sText = ZoomLevelContextMenu.MenuItems(oMnu.Index).Text
         ' Menu text must stay a number followed by %. "150%" gives sX 1.5 through implicit
         ' string conversion, and text that is not numeric raises an error.
         sX = sText.TrimEnd("%"c) / 100

@@ -80,7 +80,7 @@ Module modXYChart
                         ReDim sngDataYValue(XYChart.Profile(k).NumSamples - 1, 1)
                         sngDataYValue = XYChart.ProfileData(k)
                         xFactor = XYChart.XAxis(xScale).Scale.ScaleFactor
-                        yFactor = CType(XYChart.YAxis(yScale).Scale, XYChartNet.XYChartNETCtl.C_Scale).ScaleFactor
+                        yFactor = XYChart.YAxis(yScale).Scale.ScaleFactor
                         For r = 0 To XYChart.Profile(k).NumSamples - 1
                             ' it is assumed that the data points are sorted by ascending x value
                             xVal = sngDataYValue(r, 0) * xFactor
@@ -157,7 +157,7 @@ Module modXYChart
                     ' Log scale in base 10. The value and both limits must be above zero.
                     xPos = (Math.Log(dXValue) / Math.Log(10) - Math.Log(.MinXValue(XScale)) / Math.Log(10)) / (Math.Log(.MaxXValue(XScale)) / Math.Log(10) - Math.Log(.MinXValue(XScale)) / Math.Log(10)) * .YStack(0).Width + .YStack(0).Left - 1
                 End If
-                If CType(.YAxis(YScale).Scale, XYChartNet.XYChartNETCtl.C_Scale).ScaleType = XYChartNet.XYChartNETCtl.ScaleTypes.Linear Then
+                If .YAxis(YScale).Scale.ScaleType = XYChartNet.XYChartNETCtl.ScaleTypes.Linear Then
                     ' Pixel y grows downwards, so the maximum maps to Top and the minimum to Top +
                     ' Height. Example: min 0, max 10, value 5, Top 20, Height 200 gives 20 + 0.5 *
                     ' 200 = 120.
@@ -181,7 +181,7 @@ Module modXYChart
                 Else
                     dXValue = 10 ^ ((xPos + 1 - .YStack(0).Left) / .YStack(0).Width * (Math.Log(.MaxXValue(XScale)) / Math.Log(10) - Math.Log(.MinXValue(XScale)) / Math.Log(10)) + Math.Log(.MinXValue(XScale)) / Math.Log(10))
                 End If
-                If CType(.YAxis(YScale).Scale, XYChartNet.XYChartNETCtl.C_Scale).ScaleType = XYChartNet.XYChartNETCtl.ScaleTypes.Linear Then
+                If .YAxis(YScale).Scale.ScaleType = XYChartNet.XYChartNETCtl.ScaleTypes.Linear Then
                     ' Inverse of the GetPos y mapping. Top gives the maximum and Top + Height
                     ' gives the minimum.
                     dYValue = (.MaxYValue(YScale)) - (yPos - .YStack(YStack).Top) / .YStack(YStack).Height * (.MaxYValue(YScale) - .MinYValue(YScale))
