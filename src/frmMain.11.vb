@@ -4,7 +4,6 @@ Option Explicit On
 Imports XyChartNET
 Imports XYChartDemo.modErrorHandler
 
-Imports XYChartDemo.modFileDetails
 
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form

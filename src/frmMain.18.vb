@@ -199,8 +199,8 @@ ErrorHandler:
                 .Add(XYChartNET.XYChartNETCtl.ToolbarItemTypes.tbSeparator)
 
                 'Button
-                Dim objButton As XYChartNet.XYChartNETCtl.C_tbButton = .Add(XYChartNET.XYChartNETCtl.ToolbarItemTypes.tbButton)
-                With objButton
+                Dim objButton1 As XYChartNet.XYChartNETCtl.C_tbButton = .Add(XYChartNET.XYChartNETCtl.ToolbarItemTypes.tbButton)
+                With objButton1
                     .Name = "Button"
                     .Enabled = True
                     .ToolTipText = "Custom button 1 tooltip"

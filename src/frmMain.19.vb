@@ -203,8 +203,8 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         Dim Data(,) As Double
-        ' NumPnts is a Short, so a NumSamples above 32767 would overflow the loop counter.
-        Dim NumPnts As Short
+        ' iSample is a Short, so a NumSamples above 32767 would overflow the loop counter.
+        Dim iSample As Short
 
         Dim sToolbarButtonText_Crosshairs As String
         Dim sToolbarButtonText_ZoomOutAll As String
@@ -554,15 +554,15 @@ ErrHandler:
             ' to profile p. With 30 samples and 2 profiles this is Data(29, 3). Both profiles are
             ' sized from Profile(0).NumSamples, so they must keep the same sample count.
             ReDim Data(.Profile(0).NumSamples - 1, 2 * .NumProfiles - 1)
-            For NumPnts = 0 To .Profile(0).NumSamples - 1
+            For iSample = 0 To .Profile(0).NumSamples - 1
                 ' Profile 0 X runs from 0 to 29 in steps of 1, and profile 1 X runs from 0 to 725
                 ' in steps of 25, so the two X scales cover different ranges.
-                Data(NumPnts, 0) = NumPnts * 1
+                Data(iSample, 0) = iSample * 1
                 ' Rnd() returns values in [0, 1), so profile 0 stays in [25, 175) inside its 0 to
                 ' 200 scale, and profile 1 stays in [75, 975) inside its 0 to 1000 scale.
-                Data(NumPnts, 1) = Rnd() * 150 + 25
-                Data(NumPnts, 2) = NumPnts * 25
-                Data(NumPnts, 3) = Rnd() * 900 + 75
+                Data(iSample, 1) = Rnd() * 150 + 25
+                Data(iSample, 2) = iSample * 25
+                Data(iSample, 3) = Rnd() * 900 + 75
             Next
 
             .ChartData = Data

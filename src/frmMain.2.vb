@@ -1,5 +1,4 @@
 Imports XYChartNet
-Imports XYChartNET.Utility
 Imports System.Drawing.Drawing2D
 
 Partial Friend Class frmMain

@@ -267,35 +267,35 @@ Display161_Error:
         Dim BuyData(1) As Double
         Dim NoteData(2) As String
         Dim NoteDates(2) As Double
-        Dim signaldrop As New DateTime(2008, 7, 7)
+        Dim dateStart As New DateTime(2008, 7, 7)
         Dim font1 As New System.Drawing.Font("Arial", 10, FontStyle.Bold)
         Dim font2 As New System.Drawing.Font("Arial", 12, FontStyle.Bold)
 
 
         ' In every row column 2 is the highest and column 3 the lowest of the four prices in
         ' columns 1 to 4.
-        Data1(0, 0) = signaldrop.ToOADate : Data1(0, 1) = 83.86 : Data1(0, 2) = 84.94 : Data1(0, 3) = 83.5 : Data1(0, 4) = 84.25 : Data1(0, 5) = signaldrop.ToOADate : Data1(0, 6) = 272744
-        Data1(1, 0) = signaldrop.AddDays(1).ToOADate : Data1(1, 1) = 82.89 : Data1(1, 2) = 83.87 : Data1(1, 3) = 82.04 : Data1(1, 4) = 83.45 : Data1(1, 5) = signaldrop.AddDays(1).ToOADate : Data1(1, 6) = 396129
-        Data1(2, 0) = signaldrop.AddDays(2).ToOADate : Data1(2, 1) = 84 : Data1(2, 2) = 85.38 : Data1(2, 3) = 82.68 : Data1(2, 4) = 82.86 : Data1(2, 5) = signaldrop.AddDays(2).ToOADate : Data1(2, 6) = 140030
-        Data1(3, 0) = signaldrop.AddDays(3).ToOADate : Data1(3, 1) = 83.85 : Data1(3, 2) = 85.91 : Data1(3, 3) = 83.79 : Data1(3, 4) = 84.95 : Data1(3, 5) = signaldrop.AddDays(3).ToOADate : Data1(3, 6) = 246776
-        Data1(4, 0) = signaldrop.AddDays(4).ToOADate : Data1(4, 1) = 87.82 : Data1(4, 2) = 89.24 : Data1(4, 3) = 87.74 : Data1(4, 4) = 88.9 : Data1(4, 5) = signaldrop.AddDays(4).ToOADate : Data1(4, 6) = 867575
+        Data1(0, 0) = dateStart.ToOADate : Data1(0, 1) = 83.86 : Data1(0, 2) = 84.94 : Data1(0, 3) = 83.5 : Data1(0, 4) = 84.25 : Data1(0, 5) = dateStart.ToOADate : Data1(0, 6) = 272744
+        Data1(1, 0) = dateStart.AddDays(1).ToOADate : Data1(1, 1) = 82.89 : Data1(1, 2) = 83.87 : Data1(1, 3) = 82.04 : Data1(1, 4) = 83.45 : Data1(1, 5) = dateStart.AddDays(1).ToOADate : Data1(1, 6) = 396129
+        Data1(2, 0) = dateStart.AddDays(2).ToOADate : Data1(2, 1) = 84 : Data1(2, 2) = 85.38 : Data1(2, 3) = 82.68 : Data1(2, 4) = 82.86 : Data1(2, 5) = dateStart.AddDays(2).ToOADate : Data1(2, 6) = 140030
+        Data1(3, 0) = dateStart.AddDays(3).ToOADate : Data1(3, 1) = 83.85 : Data1(3, 2) = 85.91 : Data1(3, 3) = 83.79 : Data1(3, 4) = 84.95 : Data1(3, 5) = dateStart.AddDays(3).ToOADate : Data1(3, 6) = 246776
+        Data1(4, 0) = dateStart.AddDays(4).ToOADate : Data1(4, 1) = 87.82 : Data1(4, 2) = 89.24 : Data1(4, 3) = 87.74 : Data1(4, 4) = 88.9 : Data1(4, 5) = dateStart.AddDays(4).ToOADate : Data1(4, 6) = 867575
         ' Day offsets jump from 4 to 7, so the ten rows span twelve days.
-        Data1(5, 0) = signaldrop.AddDays(7).ToOADate : Data1(5, 1) = 89.06 : Data1(5, 2) = 91.72 : Data1(5, 3) = 88.1 : Data1(5, 4) = 91.42 : Data1(5, 5) = signaldrop.AddDays(7).ToOADate : Data1(5, 6) = 355617
-        Data1(6, 0) = signaldrop.AddDays(8).ToOADate : Data1(6, 1) = 92.36 : Data1(6, 2) = 93.51 : Data1(6, 3) = 88.11 : Data1(6, 4) = 88.91 : Data1(6, 5) = signaldrop.AddDays(8).ToOADate : Data1(6, 6) = 590973
-        Data1(7, 0) = signaldrop.AddDays(9).ToOADate : Data1(7, 1) = 88.84 : Data1(7, 2) = 89.84 : Data1(7, 3) = 86.11 : Data1(7, 4) = 87.14 : Data1(7, 5) = signaldrop.AddDays(9).ToOADate : Data1(7, 6) = 249152
-        Data1(8, 0) = signaldrop.AddDays(10).ToOADate : Data1(8, 1) = 86.6 : Data1(8, 2) = 88.76 : Data1(8, 3) = 84.91 : Data1(8, 4) = 85.89 : Data1(8, 5) = signaldrop.AddDays(10).ToOADate : Data1(8, 6) = 397455
-        Data1(9, 0) = signaldrop.AddDays(11).ToOADate : Data1(9, 1) = 85.69 : Data1(9, 2) = 86.52 : Data1(9, 3) = 84.94 : Data1(9, 4) = 85.45 : Data1(9, 5) = signaldrop.AddDays(11).ToOADate : Data1(9, 6) = 115791
+        Data1(5, 0) = dateStart.AddDays(7).ToOADate : Data1(5, 1) = 89.06 : Data1(5, 2) = 91.72 : Data1(5, 3) = 88.1 : Data1(5, 4) = 91.42 : Data1(5, 5) = dateStart.AddDays(7).ToOADate : Data1(5, 6) = 355617
+        Data1(6, 0) = dateStart.AddDays(8).ToOADate : Data1(6, 1) = 92.36 : Data1(6, 2) = 93.51 : Data1(6, 3) = 88.11 : Data1(6, 4) = 88.91 : Data1(6, 5) = dateStart.AddDays(8).ToOADate : Data1(6, 6) = 590973
+        Data1(7, 0) = dateStart.AddDays(9).ToOADate : Data1(7, 1) = 88.84 : Data1(7, 2) = 89.84 : Data1(7, 3) = 86.11 : Data1(7, 4) = 87.14 : Data1(7, 5) = dateStart.AddDays(9).ToOADate : Data1(7, 6) = 249152
+        Data1(8, 0) = dateStart.AddDays(10).ToOADate : Data1(8, 1) = 86.6 : Data1(8, 2) = 88.76 : Data1(8, 3) = 84.91 : Data1(8, 4) = 85.89 : Data1(8, 5) = dateStart.AddDays(10).ToOADate : Data1(8, 6) = 397455
+        Data1(9, 0) = dateStart.AddDays(11).ToOADate : Data1(9, 1) = 85.69 : Data1(9, 2) = 86.52 : Data1(9, 3) = 84.94 : Data1(9, 4) = 85.45 : Data1(9, 5) = dateStart.AddDays(11).ToOADate : Data1(9, 6) = 115791
 
         ' Marker and note dates reuse row dates: buy at offset 3 (row 3), sell at offset 10 (row
         ' 8), notes at offsets 4 and 7 (rows 4 and 5).
-        BuyData(0) = signaldrop.AddDays(3).ToOADate
-        SellData(0) = signaldrop.AddDays(10).ToOADate
+        BuyData(0) = dateStart.AddDays(3).ToOADate
+        SellData(0) = dateStart.AddDays(10).ToOADate
 
         NoteData(0) = "First"
         NoteData(1) = "Second"
         ' NoteDates(i) is the date of NoteData(i); the two arrays are filled in step.
-        NoteDates(0) = signaldrop.AddDays(4).ToOADate
-        NoteDates(1) = signaldrop.AddDays(7).ToOADate
+        NoteDates(0) = dateStart.AddDays(4).ToOADate
+        NoteDates(1) = dateStart.AddDays(7).ToOADate
 
 
         With XyChartNETCtl1
@@ -382,8 +382,8 @@ Display161_Error:
                     .ScaleMode = ScaleModes.Manual
                     ' Scale runs from offset 0 to offset 11 plus 3 days, leaving room past the
                     ' last candle.
-                    .ScaleManualMin = signaldrop.ToOADate
-                    .ScaleManualMax = signaldrop.AddDays(11).ToOADate + 3
+                    .ScaleManualMin = dateStart.ToOADate
+                    .ScaleManualMax = dateStart.AddDays(11).ToOADate + 3
                     .Visible = True
                 End With
             End With

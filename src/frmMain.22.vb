@@ -423,7 +423,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         If Timer1.Enabled = True Then
-            ' PerformClick runs cmdStartTrend_Click again, which re-reads the text and applies it
+            ' PerformClick runs btnStartTrend_Click again, which re-reads the text and applies it
             ' to the running timer. A stopped trend is not started by a new selection. In the
             ' batch case of Timer1_Tick the interval also sets how many rows each tick adds, so a
             ' new selection changes that too.
@@ -436,7 +436,7 @@ ErrorHandler:
         Resume Next
     End Sub
 
-    Private Sub cmdStartTrend_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnStartTrend.Click
+    Private Sub btnStartTrend_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnStartTrend.Click
         On Error GoTo ErrorHandler
 
         ' Trend mode is switched on before the timer starts, so the first tick adds data to a
@@ -466,7 +466,7 @@ ErrorHandler:
         Resume Next
     End Sub
 
-    Private Sub cmdStopTrend_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnStopTrend.Click
+    Private Sub btnStopTrend_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnStopTrend.Click
         On Error GoTo ErrorHandler
 
         Timer1.Enabled = False

@@ -647,7 +647,7 @@ ErrHndlr:
 
 
     Private Sub XyChartNETCtl1_YScaleMouseDown(ByVal Button As System.Windows.Forms.MouseButtons, ByVal Index As Integer, ByVal xPos As Integer, ByVal yPos As Integer) Handles XyChartNETCtl1.YScaleMouseDown
-        On Error GoTo L
+        On Error GoTo ErrHndlr
         Dim UnitType As Short
 
         ' -----------------------------------------------
@@ -726,13 +726,13 @@ ErrHndlr:
         End If
 
         Exit Sub
-L:
+ErrHndlr:
         Call ErrorHandler("", MsgBoxStyle.OkOnly, True)
         Resume Next
     End Sub
 
     Private Sub XYChartNETCtl1_XScaleMouseDown(ByVal Button As System.Windows.Forms.MouseButtons, ByVal Index As Integer, ByVal xPos As Integer, ByVal yPos As Integer) Handles XyChartNETCtl1.XScaleMouseDown
-        On Error GoTo L
+        On Error GoTo ErrHndlr
         Dim UnitType As Short
 
         ' -----------------------------------------------
@@ -793,7 +793,7 @@ L:
         End If
         Exit Sub
 
-L:
+ErrHndlr:
         Call ErrorHandler("", MsgBoxStyle.OkOnly, True)
         Resume Next
     End Sub
@@ -802,7 +802,7 @@ L:
         Dim MI As System.Windows.Forms.MenuItem
         Dim X As Short
 
-        On Error GoTo L
+        On Error GoTo ErrHndlr
         ' ------------------------------------------------------------------
         '   build popup menu list of units
         ' ------------------------------------------------------------------
@@ -822,7 +822,7 @@ L:
         Next X
 
         Exit Sub
-L:
+ErrHndlr:
         Call ErrorHandler("", MsgBoxStyle.OkOnly, True)
         Resume Next
     End Sub
@@ -834,7 +834,7 @@ L:
 
         Dim miSender As System.Windows.Forms.MenuItem
         Dim ListIndex, Index, UnitType As Integer
-        On Error GoTo L
+        On Error GoTo ErrHndlr
         miSender = CType(eventSender, System.Windows.Forms.MenuItem)
         ' --------------------------------------------------------------------
         '   set new menu item caption according to clicked menu item
@@ -866,7 +866,7 @@ L:
         End With
         Exit Sub
 
-L:
+ErrHndlr:
         Call ErrorHandler("", MsgBoxStyle.OkOnly, True)
         Resume Next
     End Sub
@@ -880,7 +880,7 @@ L:
 
         Dim X As Short
         Dim Matched As Boolean
-        On Error GoTo L
+        On Error GoTo ErrHndlr
 
 
         ' YScale is checked first. If neither index is 0 or more, the result is 0.
@@ -906,7 +906,7 @@ L:
 
         Exit Function
 
-L:
+ErrHndlr:
         Call ErrorHandler("", MsgBoxStyle.OkOnly, True)
         Resume Next
     End Function

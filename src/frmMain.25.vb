@@ -306,7 +306,7 @@ ErrorHandler:
 
         Dim dx As Double
         Dim dy As Double
-        Dim sX As Double
+        Dim dZoomFactor As Double
         Dim xNew As Double
         Dim yNew As Double
 
@@ -316,15 +316,15 @@ ErrorHandler:
         ' Index is the item's position in its parent menu, so the sender must be an item of
         ' ZoomLevelContextMenu.
         sText = ZoomLevelContextMenu.MenuItems(oMnu.Index).Text
-        ' Menu text must stay a number followed by %. "150%" gives sX 1.5 through implicit
+        ' Menu text must stay a number followed by %. "150%" gives dZoomFactor 1.5 through implicit
         ' string conversion, and text that is not numeric raises an error.
-        sX = sText.TrimEnd("%"c) / 100
+        dZoomFactor = sText.TrimEnd("%"c) / 100
 
 
         'Is zoomed at 100%, zoom out completely
         'Not at 100 zoom
         With XyChartNETCtl1
-            If sX = 1 Then ' zoom to window level
+            If dZoomFactor = 1 Then ' zoom to window level
                 .SetZoomOutAll()
                 ' Button 3 is left pushed to show the unzoomed view.
                 ToolbarDeselectButtons(BTN_ZOOM_OUT_ALL)
@@ -335,11 +335,11 @@ ErrorHandler:
                 dx = .AbsMaxXValue(0) - .AbsMinXValue(0)
 
                 'changes are both directions in 1 multiply.
-                xNew = dx / sX
+                xNew = dx / dZoomFactor
                 xMin = .AbsMinXValue(0) + ((dx - xNew) / 2)
                 xMax = .AbsMaxXValue(0) - ((dx - xNew) / 2)
                 dy = .AbsMaxYValue(0) - .AbsMinYValue(0)
-                yNew = dy / sX
+                yNew = dy / dZoomFactor
                 yMin = .AbsMinYValue(0) + ((dy - yNew) / 2)
                 yMax = .AbsMaxYValue(0) - ((dy - yNew) / 2)
 
@@ -350,7 +350,7 @@ ErrorHandler:
                 .SetZoomWindow(xMin, xMax, 0, yMin, yMax, 0)
                 .SetZoomMode(False)
                 ToolbarDeselectButtons()
-            End If 'sX = 1
+            End If 'dZoomFactor = 1
         End With 'with xychart1
         Exit Sub
 
@@ -452,7 +452,7 @@ ErrorHandler:
 
         Dim ChartX, ChartY As Single
         Dim Y As Double
-        Dim CharData(,) As Double
+        Dim ChartValues(,) As Double
 
         ' Nothing is drawn unless bDisplayDataPoints is set.
         If bDisplayDataPoints = False Then
@@ -464,17 +464,17 @@ ErrorHandler:
         'Finds the values associated with the x,y coordinates of the
         'mouse pointer znd displays them on the screen.
         With XyChartNETCtl1 'XyChartNETCtl1
-            ReDim CharData(.Profile(0).NumSamples - 1, .NumProfiles * 2 - 1)
+            ReDim ChartValues(.Profile(0).NumSamples - 1, .NumProfiles * 2 - 1)
 
             'RE DIM ANALOG ARRAYs
-            CharData = .ChartData
+            ChartValues = .ChartData
 
             'Determine what X and Y value belongs to this point in Chart1.
             For ProfileIndex = 0 To .NumProfiles - 1
                 For SampleIndex = 0 To .Profile(ProfileIndex).NumSamples - 1
                     'Get values from data array
-                    X = CharData(SampleIndex, ProfileIndex * 2)
-                    Y = CharData(SampleIndex, ProfileIndex * 2 + 1)
+                    X = ChartValues(SampleIndex, ProfileIndex * 2)
+                    Y = ChartValues(SampleIndex, ProfileIndex * 2 + 1)
 
                     'If NOT a NULL point then
                     If Y <> NULL_DATA_VALUE Then
@@ -551,7 +551,7 @@ ErrorHandler:
     ''' <summary>
     ''' Same test as the y scroll handler.
     ''' </summary>
-    Private Sub XyChartNETCtl1_XScroll1() Handles XyChartNETCtl1.XScroll
+    Private Sub XyChartNETCtl1_XScroll() Handles XyChartNETCtl1.XScroll
         On Error GoTo ErrorHandler
 
         With TreeView
@@ -633,7 +633,7 @@ ErrorHandler:
 
 #Region "unit types routines"
 
-    Private Structure UNITS
+    Private Structure UnitPopupTarget
         Dim UnitType As Short
         Dim XScale As Boolean
         Dim YScale As Boolean

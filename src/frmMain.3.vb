@@ -468,12 +468,12 @@ ErrHandler:
 
         ' The path is built from the executable's folder, not the current directory; FileName
         ' "Sample.txt" opens StartupPath\Data\Sample.txt.
-        Dim flfData As String = System.Windows.Forms.Application.StartupPath & "\Data\" & FileName
+        Dim sFilePath As String = System.Windows.Forms.Application.StartupPath & "\Data\" & FileName
         ' FreeFile returns a file number not yet in use. The same number must reach FileClose, or
         ' it stays taken.
         Dim hfile As Short = FreeFile()    'Get File ID
 
-        FileOpen(hfile, flfData, OpenMode.Input) 'Open File for Input
+        FileOpen(hfile, sFilePath, OpenMode.Input) 'Open File for Input
 
         ' Bounds are zero-based: Rows = 100 and Cols = 2 give DataArray(0 To 99, 0 To 1), 200
         ' values. A Rows or Cols of 0 gives an empty dimension, and the loops read nothing.

@@ -199,7 +199,7 @@ ERROR_HANDLER:
         'NOTE: "Arial" is always used because this font is supported international and will display
         '       Unicode characters in the demo samples.
 
-        Dim count As Short
+        Dim idx As Short
 
         On Error GoTo ERROR_HANDLER
 
@@ -271,13 +271,13 @@ ERROR_HANDLER:
             .Plot.Border.LineOption = LineOptions.Off
 
             '----------------------------------------------------------------------PROFILES
-            For count = CShort(0) To CShort(.NumProfiles - 1)
-                With .Profile(count)
+            For idx = CShort(0) To CShort(.NumProfiles - 1)
+                With .Profile(idx)
                     .YScale = 0
                     .NumSamples = 72
                     ' The label is "Profile" followed by the index with no space, for example
                     ' "Profile7".
-                    .Label = "Profile" & count
+                    .Label = "Profile" & idx
                     .LineOption = LineOptions.On
                     .LineWidth = WidthOptions.Thin
                     .LineStyle = StyleOptions.Solid

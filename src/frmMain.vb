@@ -51,7 +51,7 @@ Partial Friend Class frmMain
 
 	Dim TrendSample As Double
 
-	Dim myUnitPopup As UNITS
+	Dim myUnitPopup As UnitPopupTarget
 
 	Dim iLastLineWidth As Integer
 

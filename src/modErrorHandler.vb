@@ -29,8 +29,8 @@ Module modErrorHandler
         sErrMsg &= "Error: " & Err.Number & "  " & Err.Description & vbCrLf
         Console.WriteLine(sErrMsg)
         If Microsoft.VisualBasic.Err.Number <> 0 Then
-            Dim Err As Integer = Microsoft.VisualBasic.Err.Number
-            System.Console.WriteLine(Err.ToString() & ": " & Microsoft.VisualBasic.Err.Description)
+            Dim ErrNumber As Integer = Microsoft.VisualBasic.Err.Number
+            System.Console.WriteLine(ErrNumber.ToString() & ": " & Microsoft.VisualBasic.Err.Description)
         End If
 
 

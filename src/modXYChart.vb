@@ -51,7 +51,7 @@ Module modXYChart
         ' Find the data point that is closest to the given point. Returns true if the an nearest point has been found
 
         Dim x As Double, y As Double, dist As Double, minDist As Double
-        Dim sngDataYValue(,) As Double, k As Integer
+        Dim ProfileValues(,) As Double, k As Integer
         Dim r As Long
         Dim xScale As Integer, yScale As Integer
         Dim xVal As Double, yVal As Double
@@ -77,14 +77,14 @@ Module modXYChart
                     yScale = XYChart.Profile(k).YScale
                     ' Only profiles whose y scale sits on the chosen stack are searched.
                     If YScaleInYStack(XYChart, yScale, YStackIndex) Then
-                        ReDim sngDataYValue(XYChart.Profile(k).NumSamples - 1, 1)
-                        sngDataYValue = XYChart.ProfileData(k)
+                        ReDim ProfileValues(XYChart.Profile(k).NumSamples - 1, 1)
+                        ProfileValues = XYChart.ProfileData(k)
                         xFactor = XYChart.XAxis(xScale).Scale.ScaleFactor
                         yFactor = XYChart.YAxis(yScale).Scale.ScaleFactor
                         For r = 0 To XYChart.Profile(k).NumSamples - 1
                             ' it is assumed that the data points are sorted by ascending x value
-                            xVal = sngDataYValue(r, 0) * xFactor
-                            yVal = sngDataYValue(r, 1) * yFactor
+                            xVal = ProfileValues(r, 0) * xFactor
+                            yVal = ProfileValues(r, 1) * yFactor
                             ' Use Pythagoras to compute distance between point and current data point
                             Call GetPos(yScale, YStackIndex, xScale, x, y, xVal, yVal, XYChart)
                             ' Both points are in pixels here.
