@@ -104,7 +104,7 @@ Public Class ChartDataTests
                         h.SelectSample("Scales", "DateTime 1")
                         Assert.Equal(38045.0, h.Chart.MinXValue(0))
                         Assert.Equal(38046.0, h.Chart.MaxXValue(0))
-                        ' The zoom handler's test (frmMain.24.vb:130) for the scale set as DateTime.
+                        ' The zoom handler's test (frmMain.ChartEventsAndPositions.vb, SetXScaleDateTimeFormat) for the scale set as DateTime.
                         Assert.True(h.Chart.XAxis(0).Scale.FormatStyle = XYChartNETCtl.FormatStyles.DateTime)
                     End Sub)
     End Sub
