@@ -22,7 +22,7 @@ Partial Class frmMain
         ' Make sure Trend Toolbar is always visible
        EnableTrendPanel()
 
-       Dim iProfile As Short
+       Dim iColumn As Short
        Dim iSample As Short
        Dim TimeNow As Double
 
@@ -141,38 +141,38 @@ Partial Class frmMain
            ReDim Data085(.Profile(0).NumSamples - 1, (2 * .NumProfiles) - 1)
            ' Read once, so every X value after sample 0 carries the same instant.
            TimeNow = Now.ToOADate()
-           For iProfile = 0 To (2 * .NumProfiles) - 1
+           For iColumn = 0 To (2 * .NumProfiles) - 1
                For iSample = 0 To .Profile(0).NumSamples - 1
-                   If iProfile = 0 Or iProfile = 2 Then
+                   If iColumn = 0 Or iColumn = 2 Then
                        ' X
                        If iSample = 0 Then
                            ' The first X value sits one display length before TimeNow and all the
                            ' rest at TimeNow, so the initial trace spans exactly one window
                            ' ending now. Example: TimeNow = 45000.5 gives 45000.5 - 0.000694444 =
                            ' 45000.499305556 for sample 0.
-                           Data085(iSample, iProfile) = TimeNow - .Trend.DisplayLength
+                           Data085(iSample, iColumn) = TimeNow - .Trend.DisplayLength
                        Else
-                           Data085(iSample, iProfile) = TimeNow
+                           Data085(iSample, iColumn) = TimeNow
                        End If
                    Else
                        ' Y
-                       If iProfile = 1 Then
+                       If iColumn = 1 Then
                            If iSample < .Profile(0).NumSamples Then
-                               Data085(iSample, iProfile) = 0
+                               Data085(iSample, iColumn) = 0
                            Else
-                               Data085(iSample, iProfile) = 80
+                               Data085(iSample, iColumn) = 80
                            End If
-                       ElseIf iProfile = 3 Then
+                       ElseIf iColumn = 3 Then
                            If iSample < .Profile(0).NumSamples Then
-                               Data085(iSample, iProfile) = 0
+                               Data085(iSample, iColumn) = 0
                            Else
-                               Data085(iSample, iProfile) = 30
+                               Data085(iSample, iColumn) = 30
                            End If
                        End If
 
                    End If
                Next iSample
-           Next iProfile
+           Next iColumn
 
 
            ' Plot the data
@@ -455,7 +455,7 @@ ErrHandler:
        ' Make sure Trend Toolbar is always visible
        EnableTrendPanel()
 
-       Dim iProfile As Short
+       Dim iColumn As Short
        Dim iSample As Short
        Dim TimeNow As Double
        Dim Data087(,) As Double    ' NumSamples x (2*NumProfiles)
@@ -661,25 +661,25 @@ ErrHandler:
            TimeNow = Now.ToOADate()
            ' With four profiles the loop covers eight columns. Rows still number 300 from
            ' Profile(0), more than the two used by the limit-line profiles.
-           For iProfile = 0 To (2 * .NumProfiles) - 1
+           For iColumn = 0 To (2 * .NumProfiles) - 1
                For iSample = 0 To .Profile(0).NumSamples - 1
-                   If iProfile = 0 Or iProfile = 2 Or iProfile = 4 Or iProfile = 6 Then
+                   If iColumn = 0 Or iColumn = 2 Or iColumn = 4 Or iColumn = 6 Then
                        ' X
                        If iSample = 0 Then
                            ' This uses the same layout as Display85. Only sample 0 is one minute
                            ' back, and every other X value equals TimeNow.
-                           Data087(iSample, iProfile) = TimeNow - .Trend.DisplayLength
+                           Data087(iSample, iColumn) = TimeNow - .Trend.DisplayLength
                        Else
-                           Data087(iSample, iProfile) = TimeNow
+                           Data087(iSample, iColumn) = TimeNow
                        End If
                    Else
-                       If iProfile = 1 Or iProfile = 3 Or iProfile = 5 Or iProfile = 7 Then
-                           Data087(iSample, iProfile) = NULL_DATA_VALUE
+                       If iColumn = 1 Or iColumn = 3 Or iColumn = 5 Or iColumn = 7 Then
+                           Data087(iSample, iColumn) = NULL_DATA_VALUE
                        End If
                    End If
 
                Next iSample
-           Next iProfile
+           Next iColumn
 
            ' Plot the data
            .ChartData = Data087

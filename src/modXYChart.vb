@@ -12,27 +12,27 @@ Module modXYChart
         Try
             Dim Found As Boolean
             Dim FoundProfile As Integer, FoundRow As Long, FoundXValue As Double, FoundYValue As Double
-            Dim x As Integer, y As Integer
+            Dim xScale As Integer, yScale As Integer
 
             ' Index selects the y stack to search, but only when YStacking is on.
             Found = GetNearestDataPoint(Index, xPos, yPos, FoundProfile, FoundRow, FoundXValue, FoundYValue, XYChart)
             If Found Then
                 With XYChart
-                    x = .Profile(FoundProfile).XScale
-                    y = .Profile(FoundProfile).YScale
+                    xScale = .Profile(FoundProfile).XScale
+                    yScale = .Profile(FoundProfile).YScale
                     ' If the nearest point already matches what XYChart reports for these scales
                     ' to 16 decimals, leave the crosshair where it is.
-                    If (FormatNumber(FoundXValue, 16) = FormatNumber(CDbl(.XCoordinate(x, False)), 16)) And _
-                        (FormatNumber(FoundYValue, 16) = FormatNumber(CDbl(.YCoordinate(y, False)), 16)) Then
+                    If (FormatNumber(FoundXValue, 16) = FormatNumber(CDbl(.XCoordinate(xScale, False)), 16)) And _
+                        (FormatNumber(FoundYValue, 16) = FormatNumber(CDbl(.YCoordinate(yScale, False)), 16)) Then
                         Return
                     Else
                         ' Move the crosshair only if the point lies inside the current min and max
                         ' of both scales.
-                        Found = (FoundXValue >= .MinXValue(x)) And (FoundXValue <= .MaxXValue(x)) And _
-                        (FoundYValue >= .MinYValue(y)) And (FoundYValue <= .MaxYValue(y))
+                        Found = (FoundXValue >= .MinXValue(xScale)) And (FoundXValue <= .MaxXValue(xScale)) And _
+                        (FoundYValue >= .MinYValue(yScale)) And (FoundYValue <= .MaxYValue(yScale))
                         If Found Then
                             ' Puts the crosshir at the given data point
-                            .SetCrosshairsPosition(FoundXValue, FoundYValue, x, y)
+                            .SetCrosshairsPosition(FoundXValue, FoundYValue, xScale, yScale)
                         End If
                     End If
                 End With
