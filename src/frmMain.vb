@@ -47,7 +47,6 @@ Partial Friend Class frmMain
 	Const FLX_GRID_OFFSET As Integer = 15
 #End Region
 
-	Const MIN_HEIGHT_PNLPOSITIONS As Integer = 104
 
 	Dim TrendSample As Double
 
